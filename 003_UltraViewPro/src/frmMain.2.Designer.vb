@@ -1,0 +1,57 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip9 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem16 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem17 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem19 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem20 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem21 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip10 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConnectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisconnectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowCameraToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SnapshotToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManualRecordToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EMapToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents ContextMenuStrip11 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents LogoutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MAPList1 As System.Windows.Forms.ListView
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents MAPList2 As System.Windows.Forms.ListView
+        Friend WithEvents Panel17 As System.Windows.Forms.Panel
+        Friend WithEvents LabEmapname As System.Windows.Forms.Label
+        Friend WithEvents Panel16 As System.Windows.Forms.Panel
+        Friend WithEvents Cam32 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam31 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam30 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam29 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam28 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam27 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam26 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam25 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam24 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam23 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam22 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam21 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam20 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam19 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam18 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam17 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam16 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam15 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam14 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam13 As System.Windows.Forms.PictureBox
+        Friend WithEvents Cam12 As System.Windows.Forms.PictureBox
+End Class

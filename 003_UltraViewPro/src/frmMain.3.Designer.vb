@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Cam11 As PictureBox
+    Friend WithEvents Cam10 As PictureBox
+    Friend WithEvents Cam9 As PictureBox
+    Friend WithEvents Cam8 As PictureBox
+    Friend WithEvents Cam7 As PictureBox
+    Friend WithEvents Cam6 As PictureBox
+    Friend WithEvents Cam5 As PictureBox
+    Friend WithEvents Cam4 As PictureBox
+    Friend WithEvents Cam3 As PictureBox
+    Friend WithEvents Cam2 As PictureBox
+    Friend WithEvents Cam1 As PictureBox
+    Friend WithEvents Label154 As Label
+    Friend WithEvents cmdCloseMap As Button
+    Friend WithEvents MenuGroupList As ListView
+    Friend WithEvents DefineList1 As ListView
+    Friend WithEvents Backgroup As PictureBox
+    Friend WithEvents ZoomToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem22 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem23 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem24 As ToolStripMenuItem
+    Friend WithEvents AlarmToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EventHandleToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents SystemToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents labDisk As Label
+    Friend WithEvents labRecSt As Label
+    Friend WithEvents RestoreRecordingTypeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AllContinuousRecordingToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents StopAllRecordingToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Button132 As Label
+    Friend WithEvents Timer3 As Timer
+    Friend WithEvents Panel6 As Panel
+    Friend WithEvents PB_Redball As PictureBox
+    Friend WithEvents Timer4 As Timer
+    Friend WithEvents PictureBox43 As PictureBox
+    Friend WithEvents PictureBox42 As PictureBox
+    Friend WithEvents PictureBox37 As PictureBox
+    Friend WithEvents PictureBox38 As PictureBox
+    Friend WithEvents PictureBox36 As PictureBox
+    Friend WithEvents PictureBox40 As PictureBox
+    Friend WithEvents PictureBox39 As PictureBox
+    Friend WithEvents PictureBox41 As PictureBox
+    Friend WithEvents PictureBox44 As PictureBox
+    Friend WithEvents PictureBox45 As PictureBox
+    Friend WithEvents AlarmSound As AxWMPLib.AxWindowsMediaPlayer
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents ContextMenuStrip6_ATKK As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem4 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem28 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem30 As ToolStripMenuItem
+End Class

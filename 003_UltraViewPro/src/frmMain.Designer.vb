@@ -1,0 +1,57 @@
+Partial Class frmMain
+  Inherits System.Windows.Forms.Form
+
+  Friend WithEvents Panel1 As System.Windows.Forms.Panel
+  Friend WithEvents Panel2 As System.Windows.Forms.Panel
+  Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+  Friend WithEvents Panel5 As System.Windows.Forms.Panel
+  Friend WithEvents TimeLabel As System.Windows.Forms.Label
+  Friend WithEvents DateLabel As System.Windows.Forms.Label
+  Friend WithEvents Timer1 As System.Windows.Forms.Timer
+  Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+  Friend WithEvents Panel8 As System.Windows.Forms.Panel
+  Friend WithEvents Button1 As System.Windows.Forms.Button
+  Friend WithEvents Panel9 As System.Windows.Forms.Panel
+  Friend WithEvents Button2 As System.Windows.Forms.Button
+  Friend WithEvents Panel10 As System.Windows.Forms.Panel
+  Friend WithEvents Button3 As System.Windows.Forms.Button
+  Friend WithEvents Panel11 As System.Windows.Forms.Panel
+  Friend WithEvents Button4 As System.Windows.Forms.Button
+  Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+  Friend WithEvents StartStopAllRecordToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents StartEventHandleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents StartScheduleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+  Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents EMAPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents UserDefineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+  Friend WithEvents ScheduleConfigureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ScheduleSettingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ContextMenuStrip4 As System.Windows.Forms.ContextMenuStrip
+  Friend WithEvents EventHandleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents AddressBookToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ContextMenuStrip5 As System.Windows.Forms.ContextMenuStrip
+  Friend WithEvents DeviceSettingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents RecordSettingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ContextMenuStrip6 As System.Windows.Forms.ContextMenuStrip
+  Friend WithEvents AccountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents BackupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents LanguageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents VersionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+  Friend WithEvents ContextMenuStrip7 As System.Windows.Forms.ContextMenuStrip
+  Friend WithEvents X4ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents X5ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents X6ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents X7ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents X8ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents PictureBox22 As System.Windows.Forms.PictureBox
+  Friend WithEvents PictureBox21 As System.Windows.Forms.PictureBox
+  Friend WithEvents PictureBox20 As System.Windows.Forms.PictureBox
+End Class
