@@ -1,7 +1,6 @@
 Partial Public Class frmDevice
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function OnGetCGI Lib "CGIServer.dll" (ByVal strIP As String, ByVal strPort As Integer, ByVal strID As String, ByVal strPwd As String, ByVal cstrUrl As String, ByVal nBufferSize As Integer, ByVal str As Long) As Integer
 
     Private Sub cmdBack_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBack.Click
 

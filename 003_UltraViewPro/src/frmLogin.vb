@@ -166,7 +166,7 @@ Public Class frmLogin
             End
         End If
 
-        resolutionpath = Application.StartupPath & "\skin\" & resolution & "\"
+        resolutionpath = IO.Path.Combine(Application.StartupPath, "skin", resolution) & IO.Path.DirectorySeparatorChar
         Me.BackgroundImage = Bitmap.FromFile(resolutionpath & "login_bg.jpg")
         If Not My.Computer.Network.IsAvailable Then
         End If

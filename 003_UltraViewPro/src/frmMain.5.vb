@@ -23,7 +23,7 @@ Partial Public Class frmMain
 
             ' The trailing backslash lets each file name below be appended directly. Every skin
             ' folder must hold all the file names this method loads.
-            imgPath = Application.StartupPath + "\skin\" + resolution + "\"
+            imgPath = IO.Path.Combine(Application.StartupPath, "skin", resolution) & IO.Path.DirectorySeparatorChar
 
             ' This offset centres the layout. On a 1920×1080 screen, dtw = 560 and dth = 240. On a
             ' screen smaller than the layout the offset is negative and the edge is cut off: a
@@ -365,7 +365,7 @@ Partial Public Class frmMain
             Me.Left = 0
             Me.Top = 0
 
-            imgPath = Application.StartupPath + "\skin\" + resolution + "\"
+            imgPath = IO.Path.Combine(Application.StartupPath, "skin", resolution) & IO.Path.DirectorySeparatorChar
 
             ' On a 1920×1080 screen, dtw = 448 and dth = 156. On a 1024×768 screen both are 0 and
             ' the layout fills the screen exactly.

@@ -18,7 +18,7 @@ Partial Public Class frmMain
             Top = 0
             ' Skin images are read from a folder per resolution, so every file named below must
             ' exist under skin\<resolution>\.
-            imgPath = Application.StartupPath & "\skin\" & resolution & "\"
+            imgPath = IO.Path.Combine(Application.StartupPath, "skin", resolution) & IO.Path.DirectorySeparatorChar
             ' The panel is drawn for a fixed 1440x900 canvas centred on the primary screen, and
             ' dtw/dth are that canvas's offsets. For example, 1920x1080 gives dtw 240 and dth 90.
             ' On a screen smaller than 1440x900 they go negative and the edges fall off screen.

@@ -654,7 +654,7 @@ Partial Public Class frmMain
 
     Private Sub BackupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackupToolStripMenuItem.Click
 
-        Dim fr As New frmSDCardBackup
+        Dim fr As New frmBackup
         fr.Owner = Me
         fr.ShowDialog()
         fr.Close()
