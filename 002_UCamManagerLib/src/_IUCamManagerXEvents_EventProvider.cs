@@ -151,6 +151,17 @@ namespace UCamManagerLib
                 Monitor.Exit(this);
             }
         }
+        // The interface's events map onto the add_/remove_ methods above.
+        event _IUCamManagerXEvents_OnCamDBClickEventHandler _IUCamManagerXEvents_Event.OnCamDBClick
+        {
+            add { add_OnCamDBClick(value); }
+            remove { remove_OnCamDBClick(value); }
+        }
+        event _IUCamManagerXEvents_OnCamRClickEventHandler _IUCamManagerXEvents_Event.OnCamRClick
+        {
+            add { add_OnCamRClick(value); }
+            remove { remove_OnCamRClick(value); }
+        }
         public _IUCamManagerXEvents_EventProvider(object container)
         {
             // The cast throws if the object is not a connection point container.
