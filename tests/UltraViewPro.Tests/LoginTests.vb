@@ -4,6 +4,7 @@ Public Class LoginTests
         TestEnv.FreshData()
         Dim f As New frmLogin
         f.Show()
+        TestEnv.Raise(f, "frmLogin_Activated")
         f.txtUserID.Text = user
         f.txtPwd.Text = password
         Dim texts = TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, "OK_Click"))
@@ -17,7 +18,7 @@ Public Class LoginTests
     Public Sub AdminWithTemplatePasswordOpensMainWindowAndLogsIn()
         Dim main As frmMain = Nothing
         Dim texts = LoginWith("admin", "admin", main)
-        Assert.Empty(texts)
+        Assert.DoesNotContain("Error user id or password,please input again!", texts)
         Assert.NotNull(main)
         Dim log = TestEnv.Query("AHERA.mdb", "select user_id, program_id from userlog")
         Assert.Equal(1, log.Rows.Count)

@@ -1,5 +1,7 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+' Run the tests with tests/run (see there); dotnet test runs them outside the program's folder.
+
 ''' <summary>
 ''' Shared set-up for the tests: a fresh data folder where the program keeps its databases, the
 ''' globals a login leaves behind, and a way to answer the message boxes a job shows.
