@@ -55,7 +55,7 @@ Module Module1
     Public myDS As New DataSet
 
     Public Declare Unicode Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
-    Public Declare Unicode Function FindWindow Lib "user32.dll" Alias "FindWindow" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
+    Public Declare Unicode Function FindWindow Lib "user32.dll" Alias "FindWindow" (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpClassName As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal lpWindowName As String) As IntPtr
     Public Declare Unicode Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySound" (ByVal lpszSoundName As String, ByVal uFlags As Long) As IntPtr
 
     <StructLayout(LayoutKind.Sequential)> _
@@ -178,9 +178,9 @@ Module Module1
 
     Public Sub SaveSystemLog(ByVal Fun As String)
         Dim sql As String
-        Dim db As New AccessDB(Module1.DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+        Dim db As New AccessDB(Module1.DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         sql = "Insert into userlog"
-        sql = sql & "(user_id,program_id,logtime,IP_addr) values ('" & Replace(Module1.LoginID, "'", "''") & "','" & Replace(Fun, "'", "''") & "','" & Now.ToString("yyyy-MM-dd hh:mm:ss") & "','" & Replace(Module1.HostName, "'", "''") & "')"
+        sql = sql & "(user_id,program_id,logtime,IP_addr) values ('" & Replace(Module1.LoginID, "'", "''") & "','" & Replace(Fun, "'", "''") & "','" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & Replace(Module1.HostName, "'", "''") & "')"
         db.Execute(sql)
     End Sub
     ''' <summary>
@@ -188,7 +188,7 @@ Module Module1
     ''' unquoted, so they must be numeric literals.
     ''' </summary>
     Public Function Ins_ALST(ByVal cl_sqno As Integer, ByVal tbname As String, ByVal pflag As String, ByVal us_ip As String, ByVal cl_no As Integer, ByVal suno As String) As String
-        Dim myacc As New AccessDB(Module1.DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+        Dim myacc As New AccessDB(Module1.DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim sql As String
         Dim rtstr As String = ""
         sql = "INSERT INTO CMD_ALST(cl_sqno,cl_tbname,cl_priority,cl_us_ip,cl_no,cl_crt_date,cl_crt_su,cl_upd_date,cl_upd_su) VALUES("
@@ -197,9 +197,9 @@ Module Module1
         sql = sql & "," & pflag
         sql = sql & ",'" & Replace(us_ip, "'", "''") + "'"
         sql = sql & "," & cl_no
-        sql = sql & ",'" & Now.ToString("yyyy-MM-dd hh:mm:ss") & "'"
+        sql = sql & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "'"
         sql = sql & "," & suno & ""
-        sql = sql & ",'" & Now.ToString("yyyy-MM-dd hh:mm:ss") & "'"
+        sql = sql & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "'"
         sql = sql & "," & suno + ")"
         Try
             myacc.Execute(sql)
@@ -297,10 +297,10 @@ Module Module1
         Return label_lenght
 
     End Function
-    Public Function StrPtr(ByVal str As String) As Integer
+    Public Function StrPtr(ByVal str As String) As Long
 
         Dim h As Runtime.InteropServices.GCHandle = Runtime.InteropServices.GCHandle.Alloc(str, Runtime.InteropServices.GCHandleType.Pinned)
-        Dim strAdr As Integer = h.AddrOfPinnedObject.ToInt32()
+        Dim strAdr As Long = h.AddrOfPinnedObject.ToInt64()
         h.Free()
         Return strAdr
 

@@ -62,7 +62,7 @@ Public Class frmAddressbook
 
     End Sub
     Private Sub LoadAccount2List()
-        Dim AccessDB As New AccessDB(DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+        Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim SQL1 As String
         Dim CDS As DataTable
         Dim index As Integer
@@ -110,7 +110,7 @@ Public Class frmAddressbook
         txtUsername.Focus()
     End Sub
     Private Sub cmdSaveUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveUser.Click
-        Dim AccessDB As New AccessDB(DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+        Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim SQL1 As String
         Dim i As Integer
         Dim sQstr As String
@@ -242,7 +242,7 @@ Public Class frmAddressbook
         cmdSaveUser.Enabled = True
     End Sub
     Private Sub cmdSearchUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearchUser.Click
-        Dim AccessDB As New AccessDB(DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+        Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim cSQL As String
         Dim CDS As DataTable
         Dim index As Integer
@@ -321,7 +321,7 @@ Public Class frmAddressbook
             uno = AddressList.SelectedItems(0).SubItems(0).Text
             index = AddressList.SelectedItems(0).Index
             If MsgBox(GL("ab_message5", "Do you want to remove the address book infomation?"), MsgBoxStyle.YesNo, GL("ab_message8", "Remove address book")) = MsgBoxResult.Yes Then
-                Dim AccessDB As New AccessDB(DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+                Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
 
                 ' The contact row is deleted first, but its DEV_AB_REL link rows stay until after
                 ' the channels are notified, because the query below needs them to find which

@@ -39,7 +39,7 @@ Public Class frmBackup
         BackupList.Columns.Add(GL("bk_filename", "File Name"), 250, HorizontalAlignment.Left)
         BackupList.Columns.Add(GL("bk_size", "Size"), 100, HorizontalAlignment.Right)
         BackupList.Columns.Add(GL("bk_time", "Backup Time"), 180, HorizontalAlignment.Left)
-        backuppath = System.Windows.Forms.Application.StartupPath & "\Backup"
+        backuppath = DBNewPath & "\Backup"
         If My.Computer.FileSystem.DirectoryExists(backuppath) = False Then
             My.Computer.FileSystem.CreateDirectory(backuppath)
         End If
@@ -87,7 +87,7 @@ Public Class frmBackup
         Dim dblog As String
 
         cmdBackup.Enabled = False
-        tmppath = System.Windows.Forms.Application.StartupPath & "\Backup"
+        tmppath = DBNewPath & "\Backup"
         If My.Computer.FileSystem.DirectoryExists(tmppath) = False Then
             My.Computer.FileSystem.CreateDirectory(tmppath)
         End If
@@ -96,8 +96,8 @@ Public Class frmBackup
         ' after their prefix. With a stamp S, the copies are AHERA S.mdb and Event S.mdb.
         tmpdb = tmppath & "\AHERA" & Format(Now, "yyyyMMddHHmmss") & ".mdb"
         tmplogdb = tmppath & "\Event" & Format(Now, "yyyyMMddHHmmss") & ".mdb"
-        dbpath = System.Windows.Forms.Application.StartupPath & "\AHERA.mdb"
-        dblog = System.Windows.Forms.Application.StartupPath & "\Event.mdb"
+        dbpath = DBNewPath & "\AHERA.mdb"
+        dblog = DBNewPath & "\EVENT.mdb"
 
         If My.Computer.FileSystem.FileExists(dbpath) Then
             My.Computer.FileSystem.CopyFile(dbpath, tmpdb, True)
@@ -124,7 +124,7 @@ Public Class frmBackup
             tstr = BackupList.SelectedItems(0).SubItems(0).Text
             idx = BackupList.SelectedItems(0).Index
             If MsgBox(GL("bk_message2", "Do you want to remove the backup database?"), vbYesNo, GL("bk_message3", "Remove database backup file")) = vbYes Then
-                tmppath = System.Windows.Forms.Application.StartupPath & "\Backup"
+                tmppath = DBNewPath & "\Backup"
                 tmpdb = tmppath & "\" & tstr
                 ' Mid is 1-based. Starting at 6 skips the 5-character "AHERA" and takes the
                 ' 14-digit stamp, which then builds the matching Event file name.
@@ -132,11 +132,11 @@ Public Class frmBackup
                 tmplogdb = tmppath & "\Event" & tstr & ".mdb"
 
                 If My.Computer.FileSystem.FileExists(tmpdb) Then
-                    My.Computer.FileSystem.DeleteFile(tmpdb, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    My.Computer.FileSystem.DeleteFile(tmpdb, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                 End If
 
                 If My.Computer.FileSystem.FileExists(tmplogdb) Then
-                    My.Computer.FileSystem.DeleteFile(tmplogdb, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    My.Computer.FileSystem.DeleteFile(tmplogdb, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                 End If
 
                 ' The row is removed here, and LoadBackupList then rebuilds the whole list from
@@ -171,7 +171,7 @@ Public Class frmBackup
             If My.Computer.FileSystem.DirectoryExists(dlpath) Then
                 backupdb = BackupList.SelectedItems(0).SubItems(0).Text
 
-                tmppath = System.Windows.Forms.Application.StartupPath & "\Backup"
+                tmppath = DBNewPath & "\Backup"
                 tmpdb = tmppath & "\" & backupdb
                 stime = Mid(backupdb, 6, 14)
                 tmplogdb = tmppath & "\Event" & stime & ".mdb"
@@ -221,15 +221,15 @@ Public Class frmBackup
             ' This optional safety copy uses the same naming scheme as cmdBackup, so it appears in
             ' the list after the restore.
             If MsgBox(GL("bk_message6", "Do you want to backup database before restore?"), vbYesNo, GL("bk_title", "Backup Database")) = vbYes Then
-                tmppath = System.Windows.Forms.Application.StartupPath & "\Backup"
+                tmppath = DBNewPath & "\Backup"
                 If My.Computer.FileSystem.DirectoryExists(tmppath) = False Then
                     My.Computer.FileSystem.CreateDirectory(tmppath)
                 End If
 
                 tmpdblog = tmppath & "\AHERA" & Format(Now, "yyyyMMddHHmmss") & ".mdb"
                 tmpdblog2 = tmppath & "\Event" & Format(Now, "yyyyMMddHHmmss") & ".mdb"
-                dbpath2 = System.Windows.Forms.Application.StartupPath & "\AHERA.mdb"
-                dblogpath = System.Windows.Forms.Application.StartupPath & "\Event.mdb"
+                dbpath2 = DBNewPath & "\AHERA.mdb"
+                dblogpath = DBNewPath & "\EVENT.mdb"
 
                 If My.Computer.FileSystem.FileExists(tmpdblog) Then
                     My.Computer.FileSystem.DeleteFile(tmpdblog, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
@@ -256,13 +256,13 @@ Public Class frmBackup
             Next
 
             backupdb = BackupList.SelectedItems(0).SubItems(0).Text
-            tmppath = System.Windows.Forms.Application.StartupPath & "\Backup"
-            dbpath = System.Windows.Forms.Application.StartupPath
+            tmppath = DBNewPath & "\Backup"
+            dbpath = DBNewPath
             tmpdb = tmppath & "\" & backupdb
             stime = Mid(backupdb, 6, 14)
             tmplogdb = tmppath & "\Event" & stime & ".mdb"
             dbtmpdb = dbpath & "\AHERA.mdb"
-            dbtmpdblog = dbpath & "\Event.mdb"
+            dbtmpdblog = dbpath & "\EVENT.mdb"
 
             ' These lines overwrite the live AHERA.mdb and Event.mdb. If the paired Event copy is
             ' missing, the second CopyFile throws after the main database has already been

@@ -158,7 +158,7 @@ Partial Public Class frmDevice
         Dim sql As String
         Dim sqno As Integer
         Dim ee As Exception
-        Db4 = New AccessDB(DBNewPath & "\CYDAREN.mdb", "DB_PASSWORD_PLACEHOLDER")
+        Db4 = New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
 
         sqno = Getsqno()
 
@@ -179,9 +179,9 @@ Partial Public Class frmDevice
         sql = sql & ",''"
         sql = sql & ",'" & Replace(Account, "'", "''") & "'"
         sql = sql & ",'" & Replace(passwd, "'", "''") & "'"
-        sql = sql & ",'" & Now.ToString("yyyy-MM-dd hh:mm:ss") & "'"
+        sql = sql & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "'"
         sql = sql & "," & 0 & ""
-        sql = sql & ",'" & Now.ToString("yyyy-MM-dd hh:mm:ss") & "'"
+        sql = sql & ",'" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "'"
         sql = sql & "," & 0 & ""
         sql = sql & ",'" & Replace(cameraname, "'", "''") & "','" & Replace(fun, "'", "''") & "'," & s1 & "," & s2 & "," & s3 & ")"
 
@@ -266,7 +266,7 @@ Partial Public Class frmDevice
         Dim i As Integer
         Dim SchSql As String
 
-        Db1 = New AccessDB(DBNewPath & "\CYDAREN.mdb", "DB_PASSWORD_PLACEHOLDER")
+        Db1 = New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
 
         sql = "select * from DEVICEBRAND where db_status='2' order by db_title"
 
@@ -310,7 +310,7 @@ Partial Public Class frmDevice
 
         Call cmdSearchCamera_Click(sender, e)
 
-        Db1 = New AccessDB(DBNewPath & "\CYDAREN.mdb", "DB_PASSWORD_PLACEHOLDER")
+        Db1 = New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
 
         SchSql = "select * from EVENT_WEEKLY order by ew_sqno"
         dt = Db1.GetDataTable(SchSql)

@@ -4,7 +4,7 @@ Partial Public Class frmDevice
     Private Sub cmdSaveDevice_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSaveDevice.Click
 
 
-        Dim MyDB As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+        Dim MyDB As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim strSQL As String
         Dim CameraID, DeviceID, FirstCam, CamFMT, RecType As String
         Dim MyTable As DataTable
@@ -170,12 +170,12 @@ Partial Public Class frmDevice
                     If RBRecordType1.Checked = True Then
                         'choose schedule
                         EWid = CStr(sch_sqno(cboSchedule.SelectedIndex))
-                        strSQL = strSQL & Now.ToString("yyyy-MM-dd hh:mm:ss") & "','" & LoginID & "'," & EWid & ")"
+                        strSQL = strSQL & Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & LoginID & "'," & EWid & ")"
                     ElseIf RBRecordType4.Checked = True Then
                         EWid = CStr(sch_sqno(cboSchedule2.SelectedIndex))
-                        strSQL = strSQL & Now.ToString("yyyy-MM-dd hh:mm:ss") & "','" & LoginID & "'," & EWid & ")"
+                        strSQL = strSQL & Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & LoginID & "'," & EWid & ")"
                     Else
-                        strSQL = strSQL & Now.ToString("yyyy-MM-dd hh:mm:ss") & "','" & LoginID & "',0)"
+                        strSQL = strSQL & Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & LoginID & "',0)"
                     End If
 
                     MyDB.Execute(strSQL)
@@ -293,7 +293,7 @@ Partial Public Class frmDevice
 
 
 
-                    strSQL = strSQL & Now.ToString("yyyy-MM-dd hh:mm:ss") & "','" & LoginID & "'"
+                    strSQL = strSQL & Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & LoginID & "'"
 
                     strSQL = strSQL & "," & tmpRectype & ","
 

@@ -70,7 +70,7 @@ Public Class frmEventTrigger
   Private Sub LoadAddressBookList()
 
 
-    Dim accdb As New AccessDB(DBNewPath & "\CYDAREN.mdb", "DB_PASSWORD_PLACEHOLDER")
+    Dim accdb As New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
     Dim rec As DataTable
     Dim sql As String
 
@@ -100,7 +100,7 @@ Public Class frmEventTrigger
     Dim rec As DataTable
     Dim sql As String
     Dim i As Integer
-    accdb = New AccessDB(DBNewPath & "\CYDAREN.mdb", "DB_PASSWORD_PLACEHOLDER")
+    accdb = New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
     sql = "select * from vDeviceCamera where camerainfo.deviceid>0 "
     ' Only the "admin" login sees every camera; other users see the cameras linked to them in
     ' usercamera.
@@ -211,7 +211,7 @@ Public Class frmEventTrigger
           Exit Sub
         End If
         Dim accdb2 As AccessDB
-        accdb2 = New AccessDB(DBNewPath & "\CYDAREN.mdb", "DB_PASSWORD_PLACEHOLDER")
+        accdb2 = New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
         ' DEV_AB_REL is keyed by the Cameraid hidden column (SubItems 4), so the camera's contact
         ' list is replaced: old rows deleted, then one row per checked contact.
         sql1 = "delete from DEV_AB_REL where dar_dev_sqno=" & DeviceCamera.SelectedItems.Item(0).SubItems(4).Text
@@ -439,7 +439,7 @@ Public Class frmEventTrigger
         ' Contacts, subject and message are loaded only when SMTP is enabled; otherwise they stay
         ' as InitalSeting left them.
         If chkSMTP.Checked Then
-          acc2 = New AccessDB(DBNewPath & "\CYDAREN.mdb", "DB_PASSWORD_PLACEHOLDER")
+          acc2 = New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
           sql = "select * from DEV_AB_REL where dar_dev_sqno=" & ab_sqno
           rec = acc2.GetDataTable(sql)
           For i = 0 To rec.Rows.Count - 1

@@ -102,16 +102,16 @@ Public Class frmLogin
                 copyerrdb2 = bkPath & "\Error_Event" & Dayex_db2 & ".mdb"
 
                 source_db1 = DBNewPath & "\AHERA.mdb"
-                source_db2 = DBNewPath & "\Event.mdb"
+                source_db2 = DBNewPath & "\EVENT.mdb"
 
                 My.Computer.FileSystem.CopyFile(source_db1, copyerrdb1, True)
                 My.Computer.FileSystem.CopyFile(source_db2, copyerrdb2, True)
 
                 res_db1 = DBNewPath & "\AHERA.mdb"
-                res_db2 = DBNewPath & "\Event.mdb"
+                res_db2 = DBNewPath & "\EVENT.mdb"
 
                 source_db1 = Application.StartupPath & "\AHERA.mdc"
-                source_db2 = Application.StartupPath & "\Event.mdc"
+                source_db2 = Application.StartupPath & "\EVENT.mdc"
                 If My.Computer.FileSystem.FileExists(source_db1) Then My.Computer.FileSystem.CopyFile(source_db1, res_db1, True)
                 If My.Computer.FileSystem.FileExists(source_db2) Then My.Computer.FileSystem.CopyFile(source_db2, res_db2, True)
                 MsgBox(GL("bk_message17", "Database reset completed."))

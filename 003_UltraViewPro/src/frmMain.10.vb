@@ -634,7 +634,7 @@ Partial Public Class frmMain
                 SaveSystemLog("Logout")
                 'ln_udefine
                 Dim adb As AccessDB
-                adb = New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+                adb = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
                 ' The chosen layout (nowSplit) is saved per user: admin in kc_user, every other
                 ' login in Carduser by userno. An exception anywhere earlier in the Try skips this
                 ' save, but the Catch still closes the form.
@@ -686,7 +686,7 @@ Partial Public Class frmMain
                 SaveSystemLog("Close")
                 'ln_udefine
                 Dim adb As AccessDB
-                adb = New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+                adb = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
                 ' Same per-user layout save as logout. An exception before it skips the save and
                 ' still ends the process.
                 If LoginID <> "admin" Then

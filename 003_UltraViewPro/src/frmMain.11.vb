@@ -40,7 +40,7 @@ Partial Public Class frmMain
         Dim mySQL As String
         Dim mycamno As Integer
         Try
-            myAccessDB = New AccessDB(DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+            myAccessDB = New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
             ' Cameras with rec_type 4 or 5 are reloaded; the comment above names only 4.
             mySQL = "select * from camerainfo where (rec_type=4 or rec_type=5)"
             ''VERSION 1.2.5
@@ -290,7 +290,7 @@ Partial Public Class frmMain
             Dim campath As String
             Dim mysql, cam As String
             Dim camid As String
-            myAccessDB = New AccessDB(DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+            myAccessDB = New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
             ' EMAPSQNO comes from the first column of the clicked row and is joined into the SQL
             ' unquoted, so it must be numeric text.
             mysql = "select * from vEMAPSET where ms_mp_sqno=" & EMAPSQNO & " "

@@ -66,7 +66,7 @@ Partial Public Class frmMain
             End If
 
 
-            Dim adoDB As New AccessDB(DBNewPath & "\CYDAREN.mdb", "DB_PASSWORD_PLACEHOLDER")
+            Dim adoDB As New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
             Dim dt As DataTable
             Dim i As Integer
 

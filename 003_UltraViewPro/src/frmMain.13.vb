@@ -175,7 +175,7 @@ Partial Public Class frmMain
                     Backup_event = Backup_path & "\" & "Error_Event" & Format(Now(), "yyyyMMddHHmmss") & ".mdb"
 
                     SourceFile_1 = DBNewPath & "\" & "AHERA.mdb"
-                    SourceFile_2 = DBNewPath & "\" & "Event.mdb"
+                    SourceFile_2 = DBNewPath & "\" & "EVENT.mdb"
 
                     ' The damaged files are copied before the defaults overwrite them; reversing
                     ' these steps would lose them.
@@ -184,9 +184,9 @@ Partial Public Class frmMain
 
                     'Add code to restore database from files
                     Dim DB = DBNewPath & "\" & "AHERA.mdb"
-                    Dim DBevent = DBNewPath & "\" & "Event.mdb"
+                    Dim DBevent = DBNewPath & "\" & "EVENT.mdb"
                     Dim DBaa = Application.StartupPath & "\" & "AHERA.mdc"
-                    Dim DBbb = Application.StartupPath & "\" & "Event.mdc"
+                    Dim DBbb = Application.StartupPath & "\" & "EVENT.mdc"
                     ' If an .mdc default is missing, that database is left as it is, but the
                     ' completion message and the removal of DBLog.txt still happen.
                     If My.Computer.FileSystem.FileExists(DBaa) Then

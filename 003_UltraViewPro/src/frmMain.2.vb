@@ -87,7 +87,7 @@ Partial Public Class frmMain
         'get camxy
         Dim rs As DataTable
         Dim mySQL As String
-        Dim mydb4 As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+        Dim mydb4 As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
 
         mySQL = "select * from vEMAPSET where ms_mp_sqno=" & EMAPSQNO & " "
         ' Only "admin" sees every camera on the map. Other users get only cameras listed for
@@ -322,7 +322,7 @@ Partial Public Class frmMain
         If tmpcamid > 0 Then
             Dim rsm As DataTable
             Dim mySQL2 As String
-            Dim Mdb4 As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+            Dim Mdb4 As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
             ' This lookup is not filtered by user. LoadMapbyid applies the user filter when it
             ' places the markers.
             mySQL2 = "select * from vemapset where cameraid=" & tmpcamid
@@ -345,7 +345,7 @@ Partial Public Class frmMain
         Dim rs As DataTable
         Dim i As Integer
         Dim mySQL As String
-        Dim mydb3 As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+        Dim mydb3 As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
 
         ' Counts rows per group in vGroupcamera. For non-admin users the filter runs before
         ' grouping, so only permitted cameras are counted. A group with none of them does not

@@ -6,7 +6,7 @@ Partial Public Class frmMain
     ''' picture so no map shows until one is chosen.
     ''' </summary>
     Private Sub GetMapData()
-        Dim mySQL As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+        Dim mySQL As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim MyDT As DataTable
         Dim I As Integer
         Dim SQL As String
@@ -132,7 +132,7 @@ Partial Public Class frmMain
             End If
         Next
 
-        Dim mySQL As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+        Dim mySQL As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim MyDT As DataTable
         Dim SQL, strchn, strname, chname As String
         Dim nvrcam As Integer

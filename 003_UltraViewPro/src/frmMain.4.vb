@@ -30,7 +30,7 @@ Partial Public Class frmMain
             ' Users other than admin only see events for the cameras listed for them in
             ' usercamera.
             If LoginID <> "admin" Then
-                db1 = New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+                db1 = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
                 vv = ""
                 ' Builds a comma-separated id list, e.g. rows 3, 7, 12 give "3,7,12". The comma is
                 ' added only between items, never after the last one.
@@ -107,7 +107,7 @@ Partial Public Class frmMain
 
     Private Sub LoadRecordPath()
 
-        Dim db As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim TMPtb As DataTable
         Dim sStr As String
 
@@ -132,7 +132,7 @@ Partial Public Class frmMain
 
     Private Sub LoadGroupCameraInfo(ByVal GroupID As Integer)
 
-        Dim db As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim TMPtb As DataTable
         Dim sStr As String
         Dim i As Integer
@@ -222,7 +222,7 @@ Partial Public Class frmMain
     Private Sub LoadCameraInfo()
 
         Try
-            Dim db As New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+            Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
             Dim TMPtb As DataTable
             Dim sStr As String
             Dim i As Integer

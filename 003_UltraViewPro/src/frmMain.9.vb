@@ -83,7 +83,7 @@ Partial Public Class frmMain
             ' Any exception in this block ends the notifications silently. DeviceChangeMode is
             ' still cleared below.
             Try
-                dbtmp = New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+                dbtmp = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
 
                 ' Only cameras with rec_type 4 or 5 are notified. Non-admin users are limited to
                 ' cameras linked to their user number in usercamera.
@@ -378,7 +378,7 @@ Partial Public Class frmMain
         FormSet.Close()
 
         Try
-            dbtmp = New AccessDB(DBNewPath & "\CYDAREN.mdb", "<db-password>")
+            dbtmp = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
 
             sql = "select * from camerainfo where (rec_type=4 or rec_type=5) "
             If LoginID <> "admin" Then

@@ -51,7 +51,7 @@ Public Class frmPlayback
     End Sub
 
     Private Sub LoadPlaybackSet()
-        Dim db As New AccessDB(DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim DT As System.Data.DataTable
         Dim Sql As String
         Dim I As Integer, DV As String
@@ -137,7 +137,7 @@ Public Class frmPlayback
             Exit Sub
         End If
 
-        Dim db As New AccessDB(DBNewPath & "\CYDAREN.mdb", "YOUR_DB_PASSWORD")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim DT As System.Data.DataTable
         Dim Sql As String
         Dim I As Integer

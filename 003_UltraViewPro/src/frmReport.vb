@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Report screen: it edits the report title and lets staff search, delete or export the system,
 ''' playback and event logs. Titles and event logs live in EVENT.mdb; accounts, programs, cameras,
-''' system and playback logs live in CYDAREN.mdb.
+''' system and playback logs live in AHERA.mdb.
 ''' </summary>
 Public Class frmReport
     Dim ReportTitle As String
@@ -94,7 +94,7 @@ Public Class frmReport
     ''' Fills the function and account filters and sets up the system log grid columns.
     ''' </summary>
     Private Sub LoadReportData()
-        Dim Db As New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+        Dim Db As New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
         Dim dt As DataTable
         Dim SQL As String
         Dim i As Integer
@@ -170,7 +170,7 @@ Public Class frmReport
     ''' Fills the playback camera filter and sets up the playback grid columns.
     ''' </summary>
     Private Sub LoadPBLogData()
-        Dim Db As New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+        Dim Db As New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
         Dim dt As DataTable
         Dim SQL As String
         Dim i As Integer
@@ -227,7 +227,7 @@ Public Class frmReport
     ''' Fills the event camera and event type filters and sets up the event grid columns.
     ''' </summary>
     Private Sub LoadEventLogData()
-        Dim Db As New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+        Dim Db As New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
         Dim dt As DataTable
         Dim SQL As String
         Dim i As Integer
@@ -402,7 +402,7 @@ Public Class frmReport
             Exit Sub
         End If
 
-        Db = New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+        Db = New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
 
         ' The always-present user_id<>'' clause lets every later filter start with " and". It also
         ' keeps rows with an empty user id out of the results.
@@ -465,7 +465,7 @@ Public Class frmReport
                     Exit Sub
                 End If
 
-                Db = New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+                Db = New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
                 ' This deletes from the table UserLog with the same conditions the search applies
                 ' to vUserLog. Keep the two condition lists identical so that what is removed
                 ' matches what a search shows.
@@ -514,7 +514,7 @@ Public Class frmReport
             Exit Sub
         End If
 
-        Db = New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+        Db = New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
 
         SQL = "select User_id,Program_id,Logtime,IP_addr as Host from vUserLog where user_id<>'' "
 
@@ -589,7 +589,7 @@ Public Class frmReport
             Exit Sub
         End If
 
-        Db = New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+        Db = New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
 
         ' deviceid=0 is part of every playback query, delete and export. Anyone other than admin
         ' is limited to the cameras listed for LoginUserno in usercamera. The delete repeats the
@@ -659,7 +659,7 @@ Public Class frmReport
                     MsgBox("The end date time is earily then begin date time")
                     Exit Sub
                 End If
-                Db = New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+                Db = New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
                 SQL = "delete from playback_log where deviceid=0 "
                 If LoginID <> "admin" Then
                     SQL = SQL + " and cameraid in (select cameraid from usercamera where userno=" & LoginUserno & ") "
@@ -716,7 +716,7 @@ Public Class frmReport
         End If
 
 
-        Db = New AccessDB(DBNewPath + "\CYDAREN.mdb", "<DB_PASSWORD>")
+        Db = New AccessDB(DBNewPath + "\AHERA.mdb", "<DB_PASSWORD>")
 
         SQL = "select Cameraid as Camera,Startdate,Enddate,INP_USER as Account from playback_log where deviceid=0 "
         If LoginID <> "admin" Then
