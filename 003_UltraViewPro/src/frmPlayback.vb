@@ -228,7 +228,7 @@ Public Class frmPlayback
             Try
                 ' AllDialogs shows the Windows copy progress and overwrite prompts; with
                 ' DoNothing, cancelling them raises no exception.
-                My.Computer.FileSystem.CopyFile(sSourcePath, sDesPath & "\" & sFileName, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.DoNothing)
+                FileIO.FileSystem.CopyFile(sSourcePath, sDesPath & "\" & sFileName, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.DoNothing)
                 MsgBox(GL("pb_msg6", "File download finish."))
             Catch ex As Exception
                 MsgBox(GL("pb_msg7", "File download fail!") & "error: " & ex.Message)

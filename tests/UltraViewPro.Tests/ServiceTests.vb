@@ -89,7 +89,7 @@ Public Class ServiceTests
     Public Sub MainWindowLoadStartsTheServerOnceAndFindsIt()
         ShowMain()
         Assert.Single(NewPids(Server))
-        Assert.True(FindProc("nvr stream server pro"))
+        Assert.Equal("Stop NVR Server", main.StartStopAllRecordToolStripMenuItem.Text)
         Assert.True(SendMSG(1, 1))
         Assert.Equal({"1 1"}, Talk())
     End Sub

@@ -140,8 +140,11 @@ Public Class SystemFormsTests
                 If Module1.FindWindow(Nothing, "NVR Stream Server Pro") <> IntPtr.Zero Then Module1.SendMSG(10, 10) : Exit For
                 Threading.Thread.Sleep(100)
             Next
-            For Each p In Diagnostics.Process.GetProcesses().Where(Function(x) Not before.Contains(x.Id) AndAlso x.ProcessName = "WatchDogPro")
-                p.Kill()
+            For Each p In Diagnostics.Process.GetProcesses().Where(Function(x) Not before.Contains(x.Id))
+                Try
+                    If p.ProcessName = "WatchDogPro" Then p.Kill()
+                Catch ex As InvalidOperationException ' it ended meanwhile
+                End Try
             Next
             Environment.SetEnvironmentVariable("XDG_RUNTIME_DIR", xdg)
         End Try

@@ -15,9 +15,17 @@ Public Class ViewScheduleTests
         Next
     End Sub
 
+    Private mainShown As Boolean
+
+    ''' <summary>Closes the forms; the main window started the stream server stand-in: (10,10) stops it.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Hide() : f.Dispose()
+        Next
+        For i As Integer = 1 To 50
+            If Not mainShown Then Exit For
+            If Module1.FindWindow(Nothing, "NVR Stream Server Pro") <> IntPtr.Zero Then Module1.SendMSG(10, 10) : Exit For
+            Threading.Thread.Sleep(100)
         Next
     End Sub
 
@@ -50,6 +58,7 @@ Public Class ViewScheduleTests
     Private Function NewMain() As frmMain
         Dim main As New frmMain
         main.Show()
+        mainShown = True
         Return main
     End Function
 
