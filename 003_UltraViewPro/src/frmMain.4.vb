@@ -164,6 +164,7 @@ Partial Public Class frmMain
             dev_uid(i) = TMPtb.Rows(i)("Account")
             dev_pwd(i) = TMPtb.Rows(i)("Passwd")
             dev_format(i) = TMPtb.Rows(i)("cam_format")
+            dev_camid(i) = TMPtb.Rows(i)("cameraid")
             dev_ch(i) = TMPtb.Rows(i)("camerainfo.nvrcam")
         Next
 
@@ -254,7 +255,6 @@ Partial Public Class frmMain
                 dev_format(i) = TMPtb.Rows(i)("cam_format") '0: H264 , 1:MJPEG
                 dev_uid(i) = TMPtb.Rows(i)("Account")
                 dev_pwd(i) = TMPtb.Rows(i)("Passwd")
-                ' Unlike the group load, this also keeps the camera id for each row.
                 dev_camid(i) = TMPtb.Rows(i)("cameraid")
                 dev_ch(i) = TMPtb.Rows(i)("camerainfo.nvrcam")
             Next

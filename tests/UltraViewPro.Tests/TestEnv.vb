@@ -29,7 +29,7 @@ Public Module TestEnv
         Dim dir As String = FreshData()
         Module1.LoginID = "admin" : Module1.LoginGroup = 1 : Module1.LoginUserno = 0 : Module1.LoginSplit = 1
         Module1.resolution = "resolution1" : Module1.syslang = 0
-        Module1.SwitchInterval = 30 : Module1.Httpport = "80" : Module1.nvrver = "0"
+        Module1.SwitchInterval = 30 : Module1.Httpport = "80" : Module1.nvrver = "0" : Module1.TotalRecChannel = 32
         Module1.HostName = Net.Dns.GetHostName()
         Return dir
     End Function
