@@ -55,6 +55,7 @@ Module Module1
     Public myDS As New DataSet
 
     Public Declare Unicode Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
+    ' LPWStr: a Nothing class name reaches native code as a null pointer (Mono's default VB string marshalling throws for it).
     Public Declare Unicode Function FindWindow Lib "user32.dll" Alias "FindWindow" (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpClassName As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal lpWindowName As String) As IntPtr
     Public Declare Unicode Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySound" (ByVal lpszSoundName As String, ByVal uFlags As Long) As IntPtr
 
