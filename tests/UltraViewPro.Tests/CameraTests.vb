@@ -46,16 +46,6 @@ Public Class CameraTests
         cams.Add(c)
         Return c
     End Function
-
-    Private Shared Sub Pump(ByVal cond As Func(Of Boolean))
-        Dim sw = Stopwatch.StartNew()
-        While Not cond() AndAlso sw.ElapsedMilliseconds < 5000
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.True(cond())
-    End Sub
-
     ''' <summary>Runs action; while the modal dialog it opens is up, check gets it; then it is closed.</summary>
     Private Shared Sub WithDialog(ByVal action As Action, ByVal check As Action(Of Form))
         Dim seen As Form = Nothing
@@ -131,7 +121,7 @@ Public Class CameraTests
         Assert.True(dev.RBRecordType2.Enabled, "type")
         Assert.True(dev.AxUltraCamX2.Visible, "visible")
         ' the preview shows the camera's picture (the viewer's colour bars)
-        Pump(Function() PixelAt(dev.AxUltraCamX2, 0.02, 0.1).ToArgb() = Color.Silver.ToArgb())
+        TestEnv.Pump(Function() PixelAt(dev.AxUltraCamX2, 0.02, 0.1).ToArgb() = Color.Silver.ToArgb())
         dev.txtCameraTitle.Text = "Door"
         dev.RBRecord1.Checked = True
         dev.RBRecordType2.Checked = True
@@ -214,12 +204,12 @@ Public Class CameraTests
     Public Sub TilesShowTheirCamerasAndAStoppedCameraShowsConnecting()
         Dim a = StartCamera(), b = StartCamera()
         Dim main = OpenMain(a, b)
-        Pump(Function() Tile(main, a).FrameRate > 0 And Tile(main, b).FrameRate > 0)
+        TestEnv.Pump(Function() Tile(main, a).FrameRate > 0 And Tile(main, b).FrameRate > 0)
         Dim ta = Tile(main, a)
         Assert.True(ta.Visible)
         Assert.Equal(Color.Silver.ToArgb(), PixelAt(ta, 0.02, 0.1).ToArgb())
         b.Proc.Kill()
-        Pump(Function() Tile(main, b).FrameRate = 0)
+        TestEnv.Pump(Function() Tile(main, b).FrameRate = 0)
         Assert.Equal(Color.Black.ToArgb(), PixelAt(Tile(main, b), 0.02, 0.1).ToArgb())
     End Sub
 
@@ -249,7 +239,7 @@ Public Class CameraTests
         Dim cam = StartCamera()
         Dim main = OpenMain(cam)
         Dim t = Tile(main, cam)
-        Pump(Function() t.FrameRate > 0)
+        TestEnv.Pump(Function() t.FrameRate > 0)
         Dim folder = Path.Combine(Module1.DBNewPath.Replace("\", "/"), "Snapshot", "CAM000")
         WithDialog(Sub() TestEnv.Raise(main, "SnapshotToolStripMenuItem_Click"),
                    Sub(f)

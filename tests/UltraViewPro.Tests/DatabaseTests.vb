@@ -7,22 +7,6 @@ Public Class DatabaseTests
 
     Private Shared ReadOnly Day As New Date(2024, 3, 5)
 
-    ''' <summary>Answers the folder dialog (FolderBrowserDialog) that action shows with OK.</summary>
-    Private Shared Sub AnswerFolderDialog(ByVal action As Action)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "DialogForm" AndAlso f.Visible Then f.DialogResult = DialogResult.OK
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
-
     Private Shared Function Save(ByVal f As Form, ByVal handler As String, Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
         Return TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, handler), answer)
     End Function
@@ -183,7 +167,7 @@ Public Class DatabaseTests
             Dim texts = TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, "cmdSearch" & log & "_Click"))
             Assert.Empty(texts)
             Assert.Equal(csv.Split("|"c).Length, grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
-            AnswerFolderDialog(Sub() texts.AddRange(TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, "cmdExport" & log & "_Click"))))
+            TestEnv.AnswerFolderDialog(Sub() texts.AddRange(TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, "cmdExport" & log & "_Click"))))
             Dim lines = File.ReadAllLines(Path.Combine(f.FolderBrowserDialog1.SelectedPath, log.Replace("PB", "Playback") & ".csv"))
             Assert.Equal(csv.Split("|"c), lines.Skip(3))
             texts.AddRange(Save(f, "cmdDel" & log & "_Click", DialogResult.Yes))

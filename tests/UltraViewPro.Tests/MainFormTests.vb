@@ -34,16 +34,6 @@ Public Class MainFormTests
         Return If(f, main).Panel1.Controls.Cast(Of Control)().Where(Function(c) c.GetType().Name = "AxUCamManagerX" AndAlso c.Visible).ToList()
     End Function
 
-    ''' <summary>Lets the window run (timers, input) until cond holds or 3 s have passed.</summary>
-    Private Sub Pump(ByVal cond As Func(Of Boolean))
-        Dim sw = Stopwatch.StartNew()
-        While Not cond() AndAlso sw.ElapsedMilliseconds < 3000
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.True(cond())
-    End Sub
-
     ''' <summary>Runs action; returns the type of the dialog it opened, closing the dialog.</summary>
     Private Function DialogOpenedBy(ByVal action As Action) As Type
         Dim seen As Type = Nothing
@@ -86,9 +76,9 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub ClockAndDateTick()
-        Pump(Function() main.TimeLabel.Text <> "")
+        TestEnv.Pump(Function() main.TimeLabel.Text <> "")
         Dim first = main.TimeLabel.Text
-        Pump(Function() main.TimeLabel.Text <> first)
+        TestEnv.Pump(Function() main.TimeLabel.Text <> first)
         Assert.Equal(Date.Now.ToShortDateString, main.DateLabel.Text)
     End Sub
 
@@ -142,7 +132,7 @@ Public Class MainFormTests
         Module1.SwitchInterval = 0
         TestEnv.Raise(main, "PictureBox8_Click")
         Assert.Equal("Switch On", main.LabSwitch.Text)
-        Pump(Function() main.labPage.Text = "2/2")
+        TestEnv.Pump(Function() main.labPage.Text = "2/2")
         TestEnv.Raise(main, "PictureBox8_Click")
         Assert.Equal("", main.LabSwitch.Text)
         Assert.False(main.Timer4.Enabled)

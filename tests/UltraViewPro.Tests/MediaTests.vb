@@ -47,18 +47,9 @@ Public Class MediaTests
 
     ''' <summary>Runs action, answering its message boxes and its folder dialog with OK.</summary>
     Private Shared Function Answer(ByVal action As Action) As List(Of String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "DialogForm" AndAlso f.Visible Then f.DialogResult = DialogResult.OK
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            Return TestEnv.AnswerMessageBoxes(action)
-        Finally
-            t.Dispose()
-        End Try
+        Dim texts As List(Of String) = Nothing
+        TestEnv.AnswerFolderDialog(Sub() texts = TestEnv.AnswerMessageBoxes(action))
+        Return texts
     End Function
 
     ''' <summary>Runs action; in the file dialog it opens, types file as the file name and presses Open.</summary>
@@ -77,16 +68,6 @@ Public Class MediaTests
             t.Dispose()
         End Try
     End Sub
-
-    Private Shared Sub Pump(ByVal cond As Func(Of Boolean), Optional ByVal ms As Integer = 3000)
-        Dim sw = Stopwatch.StartNew()
-        While Not cond() AndAlso sw.ElapsedMilliseconds < ms
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Assert.True(cond())
-    End Sub
-
     Private Shared Sub ClickCamera(ByVal f As frmEventTrigger, ByVal index As Integer)
         f.DeviceCamera.Items(index).Selected = True
         TestEnv.Raise(f, "DeviceCamera_MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
@@ -122,7 +103,7 @@ Public Class MediaTests
         ' Test plays the sound; the button turns back when it ends, or when pressed again
         TestEnv.Raise(f, "cmdTest_Click")
         Assert.Equal("Stop", f.cmdTest.Text)
-        Pump(Function() f.cmdTest.Text = "Test")
+        TestEnv.Pump(Function() f.cmdTest.Text = "Test")
         TestEnv.Raise(f, "cmdTest_Click")
         Assert.Equal("Stop", f.cmdTest.Text)
         TestEnv.Raise(f, "cmdTest_Click")
@@ -188,6 +169,6 @@ Public Class MediaTests
         Assert.Equal("MAP Name : Floor 1", main.LabEmapname.Text)
         Assert.True(main.Cam2.Visible)
         ' the alarm stops at the end of the file
-        Pump(Function() states.Count = 3)
+        TestEnv.Pump(Function() states.Count = 3)
     End Sub
 End Class

@@ -73,4 +73,30 @@ Public Module TestEnv
         Dim m = target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
         m.Invoke(target, New Object() {target, If(e, EventArgs.Empty)})
     End Sub
+
+    ''' <summary>Lets the program run (timers, input) until cond holds or ms have passed.</summary>
+    Public Sub Pump(ByVal cond As Func(Of Boolean), Optional ByVal ms As Integer = 5000)
+        Dim sw = Stopwatch.StartNew()
+        While Not cond() AndAlso sw.ElapsedMilliseconds < ms
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(cond())
+    End Sub
+
+    ''' <summary>Runs action, answering the folder dialog (FolderBrowserDialog) it shows with OK.</summary>
+    Public Sub AnswerFolderDialog(ByVal action As Action)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f.GetType().Name = "DialogForm" AndAlso f.Visible Then f.DialogResult = DialogResult.OK
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
 End Module
