@@ -101,6 +101,13 @@ Public Class ViewScheduleTests
 
     <Fact>
     Public Sub GroupListsItsCamerasUnderGroupViewAndInTheTiles()
+        Dim pic = Path.Combine(Module1.DBNewPath.Replace("\", "/"), "floor.png")
+        Using b As New Bitmap(40, 30)
+            b.Save(pic, Imaging.ImageFormat.Png)
+        End Using
+        Dim db As New AccessDB(Module1.DBNewPath & "\AHERA.mdb", "")
+        db.Execute("insert into EMAP (mp_title, mp_file) values ('Floor 1', @p0)", pic)
+        db.Execute("insert into EMAPSET (ms_mp_sqno, ms_camid, ms_direct, ms_posindex) values (1, 3, 10, 10)")
         Dim main = NewMain()
         Dim texts As List(Of String) = Nothing
         InDialog(Of frmViewSetting)(Sub() TestEnv.Raise(main, "ToolStripMenuItem1_Click"),
@@ -122,6 +129,14 @@ Public Class ViewScheduleTests
         TestEnv.Raise(main, "PictureBox5_Click")
         Dim ports = main.Panel1.Controls.Cast(Of Control)().Where(Function(c) c.GetType().Name = "AxUCamManagerX" AndAlso c.Visible).Select(Function(c) CInt(CObj(c).RemotePort))
         Assert.Equal({12, 13}, ports.OrderBy(Function(p) p))
+
+        ' in Group View a map marker still opens its own camera
+        main.MAPList1.Items(0).Selected = True
+        TestEnv.Raise(main, "MAPList1_MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Dim label As String = Nothing
+        InDialog(Of frmMapView)(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.Cam3, {EventArgs.Empty}),
+            Sub(v) label = v.labCamera.Text)
+        Assert.Equal("Camera Name:Cam3", label)
     End Sub
 
     <Fact>
