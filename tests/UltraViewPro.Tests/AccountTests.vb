@@ -54,11 +54,8 @@ Public Class AccountTests
         accountMenu = main.AccountToolStripMenuItem.Enabled
         Dim cams = main.DefineList1.Items.Cast(Of ListViewItem)().Select(Function(it) it.SubItems(1).Text).ToArray()
         main.Hide() : main.Dispose()
-        ' The main window starts the stream server stand-in; (10,10) shuts it down once it listens.
-        For i As Integer = 1 To 50
-            If Module1.FindWindow(Nothing, "NVR Stream Server Pro") <> IntPtr.Zero Then Module1.SendMSG(10, 10) : Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        ' The main window starts the stream server stand-in.
+        TestEnv.StopServer()
         Return cams
     End Function
 

@@ -27,10 +27,7 @@ Public Class MediaTests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Hide() : f.Dispose()
         Next
-        For i As Integer = 1 To If(serverStarted, 50, 0)
-            If Module1.FindWindow(Nothing, "NVR Stream Server Pro") <> IntPtr.Zero Then Module1.SendMSG(10, 10) : Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        If serverStarted Then TestEnv.StopServer()
     End Sub
 
     ''' <summary>A wave file of ms milliseconds (8 kHz, 8-bit mono) in the data folder.</summary>

@@ -136,10 +136,7 @@ Public Class SystemFormsTests
             texts = TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, "cmdRestore_Click"), DialogResult.Yes)
         Finally
             ' Stop what the restore started: that stream server and the watchdog.
-            For i As Integer = 1 To 50
-                If Module1.FindWindow(Nothing, "NVR Stream Server Pro") <> IntPtr.Zero Then Module1.SendMSG(10, 10) : Exit For
-                Threading.Thread.Sleep(100)
-            Next
+            TestEnv.StopServer()
             For Each p In Diagnostics.Process.GetProcesses().Where(Function(x) Not before.Contains(x.Id))
                 Try
                     If p.ProcessName = "WatchDogPro" Then p.Kill()

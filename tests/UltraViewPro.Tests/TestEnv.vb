@@ -99,4 +99,15 @@ Public Module TestEnv
             t.Dispose()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Stops the stream server stand-in the program started: waits up to 5 s for its window, then
+    ''' sends it (10,10), the program's own stop message.
+    ''' </summary>
+    Public Sub StopServer()
+        For i As Integer = 1 To 50
+            If Module1.FindWindow(Nothing, "NVR Stream Server Pro") <> IntPtr.Zero Then Module1.SendMSG(10, 10) : Exit For
+            Threading.Thread.Sleep(100)
+        Next
+    End Sub
 End Module

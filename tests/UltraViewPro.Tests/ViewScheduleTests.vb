@@ -22,11 +22,7 @@ Public Class ViewScheduleTests
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Hide() : f.Dispose()
         Next
-        For i As Integer = 1 To 50
-            If Not mainShown Then Exit For
-            If Module1.FindWindow(Nothing, "NVR Stream Server Pro") <> IntPtr.Zero Then Module1.SendMSG(10, 10) : Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        If mainShown Then TestEnv.StopServer()
     End Sub
 
     ''' <summary>Runs action; when it shows a dialog of type T, fill works it and it is closed.</summary>
