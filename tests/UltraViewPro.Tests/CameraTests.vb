@@ -24,7 +24,6 @@ Public Class CameraTests
 
     Public Sub New()
         TestEnv.LoginAdmin()
-        Module1.TotalRecChannel = 32
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

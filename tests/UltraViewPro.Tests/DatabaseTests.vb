@@ -110,7 +110,6 @@ Public Class DatabaseTests
     <Fact>
     Public Sub DeviceListReadsTheCameraSavedByFrmDevice()
         TestEnv.LoginAdmin()
-        Module1.TotalRecChannel = 32
         Dim f As New frmDevice
         f.Show()
         TestEnv.Raise(f, "cmdNewDevice_Click")

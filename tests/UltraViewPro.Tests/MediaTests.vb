@@ -12,7 +12,6 @@ Public Class MediaTests
 
     Public Sub New()
         dir = TestEnv.LoginAdmin()
-        Module1.TotalRecChannel = 32
         Dim db As New AccessDB(Module1.DBNewPath & "\AHERA.mdb", "")
         For i As Integer = 1 To 2
             db.Execute("insert into deviceinfo (dv_db_sqno, Devicename, Deviceip, Webport, Account, Passwd, nvrcam) values (1, @p0, '127.0.0.1', '1', 'admin', 'admin', @p1)", "Dev" & i, i)

@@ -20,7 +20,6 @@ Public Class ServiceTests
         WaitFor(Function() Pids(Server).Count = 0)
         before = New HashSet(Of Integer)(Names.SelectMany(AddressOf Pids))
         dir = TestEnv.LoginAdmin()
-        Module1.TotalRecChannel = 32
         Dim db As New AccessDB(Module1.DBNewPath & "\AHERA.mdb", "")
         db.Execute("update sys_misc set sm_rec_path=@p0", "/tmp/uvp-test-home/rec")
         db.Execute("insert into deviceinfo(dv_db_sqno,dv_dm_sqno,cameranum,Devicename,Deviceip,Webport,Account,Passwd,nvrtype,nvrcam,cstatus) values (1,4,1,'Cam1','127.0.0.1','9','admin','admin','1',1,2)")

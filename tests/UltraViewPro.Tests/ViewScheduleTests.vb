@@ -7,7 +7,6 @@ Public Class ViewScheduleTests
 
     Public Sub New()
         TestEnv.LoginAdmin()
-        Module1.TotalRecChannel = 32 ' set by frmLogin at login; LoginAdmin leaves it 0
         Dim db As New AccessDB(Module1.DBNewPath & "\AHERA.mdb", "")
         For i As Integer = 1 To 3
             db.Execute("insert into deviceinfo (dv_db_sqno, Devicename, Deviceip, Webport, Account, Passwd, nvrcam) values (1, @p0, '127.0.0.1', @p1, 'admin', 'admin', @p2)", "Cam" & i, "1" & i, i)
