@@ -345,7 +345,7 @@ Partial Class frmEventTrigger
     'frmEventTrigger
     '
     Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
-    Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+    Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
     Me.ClientSize = New System.Drawing.Size(866, 633)
     Me.Controls.Add(Me.Panel4)
     Me.Controls.Add(Me.titleDeviceSet)

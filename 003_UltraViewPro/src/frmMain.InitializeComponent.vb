@@ -768,6 +768,7 @@ Partial Public Class frmMain
         Me.Panel5.Controls.Add(Me.Panel10)
         Me.Panel5.Controls.Add(Me.Panel9)
         Me.Panel5.Controls.Add(Me.Panel8)
+        Me.Panel5.AutoScroll = True
         Me.Panel5.Location = New System.Drawing.Point(848, 307)
         Me.Panel5.Name = "Panel5"
         Me.Panel5.Size = New System.Drawing.Size(148, 197)
@@ -896,6 +897,7 @@ Partial Public Class frmMain
         Me.Panel3.Controls.Add(Me.cmdCloseMap)
         Me.Panel3.Controls.Add(Me.LabEmapname)
         Me.Panel3.Controls.Add(Me.Label154)
+        Me.Panel3.BackColor = System.Drawing.SystemColors.Control
         Me.Panel3.Location = New System.Drawing.Point(14, 42)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(625, 468)
