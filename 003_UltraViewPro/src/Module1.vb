@@ -159,11 +159,22 @@ Module Module1
         FindProc = False
         PProc = System.Diagnostics.Process.GetProcesses()
         For Each PProc_Loopvar As Process In PProc
-            If LCase(PProc_Loopvar.ProcessName) Like Ename Then
+            If ProcName(PProc_Loopvar) Like Ename Then
                 FindProc = True
                 Exit For
             End If
         Next
+    End Function
+
+    ''' <summary>
+    ''' The lowercased name of a process, or "" for one that has exited since the list was taken.
+    ''' </summary>
+    Public Function ProcName(ByVal proc As Process) As String
+        Try
+            Return LCase(proc.ProcessName)
+        Catch ex As InvalidOperationException
+            Return ""
+        End Try
     End Function
 
     ''' <summary>

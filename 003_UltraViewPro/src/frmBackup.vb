@@ -250,7 +250,7 @@ Public Class frmBackup
             ' a process named watchdogpro in any letter case is killed. This happens before the
             ' live databases are overwritten.
             For Each proc In Process.GetProcesses
-                If LCase(proc.ProcessName) Like "watchdogpro" Then
+                If ProcName(proc) Like "watchdogpro" Then
                     proc.Kill()
                 End If
             Next

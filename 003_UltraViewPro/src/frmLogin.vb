@@ -81,7 +81,7 @@ Public Class frmLogin
                     Dim i As Integer
                     For i = 0 To prs.Length - 1
                         p = prs(i)
-                        If LCase(p.ProcessName) Like "nvr stream server pro" Then
+                        If ProcName(p) Like "nvr stream server pro" Then
                             p.Kill()
                         End If
                     Next

@@ -219,7 +219,7 @@ Partial Public Class frmMain
             For Each pro In Process.GetProcesses()
                 ' Like with no wildcard characters compares the lowercased process name with
                 ' "event service" exactly. Every matching process is killed.
-                If LCase(pro.ProcessName) Like ("event service") Then
+                If ProcName(pro) Like ("event service") Then
                     ' Kill throws if the process has already exited or cannot be ended, and
                     ' nothing here catches that.
                     pro.Kill()

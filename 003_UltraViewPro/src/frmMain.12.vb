@@ -633,7 +633,7 @@ Partial Public Class frmMain
             For Each p In Process.GetProcesses
                 ' Like with no wildcard is a whole-name match on the lowercased name. Every
                 ' process with that name is killed, not only one started from here.
-                If LCase(p.ProcessName) Like "aspwebserver" Then
+                If ProcName(p) Like "aspwebserver" Then
                     p.Kill()
                 End If
             Next

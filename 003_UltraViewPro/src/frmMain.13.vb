@@ -134,7 +134,7 @@ Partial Public Class frmMain
                             ' ProcessName has no ".exe" extension and LCase makes it lower case,
                             ' so "NVR Stream Server Pro.exe" matches this pattern, which has no
                             ' wildcards.
-                            If LCase(process.ProcessName) Like "nvr stream server pro" Then
+                            If ProcName(process) Like "nvr stream server pro" Then
                                 process.Kill()
                             End If
                         Next
@@ -151,7 +151,7 @@ Partial Public Class frmMain
                     ' Get a list of running Processes. 
                     If FindProc("nvr stream server pro") Then
                         For Each process In System.Diagnostics.Process.GetProcesses
-                            If LCase(process.ProcessName) Like "nvr stream server pro" Then
+                            If ProcName(process) Like "nvr stream server pro" Then
                                 process.Kill()
                             End If
                         Next
@@ -233,7 +233,7 @@ Partial Public Class frmMain
                         If ttm2.TotalMinutes > 3 Then
                             If FindProc("nvr stream server pro") Then
                                 For Each objThisProcess In System.Diagnostics.Process.GetProcesses()
-                                    If LCase(objThisProcess.ProcessName) Like "nvr stream server pro" Then
+                                    If ProcName(objThisProcess) Like "nvr stream server pro" Then
                                         objThisProcess.Kill()
                                     End If
                                 Next

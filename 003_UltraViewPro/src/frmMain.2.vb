@@ -14,12 +14,12 @@ Partial Public Class frmMain
             Exit Sub
         Else
             ' Keeps everything up to and including the first colon, so "D:\Rec\Cam" gives "D:".
-            ' With no colon, InStr returns 0 and tstr becomes an empty string.
+            ' A path with no colon uses its root, so "/home/me/rec" gives "/".
             tstr = Mid(RecordPath, 1, InStr(RecordPath, ":"))
+            If tstr = "" Then tstr = IO.Path.GetPathRoot(RecordPath)
         End If
 
-        ' Any failure from the drive lookup, including a path with no drive letter, shows the "??:
-        ' GB" placeholder instead of raising.
+        ' Any failure from the drive lookup shows the "??:   GB" placeholder instead of raising.
         Try
             driveCWin = My.Computer.FileSystem.GetDriveInfo(tstr)
             ' Free bytes are divided by 1024 three times. CInt then rounds half to even:

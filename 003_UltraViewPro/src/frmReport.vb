@@ -485,7 +485,7 @@ Public Class frmReport
                 Try
                     Db.Execute(SQL)
                     MsgBox(Gl("rep_msg7", "System log delete finish."))
-                    SysLogDGridView.DataSource = Nothing
+                    SysLogDGridView.Rows.Clear()
                 Catch ex As Exception
                     MsgBox(Gl("rep_msg8", "Can't find the system log record.") + "error:" + ex.Message)
                 End Try
@@ -684,7 +684,7 @@ Public Class frmReport
                 Try
                     Db.Execute(SQL)
                     MsgBox(Gl("rep_msg17", "Playback log delete finish."))
-                    PBLogDGridView.DataSource = Nothing
+                    PBLogDGridView.Rows.Clear()
 
                 Catch ex As Exception
                     MsgBox(Gl("rep_msg18", "Can't find the playback log record.") + "error:" + ex.Message)
@@ -1028,7 +1028,7 @@ Public Class frmReport
                 Try
                     Db.Execute(SQL)
                     MsgBox(Gl("rep_msg27", "Event log delete finish."))
-                    EventLogDGridView.DataSource = Nothing
+                    EventLogDGridView.Rows.Clear()
 
                 Catch ex As Exception
                     MsgBox(Gl("rep_msg28", "Can't find the event log data.") + " error:" + ex.Message)

@@ -21,6 +21,7 @@ Public Class CameraTests
     End Class
 
     Private ReadOnly cams As New List(Of Camera)
+    Private mainShown As Boolean
 
     Public Sub New()
         TestEnv.LoginAdmin()
@@ -35,6 +36,8 @@ Public Class CameraTests
             c.Proc.WaitForExit()
             File.Delete(c.Log)
         Next
+        ' The main window started the stream server stand-in.
+        If mainShown Then TestEnv.StopServer()
     End Sub
 
     Private Function StartCamera(Optional ByVal password As String = "admin") As Camera
@@ -192,6 +195,7 @@ Public Class CameraTests
         db.CloseDB()
         Dim main As New frmMain
         main.Show()
+        mainShown = True
         Return main
     End Function
 

@@ -170,6 +170,7 @@ Public Class DatabaseTests
             Dim lines = File.ReadAllLines(Path.Combine(f.FolderBrowserDialog1.SelectedPath, log.Replace("PB", "Playback") & ".csv"))
             Assert.Equal(csv.Split("|"c), lines.Skip(3))
             texts.AddRange(Save(f, "cmdDel" & log & "_Click", DialogResult.Yes))
+            Assert.Equal(0, grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
             texts.AddRange(Save(f, "cmdSearch" & log & "_Click"))
             Dim name = If(log = "SysLog", "System log", If(log = "PBLog", "Playback log", "Event log"))
             Assert.Equal({name & " data export finish!", "Are you sure?", name & " delete finish.", "Can't find any data."}, texts)

@@ -9,7 +9,8 @@ Public Class LoginTests
         f.txtPwd.Text = password
         Dim texts = TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, "OK_Click"))
         main = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault()
-        If main IsNot Nothing Then main.Hide() : main.Dispose()
+        ' The main window starts the stream server stand-in.
+        If main IsNot Nothing Then main.Hide() : main.Dispose() : TestEnv.StopServer()
         f.Dispose()
         Return texts
     End Function

@@ -27,6 +27,8 @@ Public Class MainFormTests
         For Each f In Application.OpenForms.OfType(Of frmLogin)().ToList()
             f.Hide() : f.Dispose()
         Next
+        ' The main window started the stream server stand-in.
+        TestEnv.StopServer()
     End Sub
 
     ''' <summary>The video controls showing in the video wall.</summary>

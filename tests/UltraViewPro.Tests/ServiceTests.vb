@@ -89,6 +89,8 @@ Public Class ServiceTests
         ShowMain()
         Assert.Single(NewPids(Server))
         Assert.Equal("Stop NVR Server", main.StartStopAllRecordToolStripMenuItem.Text)
+        ' the disk label names the record path's root (it has no drive letter) and its free space
+        Assert.Matches("^/ [0-9]+GB$", main.labDisk.Text)
         Assert.True(SendMSG(1, 1))
         Assert.Equal({"1 1"}, Talk())
     End Sub
