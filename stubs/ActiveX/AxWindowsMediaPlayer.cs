@@ -1,8 +1,10 @@
 // Stand-in for the media player ActiveX control (AxWMPLib.AxWindowsMediaPlayer) and the part of
 // WMPLib its callers use. It does not output sound: play() raises PlayStateChange 3 (playing) and,
 // after the file's length (a .wav's length from its RIFF header), 1 (stopped); stop() raises 1.
+// It paints the file's name, its play state and its position, redrawn on play and stop.
 using System;
 using System.ComponentModel;
+using System.Drawing;
 using System.IO;
 using System.Text;
 using System.Windows.Forms;
@@ -34,6 +36,8 @@ namespace AxWMPLib
 	{
 		// Ends a play on the UI thread.
 		private readonly Timer timer = new Timer();
+		private int state = 1, length, position;
+		private DateTime began;
 
 		public AxWindowsMediaPlayer()
 		{
@@ -62,8 +66,11 @@ namespace AxWMPLib
 		void WMPLib.IWMPControls.play()
 		{
 			timer.Stop();
+			length = LengthMs();
+			position = 0;
+			began = DateTime.Now;
 			Raise(3);
-			timer.Interval = Math.Max(1, LengthMs());
+			timer.Interval = Math.Max(1, length);
 			timer.Start();
 		}
 
@@ -75,6 +82,10 @@ namespace AxWMPLib
 
 		private void Raise(int state)
 		{
+			if (state == 1 && this.state == 3)
+				position = (int)Math.Min(length, (DateTime.Now - began).TotalMilliseconds);
+			this.state = state;
+			Invalidate();
 			if (PlayStateChange != null)
 				PlayStateChange(this, new _WMPOCXEvents_PlayStateChangeEvent(state));
 		}
@@ -119,6 +130,17 @@ namespace AxWMPLib
 			{
 				return 0;
 			}
+		}
+
+		protected override void OnPaint(PaintEventArgs e)
+		{
+			e.Graphics.Clear(Color.Black);
+			if (string.IsNullOrEmpty(URL))
+				return;
+			string text = Path.GetFileName(URL.Replace('\\', '/')) + "\n" + (state == 3 ? "Playing" : "Stopped") + "  "
+				+ TimeSpan.FromMilliseconds(position).ToString(@"m\:ss") + " / " + TimeSpan.FromMilliseconds(length).ToString(@"m\:ss");
+			using (StringFormat sf = new StringFormat { Alignment = StringAlignment.Center, LineAlignment = StringAlignment.Center })
+				e.Graphics.DrawString(text, Font, Brushes.White, ClientRectangle, sf);
 		}
 
 		protected override void Dispose(bool disposing)

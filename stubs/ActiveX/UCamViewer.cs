@@ -1,7 +1,8 @@
 // Stand-in for the camera viewer ActiveX control (the ocx behind AxUCamManagerLib.AxUCamManagerX).
 // It implements UCamManagerLib.IUCamManagerX and paints into its host control: the unavailable message
 // until the camera answers over HTTP, then a picture naming host:port and the time. Camera parameters
-// go over HTTP GET to /cgi/admin/param.cgi with Basic credentials taken from AccountCode.
+// go over HTTP GET to /cgi/admin/param.cgi with Basic credentials taken from AccountCode. MotionDetect
+// lists the camera's motion windows over the picture, each with its sensitivity to change.
 using System;
 using System.Drawing;
 using System.Drawing.Imaging;
@@ -144,7 +145,31 @@ namespace AxUCamManagerLib
 		public void SetAutoScale(int lVal) { autoScale = lVal; }
 		public void SetShowRate(int lVal) { showRate = lVal; }
 		public void SetLanguage(int lVal) { language = lVal; }
-		public void MotionDetect() { }
+		// Motion setup: a row per motion window of the camera (md.cgi listall) over the picture, with
+		// its sensitivity; a changed sensitivity is written to the camera at once.
+		public void MotionDetect()
+		{
+			string body = Get("/cgi/motion/md.cgi?action=listall");
+			if (body == null)
+				return;
+			string id = null;
+			int row = 0;
+			foreach (string line in body.Split(new[] { '\r', '\n' }, StringSplitOptions.RemoveEmptyEntries))
+			{
+				int value;
+				if (line.StartsWith("id="))
+					id = line.Substring(3);
+				else if (id != null && line.StartsWith("sensitivity=") && int.TryParse(line.Substring(12), out value))
+				{
+					string group = "Motion." + id;
+					int y = 4 + row++ * 26;
+					NumericUpDown n = new NumericUpDown { Name = group, Maximum = 100, Value = Math.Max(0, Math.Min(100, value)), Location = new Point(110, y), Width = 60 };
+					n.ValueChanged += (s, e) => CGI_ParamSet(group, "sensitivity", n.Value.ToString());
+					host.Controls.Add(new Label { Text = "Window " + id, Location = new Point(4, y + 2), AutoSize = true, BackColor = Color.Black, ForeColor = Color.White });
+					host.Controls.Add(n);
+				}
+			}
+		}
 		public void AVIRecStart(string SVal) { AVIRecStatus = 1; }
 		public void AVIRecEnd() { AVIRecStatus = 0; }
 		public string GetConfigValue(string sName) { return ""; }

@@ -160,7 +160,7 @@ Public Class CameraTests
     End Sub
 
     <Fact>
-    Public Sub SetMotionOpensTheMotionViewOfTheCamera()
+    Public Sub SetMotionChangesAWindowsSensitivityOnTheCameraAndSaveStoresIt()
         Dim cam = StartCamera()
         Dim dev = PreviewNew(cam)
         WithDialog(Sub() TestEnv.Raise(dev, "Button1_Click"),
@@ -168,7 +168,14 @@ Public Class CameraTests
                        Dim view = CType(f, frmMotion).AxUltraCamX1
                        Assert.True(view.Visible)
                        Assert.Equal(cam.Port, view.RemotePort)
+                       ' the motion view lists the camera's windows; window 1 is set to 35
+                       CType(view.Controls.Find("Motion.1", False).Single(), NumericUpDown).Value = 35
                    End Sub)
+        Assert.Contains("sensitivity=35", cam.Get("/cgi/admin/param.cgi?action=list&group=Motion.1"))
+        dev.RBRecord1.Checked = True
+        dev.RBRecordType2.Checked = True
+        Assert.Contains("Device camera information set up finish.", TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(dev, "cmdSaveDevice_Click")))
+        Assert.Equal(35L, Sensitivities("Camera")(0))
     End Sub
 
     <Fact>
