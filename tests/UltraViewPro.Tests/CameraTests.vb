@@ -51,17 +51,10 @@ Public Class CameraTests
     ''' <summary>Runs action; while the modal dialog it opens is up, check gets it; then it is closed.</summary>
     Private Shared Sub WithDialog(ByVal action As Action, ByVal check As Action(Of Form))
         Dim seen As Form = Nothing
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal AndAlso x.Visible)
-                               If f IsNot Nothing AndAlso seen Is Nothing Then seen = f : check(f) : f.Close()
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
+        TestEnv.WhileTicking(action, Sub()
+                                         Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                         If f IsNot Nothing AndAlso seen Is Nothing Then seen = f : check(f) : f.Close()
+                                     End Sub)
         Assert.NotNull(seen)
     End Sub
 

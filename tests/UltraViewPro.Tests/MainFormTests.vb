@@ -40,18 +40,11 @@ Public Class MainFormTests
     Private Function DialogOpenedBy(ByVal action As Action) As Type
         Dim seen As Type = Nothing
         Dim before = Application.OpenForms.Cast(Of Form)().ToList()
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.Cast(Of Form)().Except(before).Where(Function(x) x.Modal).ToList()
-                                   seen = f.GetType() : f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
+        TestEnv.WhileTicking(action, Sub()
+                                         For Each f In Application.OpenForms.Cast(Of Form)().Except(before).Where(Function(x) x.Modal).ToList()
+                                             seen = f.GetType() : f.Close()
+                                         Next
+                                     End Sub)
         Return seen
     End Function
 

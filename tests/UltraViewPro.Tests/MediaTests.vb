@@ -51,18 +51,11 @@ Public Class MediaTests
     ''' <summary>Runs action; in the file dialog it opens, types file as the file name and presses Open.</summary>
     Private Shared Sub PickFile(ByVal dlg As FileDialog, ByVal file As String, ByVal action As Action)
         Dim field = Function(n As String) CType(GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dlg), Control)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               If Not field("openSaveButton").Visible Then Exit Sub
-                               field("fileNameComboBox").Text = file
-                               CType(field("openSaveButton"), Button).PerformClick()
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
+        TestEnv.WhileTicking(action, Sub()
+                                         If Not field("openSaveButton").Visible Then Exit Sub
+                                         field("fileNameComboBox").Text = file
+                                         CType(field("openSaveButton"), Button).PerformClick()
+                                     End Sub)
     End Sub
     Private Shared Sub ClickCamera(ByVal f As frmEventTrigger, ByVal index As Integer)
         f.DeviceCamera.Items(index).Selected = True

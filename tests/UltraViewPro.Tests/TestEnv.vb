@@ -48,25 +48,29 @@ Public Module TestEnv
     ''' </summary>
     Public Function AnswerMessageBoxes(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
         Dim texts As New List(Of String)
+        WhileTicking(action, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                     If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                                         Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                         texts.Add(CStr(fi.GetValue(f)))
+                                         f.DialogResult = answer
+                                     End If
+                                 Next
+                             End Sub)
+        Return texts
+    End Function
+
+    ''' <summary>Runs action; meanwhile tick runs every 50 ms, to answer the modal dialogs action shows.</summary>
+    Public Sub WhileTicking(ByVal action As Action, ByVal tick As Action)
         Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
-                                       Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                       texts.Add(CStr(fi.GetValue(f)))
-                                       f.DialogResult = answer
-                                   End If
-                               Next
-                           End Sub
+        AddHandler t.Tick, Sub() tick()
         t.Start()
         Try
             action()
         Finally
-            t.Stop()
             t.Dispose()
         End Try
-        Return texts
-    End Function
+    End Sub
 
     ''' <summary>Calls a form's private handler the way its control's event would.</summary>
     Public Sub Raise(ByVal target As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
@@ -86,18 +90,11 @@ Public Module TestEnv
 
     ''' <summary>Runs action, answering the folder dialog (FolderBrowserDialog) it shows with OK.</summary>
     Public Sub AnswerFolderDialog(ByVal action As Action)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "DialogForm" AndAlso f.Visible Then f.DialogResult = DialogResult.OK
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
+        WhileTicking(action, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                     If f.GetType().Name = "DialogForm" AndAlso f.Visible Then f.DialogResult = DialogResult.OK
+                                 Next
+                             End Sub)
     End Sub
 
     ''' <summary>

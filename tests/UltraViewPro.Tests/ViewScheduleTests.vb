@@ -28,24 +28,17 @@ Public Class ViewScheduleTests
     Private Sub InDialog(Of T As Form)(ByVal action As Action, ByVal fill As Action(Of T))
         Dim seen As Boolean = False
         Dim err As Exception = Nothing
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                If f Is Nothing OrElse seen Then Exit Sub
-                                seen = True : tm.Stop()
-                                Try
-                                    fill(f)
-                                Catch ex As Exception
-                                    err = ex
-                                End Try
-                                f.Close()
-                            End Sub
-        tm.Start()
-        Try
-            action()
-        Finally
-            tm.Dispose()
-        End Try
+        TestEnv.WhileTicking(action, Sub()
+                                         Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                         If f Is Nothing OrElse seen Then Exit Sub
+                                         seen = True
+                                         Try
+                                             fill(f)
+                                         Catch ex As Exception
+                                             err = ex
+                                         End Try
+                                         f.Close()
+                                     End Sub)
         If err IsNot Nothing Then Throw err
         Assert.True(seen, GetType(T).Name & " was not shown")
     End Sub
