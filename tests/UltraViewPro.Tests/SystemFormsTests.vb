@@ -138,10 +138,7 @@ Public Class SystemFormsTests
             ' Stop what the restore started: that stream server and the watchdog.
             TestEnv.StopServer()
             For Each p In Diagnostics.Process.GetProcesses().Where(Function(x) Not before.Contains(x.Id))
-                Try
-                    If p.ProcessName = "WatchDogPro" Then p.Kill()
-                Catch ex As InvalidOperationException ' it ended meanwhile
-                End Try
+                If Module1.ProcName(p) = "watchdogpro" Then p.Kill()
             Next
             Environment.SetEnvironmentVariable("XDG_RUNTIME_DIR", xdg)
         End Try
