@@ -169,6 +169,16 @@ namespace UCamManagerLib
         }
         public void Dispose()
         {
+            // Every sink still attached is unadvised and the connection point released, as the
+            // last remove does.
+            if ((this.m_ConnectionPoint != null))
+            {
+                foreach (_IUCamManagerXEvents_SinkHelper helper in this.m_aEventSinkHelpers)
+                    this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                this.m_ConnectionPoint = null;
+                this.m_aEventSinkHelpers = null;
+            }
             System.GC.SuppressFinalize(this);
         }
     }

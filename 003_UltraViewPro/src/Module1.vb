@@ -54,10 +54,10 @@ Module Module1
 
     Public myDS As New DataSet
 
-    Public Declare Unicode Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
+    Public Declare Unicode Function SendMessage Lib "user32.dll" Alias "SendMessageW" (ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
     ' LPWStr: a Nothing class name reaches native code as a null pointer (Mono's default VB string marshalling throws for it).
-    Public Declare Unicode Function FindWindow Lib "user32.dll" Alias "FindWindow" (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpClassName As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal lpWindowName As String) As IntPtr
-    Public Declare Unicode Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySound" (ByVal lpszSoundName As String, ByVal uFlags As Long) As IntPtr
+    Public Declare Unicode Function FindWindow Lib "user32.dll" Alias "FindWindowW" (<MarshalAs(UnmanagedType.LPWStr)> ByVal lpClassName As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal lpWindowName As String) As IntPtr
+    Public Declare Unicode Function sndPlaySound Lib "winmm.dll" Alias "sndPlaySoundW" (ByVal lpszSoundName As String, ByVal uFlags As Long) As IntPtr
 
     <StructLayout(LayoutKind.Sequential)> _
     Public Structure COPYDATASTRUCT
@@ -304,16 +304,22 @@ Module Module1
         Dim myGraphic As Graphics = Graphics.FromHwnd(label.Handle)
         Dim labelSize As SizeF = New SizeF()
         labelSize = myGraphic.MeasureString(label.Text, label.Font)
+        myGraphic.Dispose()
         label_lenght = Convert.ToInt32(labelSize.Width)
 
         Return label_lenght
 
     End Function
+    ''' <summary>
+    ''' The address of str's characters, for a native call that writes into them. str stays pinned,
+    ''' so the address stays valid, until the next call.
+    ''' </summary>
+    Private StrPin As Runtime.InteropServices.GCHandle
     Public Function StrPtr(ByVal str As String) As Long
 
-        Dim h As Runtime.InteropServices.GCHandle = Runtime.InteropServices.GCHandle.Alloc(str, Runtime.InteropServices.GCHandleType.Pinned)
-        Dim strAdr As Long = h.AddrOfPinnedObject.ToInt64()
-        h.Free()
+        If StrPin.IsAllocated Then StrPin.Free()
+        StrPin = Runtime.InteropServices.GCHandle.Alloc(str, Runtime.InteropServices.GCHandleType.Pinned)
+        Dim strAdr As Long = StrPin.AddrOfPinnedObject.ToInt64()
         Return strAdr
 
     End Function

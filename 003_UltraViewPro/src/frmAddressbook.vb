@@ -124,8 +124,9 @@ Public Class frmAddressbook
         Select Case UserMode
             Case "New"
                 ' This repeats the two-contact check because UserList_MouseClick can enter New
-                ' mode without passing through cmdNewUser_Click.
-                If AddressList.Items.Count >= 2 Then
+                ' mode without passing through cmdNewUser_Click. It counts the stored contacts, as
+                ' a search may show only some of them.
+                If AccessDB.GetDataTable("select * from ADDRESS_BOOK where ab_sqno>0").Rows.Count >= 2 Then
                     MsgBox(GL("ab_message10", "The system can only manage 2 mail address."))
                     cmdSaveUser.Enabled = True
                     Exit Sub
@@ -379,7 +380,7 @@ Public Class frmAddressbook
     ''' two-contact cap is checked only when saving.
     ''' </summary>
     Private Sub UserList_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles UserList.MouseClick
-        If UserList.Items.Count > 0 Then
+        If UserList.SelectedItems.Count > 0 Then
             txtUsername.Text = UserList.SelectedItems(0).SubItems(3).Text
             txtUserEmail.Text = UserList.SelectedItems(0).SubItems(4).Text
             txtMobile.Text = ""

@@ -56,8 +56,10 @@ Public Class frmBackup
                 ' idx counts the rows added since Clear, so it is always the index of the row just
                 ' added.
                 BackupList.Items(idx).SubItems.Add(CStr(fi.Length))
-                ' This column shows the last access time, not the time the copy was made.
-                BackupList.Items(idx).SubItems.Add(CStr(fi.LastAccessTime))
+                ' The backup time is the stamp in the copy's name; a copy keeps the file times of the
+                ' database it was made from.
+                Dim made As Date
+                BackupList.Items(idx).SubItems.Add(CStr(If(Date.TryParseExact(Mid(filename, 6, 14), "yyyyMMddHHmmss", Nothing, Globalization.DateTimeStyles.None, made), made, fi.CreationTime)))
                 idx = idx + 1
             End If
         Next
@@ -94,8 +96,9 @@ Public Class frmBackup
 
         ' The pairing elsewhere depends on both copies carrying the same yyyyMMddHHmmss stamp
         ' after their prefix. With a stamp S, the copies are AHERA S.mdb and Event S.mdb.
-        tmpdb = tmppath & "\AHERA" & Format(Now, "yyyyMMddHHmmss") & ".mdb"
-        tmplogdb = tmppath & "\Event" & Format(Now, "yyyyMMddHHmmss") & ".mdb"
+        Dim stamp As String = Format(Now, "yyyyMMddHHmmss")
+        tmpdb = tmppath & "\AHERA" & stamp & ".mdb"
+        tmplogdb = tmppath & "\Event" & stamp & ".mdb"
         dbpath = DBNewPath & "\AHERA.mdb"
         dblog = DBNewPath & "\EVENT.mdb"
 
@@ -163,9 +166,8 @@ Public Class frmBackup
 
         If BackupList.SelectedItems.Count > 0 Then
 
-            ' The dialog result is not checked. Only the DirectoryExists test below decides
-            ' whether anything is copied.
-            FolderBrowserDialog1.ShowDialog()
+            ' Nothing is copied when the dialog is cancelled or the folder does not exist.
+            If FolderBrowserDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
 
             dlpath = FolderBrowserDialog1.SelectedPath
             If My.Computer.FileSystem.DirectoryExists(dlpath) Then
@@ -226,8 +228,9 @@ Public Class frmBackup
                     My.Computer.FileSystem.CreateDirectory(tmppath)
                 End If
 
-                tmpdblog = tmppath & "\AHERA" & Format(Now, "yyyyMMddHHmmss") & ".mdb"
-                tmpdblog2 = tmppath & "\Event" & Format(Now, "yyyyMMddHHmmss") & ".mdb"
+                stime = Format(Now, "yyyyMMddHHmmss")
+                tmpdblog = tmppath & "\AHERA" & stime & ".mdb"
+                tmpdblog2 = tmppath & "\Event" & stime & ".mdb"
                 dbpath2 = DBNewPath & "\AHERA.mdb"
                 dblogpath = DBNewPath & "\EVENT.mdb"
 
@@ -239,9 +242,13 @@ Public Class frmBackup
                     My.Computer.FileSystem.DeleteFile(tmpdblog2, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                 End If
 
-                ' Unlike cmdBackup, these copies do not check that the live databases exist first.
-                My.Computer.FileSystem.CopyFile(dbpath2, tmpdblog, True)
-                My.Computer.FileSystem.CopyFile(dblogpath, tmpdblog2, True)
+                ' As in cmdBackup, a live database that does not exist is not copied.
+                If My.Computer.FileSystem.FileExists(dbpath2) Then
+                    My.Computer.FileSystem.CopyFile(dbpath2, tmpdblog, True)
+                End If
+                If My.Computer.FileSystem.FileExists(dblogpath) Then
+                    My.Computer.FileSystem.CopyFile(dblogpath, tmpdblog2, True)
+                End If
             End If
 
             'close watchdog
@@ -264,11 +271,12 @@ Public Class frmBackup
             dbtmpdb = dbpath & "\AHERA.mdb"
             dbtmpdblog = dbpath & "\EVENT.mdb"
 
-            ' These lines overwrite the live AHERA.mdb and Event.mdb. If the paired Event copy is
-            ' missing, the second CopyFile throws after the main database has already been
-            ' replaced, and the watchdog stays stopped.
+            ' These lines overwrite the live AHERA.mdb and Event.mdb. A backup without its Event
+            ' copy (cmdBackup copies only the databases that exist) leaves the live Event.mdb as it is.
             My.Computer.FileSystem.CopyFile(tmpdb, dbtmpdb, True)
-            My.Computer.FileSystem.CopyFile(tmplogdb, dbtmpdblog, True)
+            If My.Computer.FileSystem.FileExists(tmplogdb) Then
+                My.Computer.FileSystem.CopyFile(tmplogdb, dbtmpdblog, True)
+            End If
 
             ' About 11 seconds pass before the watchdog is checked and started again.
             MySleep(10)

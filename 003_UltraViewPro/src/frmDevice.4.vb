@@ -199,6 +199,11 @@ Partial Public Class frmDevice
                 End If
             End If
         Catch ee
+            ' The command was not queued: the buttons come back and the user is told why.
+            cmdCancelDevice.Enabled = True
+            cmdBack.Enabled = True
+            cmdSaveDevice.Enabled = True
+            MsgBox(ee.Message)
         End Try
     End Sub
 

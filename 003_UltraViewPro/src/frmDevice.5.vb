@@ -430,6 +430,7 @@ Partial Public Class frmDevice
         sform.Owner = Me
         sform.ShowDialog()
         sform.Close()
+        sform.Dispose()
     End Sub
 #End Region
 

@@ -277,8 +277,13 @@ Partial Public Class frmDevice
         If nChange = True Then
             ipcam_url2 = "http://" & txtIPAddress.Text & ":" & txtWebport.Text & "/cgi/admin/restart.cgi"
             ' The settings are sent first, then the restart after a short pause, so the camera
-            ' reboots with the new values.
+            ' reboots with the new values. A refused or failed update (empty reply) sends no restart.
             lret = Common.GetWebPage(ipcam_url, txtConnectAct.Text, txtConnectPwd.Text, "")
+            If lret = "" Then
+                MsgBox(GL("dv_msg14", "Setting is worong or network fail, can not connect to the IP Camera!"))
+                cmdApply.Enabled = True
+                Exit Sub
+            End If
             MySleep(1)
             lret = Common.GetWebPage(ipcam_url2, txtConnectAct.Text, txtConnectPwd.Text, "")
             MsgBox(GL("dv_msg15", "IP Camera now will reboot to take effect."))

@@ -167,11 +167,11 @@ Partial Public Class frmDevice
                         strSQL = strSQL & 0 & "," & 2 & ",'"
                     End If
 
-                    If RBRecordType1.Checked = True Then
+                    If RBRecordType1.Checked And RBRecord1.Checked Then
                         'choose schedule
                         EWid = CStr(sch_sqno(cboSchedule.SelectedIndex))
                         strSQL = strSQL & Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & LoginID & "'," & EWid & ")"
-                    ElseIf RBRecordType4.Checked = True Then
+                    ElseIf RBRecordType4.Checked And RBRecord1.Checked Then
                         EWid = CStr(sch_sqno(cboSchedule2.SelectedIndex))
                         strSQL = strSQL & Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & LoginID & "'," & EWid & ")"
                     Else

@@ -131,7 +131,7 @@ Partial Public Class frmDevice
             Exit Function
         End Try
 
-        RTrim(InitStr)
+        InitStr = RTrim(InitStr)
 
         ' A return value of zero or less is treated as a failed request.
         If port <= 0 Then

@@ -269,6 +269,9 @@ Public Class frmEventTrigger
 
     acc = New AccessDB(DBNewPath & "\EVENT.mdb", "DB_PASSWORD_PLACEHOLDER")
 
+    ' The selected camera's Cam_Event row decides between insert and update, however the camera
+    ' was selected and however often it is saved.
+    triggermode = If(acc.GetDataTable("select * from Cam_Event where el_cam_sqno=@p0", DeviceCamera.SelectedItems.Item(0).SubItems(4).Text).Rows.Count > 0, "Modify", "New")
 
     Select Case triggermode
       Case "New"
@@ -343,7 +346,9 @@ Public Class frmEventTrigger
       Sleep(6000)
 
     Catch ex
-
+      MsgBox(GL("nvr_msg1", "NVR server is busy,please do the operation later!"))
+      cmdSave.Enabled = True
+      Exit Sub
     End Try
 
     MsgBox(GL("tri_msg8", "The camera event trigger set up finish."))
@@ -401,8 +406,6 @@ Public Class frmEventTrigger
       sql = "select * from Cam_Event where el_cam_sqno=" & ab_sqno
       rec = acc.GetDataTable(sql)
       If rec.Rows.Count > 0 Then
-        ' triggermode decides whether cmdSave inserts or updates Cam_Event, so a camera must be
-        ' clicked before saving.
         triggermode = "Modify"
         chkFTP.Checked = rec.Rows(0)("EnableFTP")
         chkSMTP.Checked = rec.Rows(0)("EnableSMTP")

@@ -42,8 +42,7 @@ Public Class frmLanguage
         Dim tmpsyslangtext As String = ""
 
         ' The buttons share one group, so at most one is checked. Its index matches the digit in
-        ' its name and is the value stored. If none of these is checked, 0 is stored with empty
-        ' text.
+        ' its name and is the value stored.
         If RBLang0.Checked = True Then tmpsyslang = 0 : tmpsyslangtext = RBLang0.Text
         If RBLang1.Checked = True Then tmpsyslang = 1 : tmpsyslangtext = RBLang1.Text
         If RBLang2.Checked = True Then tmpsyslang = 2 : tmpsyslangtext = RBLang2.Text
@@ -55,6 +54,7 @@ Public Class frmLanguage
         If RBLang8.Checked = True Then tmpsyslang = 8 : tmpsyslangtext = RBLang8.Text
         If RBLang9.Checked = True Then tmpsyslang = 9 : tmpsyslangtext = RBLang9.Text
         If RBLang10.Checked = True Then tmpsyslang = 10 : tmpsyslangtext = RBLang10.Text
+        If RBLang11.Checked = True Then tmpsyslang = 11 : tmpsyslangtext = RBLang11.Text
 
         SD = New AccessDB(DBNewPath + "\" + "AHERA.mdb", "<db-password>")
         Dim sSQL As String

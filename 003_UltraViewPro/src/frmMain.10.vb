@@ -572,6 +572,7 @@ Partial Public Class frmMain
         f.Owner = Me
         f.ShowDialog()
         f.Close()
+        f.Dispose()
 
         MySleep(2)
 

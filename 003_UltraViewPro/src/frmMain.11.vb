@@ -58,8 +58,8 @@ Partial Public Class frmMain
             If myAccessDT.Rows.Count > 0 Then
                 For i = 0 To myAccessDT.Rows.Count - 1
                     ' Any exception in the Try block, such as a null nvrcam failing CInt, ends the
-                    ' loop for the remaining cameras. CloseDB is then not reached, and the empty
-                    ' Catch shows nothing.
+                    ' loop for the remaining cameras. CloseDB is then not reached, and the Catch
+                    ' shows the error.
                     mycamno = CInt(myAccessDT.Rows(i)("nvrcam"))
                     ' Each camera gets message 15 at most twice. On success the loop pauses
                     ' Sleep(1000) before the next camera. On failure it pauses Sleep(2000),
@@ -81,7 +81,7 @@ Partial Public Class frmMain
             End If
             myAccessDB.CloseDB()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         ''VERSION 1.1.0
         If LabSwitch.Text = "" Then
@@ -276,6 +276,8 @@ Partial Public Class frmMain
             EMAPSQNO = MAPList1.SelectedItems.Item(0).SubItems.Item(0).Text
             LabEmapname.Text = GL("map_name", "MAP Name") & " : " & MAPList1.SelectedItems.Item(0).SubItems.Item(1).Text
             EMAPPAth = MAPList1.SelectedItems.Item(0).SubItems.Item(2).Text
+            ' The previous map's image is released with its file.
+            If Panel16.BackgroundImage IsNot Nothing Then Panel16.BackgroundImage.Dispose()
             If My.Computer.FileSystem.FileExists(EMAPPAth) Then
                 ' Image.FromFile keeps the map file open for as long as the Image is alive.
                 Panel16.BackgroundImage = Image.FromFile(EMAPPAth)

@@ -56,6 +56,8 @@ Partial Public Class frmMain
             EMAPPAth = MAPList2.SelectedItems(0).SubItems(2).Text
             ' A missing image file leaves the map with no background instead of failing in
             ' Image.FromFile.
+            ' The previous map's image is released with its file.
+            If Panel16.BackgroundImage IsNot Nothing Then Panel16.BackgroundImage.Dispose()
             If My.Computer.FileSystem.FileExists(EMAPPAth) Then
 
 

@@ -63,7 +63,7 @@ Partial Public Class frmMain
                 MySleep(1)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -83,7 +83,7 @@ Partial Public Class frmMain
                 MySleep(1)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -103,7 +103,7 @@ Partial Public Class frmMain
                 MySleep(1)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -76,7 +76,8 @@ Partial Public Class frmMain
 
         EMAPPAth = mpath
         ' A missing map file clears the background instead of failing, so the markers still appear
-        ' on a blank panel.
+        ' on a blank panel. The previous map's image is released with its file.
+        If Panel16.BackgroundImage IsNot Nothing Then Panel16.BackgroundImage.Dispose()
         If My.Computer.FileSystem.FileExists(EMAPPAth) Then
             ' Image.FromFile keeps the file open while the image is in use.
             Panel16.BackgroundImage = Image.FromFile(EMAPPAth)

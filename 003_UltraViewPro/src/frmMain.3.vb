@@ -75,6 +75,7 @@ Partial Public Class frmMain
         Cam30.Visible = False
         Cam31.Visible = False
         Cam32.Visible = False
+        If Panel16.BackgroundImage IsNot Nothing Then Panel16.BackgroundImage.Dispose()
         Panel16.BackgroundImage = Nothing
     End Sub
 
@@ -328,7 +329,8 @@ Partial Public Class frmMain
         mySQL.CloseDB()
 
         ' Without this check Image.FromFile would throw on a missing map file; instead the panel
-        ' is left without a background.
+        ' is left without a background. The previous map's image is released with its file.
+        If Panel16.BackgroundImage IsNot Nothing Then Panel16.BackgroundImage.Dispose()
         If My.Computer.FileSystem.FileExists(EMAPPAth) Then
             Panel16.BackgroundImage = System.Drawing.Image.FromFile(EMAPPAth)
         Else

@@ -305,7 +305,7 @@ Partial Public Class frmMain
 
             db.CloseDB()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub

@@ -7,7 +7,7 @@ Partial Public Class frmMain
     ''' artwork drawn for this layout.
     ''' </summary>
     Private Sub LoadSkin0()
-        ' Any exception ends the method at the failing step and nothing is reported. Controls
+        ' Any exception ends the method at the failing step and its message is shown. Controls
         ' handled before that step keep their new bounds and images, and the rest keep their
         ' previous ones. A single missing file in the skin folder is enough to stop it there.
         Try
@@ -344,7 +344,7 @@ Partial Public Class frmMain
             Cam32.Load(imgPath + "Camera.jpg")
 
         Catch e As Exception
-
+            MsgBox(e.Message)
         End Try
     End Sub
 
@@ -354,8 +354,8 @@ Partial Public Class frmMain
     ''' sizes as they are.
     ''' </summary>
     Private Sub LoadSkin1()
-        ' As in LoadSkin0, a failing load ends the method at that step without any report, and any
-        ' controls not yet reached keep their previous layout.
+        ' As in LoadSkin0, a failing load ends the method at that step with its message shown, and
+        ' any controls not yet reached keep their previous layout.
         Try
             Me.BackColor = Color.Black
             sw = Screen.PrimaryScreen.Bounds.Width
@@ -731,7 +731,7 @@ Partial Public Class frmMain
             Cam32.Load(imgPath + "Camera.jpg")
 
         Catch e As Exception
-
+            MsgBox(e.Message)
         End Try
     End Sub
 End Class

@@ -5,8 +5,8 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Private Sub LoadSkin2()
-        ' Any exception, such as a missing image file, silently ends the layout at that step.
-        ' Controls after it keep their designer position and image.
+        ' Any exception, such as a missing image file, ends the layout at that step and its message
+        ' is shown. Controls after it keep their designer position and image.
         Try
             BackColor = Color.Black
             '取得主螢幕解析度
@@ -332,6 +332,7 @@ Partial Public Class frmMain
             Cam25.Load(imgPath & "Camera.jpg") : Cam26.Load(imgPath & "Camera.jpg") : Cam27.Load(imgPath & "Camera.jpg") : Cam28.Load(imgPath & "Camera.jpg")
             Cam29.Load(imgPath & "Camera.jpg") : Cam30.Load(imgPath & "Camera.jpg") : Cam31.Load(imgPath & "Camera.jpg") : Cam32.Load(imgPath & "Camera.jpg")
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -399,6 +400,7 @@ Partial Public Class frmMain
                 If LabSwitch.Text = "" Then Timer4.Enabled = False Else Timer4.Enabled = True
             End If
         Catch ex As Exception
+            If LabSwitch.Text = "" Then Timer4.Enabled = False Else Timer4.Enabled = True
         End Try
     End Sub
     ''' <summary>
@@ -445,6 +447,8 @@ Partial Public Class frmMain
                 If LabSwitch.Text = "" Then Timer4.Enabled = False Else Timer4.Enabled = True
             End If
         Catch ex As Exception
+            iconc_Click = 0
+            If LabSwitch.Text = "" Then Timer4.Enabled = False Else Timer4.Enabled = True
         End Try
     End Sub
     ''' <summary>

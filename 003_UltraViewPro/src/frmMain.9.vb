@@ -293,6 +293,7 @@ Partial Public Class frmMain
     Private Sub X8ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles X8ToolStripMenuItem.Click
         nowSplit = 8
 
+        SwitchFunction()
         Page = 1
         DisplayVideo2(Panel1, 8)
         ' 8x8 gives 64 per page.

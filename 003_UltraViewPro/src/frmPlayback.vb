@@ -226,9 +226,9 @@ Public Class frmPlayback
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             sDesPath = FolderBrowserDialog1.SelectedPath
             Try
-                ' AllDialogs shows the Windows copy progress and overwrite prompts; with
-                ' DoNothing, cancelling them raises no exception.
-                FileIO.FileSystem.CopyFile(sSourcePath, sDesPath & "\" & sFileName, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.DoNothing)
+                ' AllDialogs shows the Windows copy progress and overwrite prompts; cancelling them
+                ' throws, so the failure message is shown instead of the finish message.
+                FileIO.FileSystem.CopyFile(sSourcePath, sDesPath & "\" & sFileName, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.ThrowException)
                 MsgBox(GL("pb_msg6", "File download finish."))
             Catch ex As Exception
                 MsgBox(GL("pb_msg7", "File download fail!") & "error: " & ex.Message)

@@ -414,6 +414,10 @@ Public Class frmReport
         If Trim(cboAccount.Text) <> "" Then
             SQL += " and User_id ='" & Replace(Trim(cboAccount.Text), "'", "''") & "'"
         End If
+        ' Anyone other than admin sees only their own rows, as in the account list.
+        If LoginID <> "admin" Then
+            SQL += " and User_id = @p0"
+        End If
 
         ' Both bounds are Jet date literals delimited by # and both are inclusive. The end bound
         ' is the start of its minute, so rows later within that minute fall outside the range.
@@ -422,7 +426,7 @@ Public Class frmReport
         SQL += " order by logtime desc"
 
         Try
-            dt = Db.GetDataTable(SQL)
+            dt = Db.GetDataTable(SQL, LoginID)
             ' Previous results are cleared before filling, so they are gone even when the new
             ' search finds nothing.
             SysLogDGridView.Rows.Clear()
@@ -478,12 +482,15 @@ Public Class frmReport
                 If Trim(cboAccount.Text) <> "" Then
                     SQL += " and User_id ='" & Replace(Trim(cboAccount.Text), "'", "''") & "'"
                 End If
+                If LoginID <> "admin" Then
+                    SQL += " and User_id = @p0"
+                End If
 
                 SQL += " and logtime >=#" & str1 & "#"
                 SQL += " and logtime <= #" & str2 & "#"
 
                 Try
-                    Db.Execute(SQL)
+                    Db.Execute(SQL, LoginID)
                     MsgBox(Gl("rep_msg7", "System log delete finish."))
                     SysLogDGridView.Rows.Clear()
                 Catch ex As Exception
@@ -525,6 +532,9 @@ Public Class frmReport
         If Trim(cboAccount.Text) <> "" Then
             SQL += " and User_id ='" & Replace(Trim(cboAccount.Text), "'", "''") & "'"
         End If
+        If LoginID <> "admin" Then
+            SQL += " and User_id = @p0"
+        End If
 
         SQL += " and logtime >=#" & str1 & "#"
         SQL += " and logtime <= #" & str2 & "#"
@@ -533,7 +543,7 @@ Public Class frmReport
         ' The export runs its own query from the current filters instead of reading the grid. It
         ' works without a prior search, and the "search first" message means only that this query
         ' returned no rows.
-        dt = Db.GetDataTable(SQL)
+        dt = Db.GetDataTable(SQL, LoginID)
 
         If dt.Rows.Count > 0 Then
             Dim fline As String = ""

@@ -104,8 +104,6 @@ Public Class frmSearch
                         End If
                         If DeviceString.Length > 0 Then
                             DeviceString = Mid$(DeviceString, InStr(DeviceString, "^.^y") + 4)
-                        Else
-                            Exit Do
                         End If
                         count = count - 1
                         ' 顯示掃描搜尋到的結果
@@ -217,8 +215,6 @@ Public Class frmSearch
                         End If
                         If DeviceString.Length > 0 Then
                             DeviceString = Mid$(DeviceString, InStr(DeviceString, "^.^y") + 4)
-                        Else
-                            Exit Do
                         End If
                         count = count - 1
                         ' 顯示掃描搜尋到的結果

@@ -1,6 +1,6 @@
-/* A stand-in for user32.dll (FindWindow, SendMessage as the client's Module1 declares them,
-   with UTF-16 strings): a window title stands for a local socket of that name (window.h).
-   FindWindow returns a handle when a program listens there; SendMessage with WM_COPYDATA sends
+/* A stand-in for user32.dll (FindWindowW, SendMessageW, the Unicode entries the client's Module1
+   declares, with UTF-16 strings): a window title stands for a local socket of that name (window.h).
+   FindWindowW returns a handle when a program listens there; SendMessageW with WM_COPYDATA sends
    the COPYDATASTRUCT's payload there and returns the reply. */
 #include <string.h>
 #include <unistd.h>
@@ -40,7 +40,7 @@ static int send_all(int fd, const void *p, size_t n)
 }
 
 /* The class name is not used (the client passes none). */
-intptr_t FindWindow(const uint16_t *lpClassName, const uint16_t *lpWindowName)
+intptr_t FindWindowW(const uint16_t *lpClassName, const uint16_t *lpWindowName)
 {
     char title[256];
     size_t n = 0;
@@ -73,7 +73,7 @@ intptr_t FindWindow(const uint16_t *lpClassName, const uint16_t *lpWindowName)
     return nwindows;
 }
 
-intptr_t SendMessage(intptr_t hWnd, uint32_t Msg, uintptr_t wParam, intptr_t lParam)
+intptr_t SendMessageW(intptr_t hWnd, uint32_t Msg, uintptr_t wParam, intptr_t lParam)
 {
     if (Msg != WM_COPYDATA || hWnd < 1 || hWnd > nwindows)
         return 0;

@@ -271,5 +271,9 @@ Public Class CameraTests
         cam.Get("/cgi/admin/param.cgi?action=update&group=Audio&SpeakerEnabled=no&MicEnabled=no")
         Assert.Equal({"Camera speraker is disabled."}, TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(main, "PictureBox26_Click")))
         Assert.Equal({"Camera microphone is disabled."}, TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(main, "PictureBox24_Click")))
+        ' leaving single view for 8 x 8 switches listen and talk off
+        TestEnv.Raise(main, "X8ToolStripMenuItem_Click")
+        Assert.EndsWith("2N_Button_r1_c14.jpg", main.PictureBox12.ImageLocation)
+        Assert.EndsWith("2N_Button_r1_c1.jpg", main.PictureBox7.ImageLocation)
     End Sub
 End Class

@@ -90,6 +90,12 @@ Public Class DatabaseTests
         f.RBLang2.Checked = True
         Assert.Equal({"Language set up success."}, Save(f, "cmdSave_Click"))
         Assert.Equal("2", TestEnv.Query("AHERA.mdb", "select syslan from systeminfo").Rows(0)(0))
+        ' a stored language 11 ("Others", not shown) is kept by a save
+        Module1.syslang = 11
+        Dim g As New frmLanguage
+        g.Show()
+        Save(g, "cmdSave_Click")
+        Assert.Equal("11", TestEnv.Query("AHERA.mdb", "select syslan from systeminfo").Rows(0)(0))
         Module1.syslang = 0
     End Sub
 
@@ -117,6 +123,12 @@ Public Class DatabaseTests
         Assert.Equal({"Device camera information set up finish."}, Save(f, "cmdSaveDevice_Click"))
         Dim row = f.DeviceCamera.Items.Cast(Of ListViewItem)().Single()
         Assert.Equal({"Gate", "127.0.0.1", "80", "1", "IP Camera", "M1"}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(6).Select(Function(s) s.Text))
+        ' the schedule type picked, then no recording and no schedule: saved with none
+        TestEnv.Raise(f, "cmdNewDevice_Click")
+        f.txtCameraTitle.Text = "Door" : f.txtIPAddress.Text = "127.0.0.1" : f.txtModelName.Text = "M1"
+        f.RBRecord1.Checked = True : f.RBRecordType1.Checked = True : f.RBRecord.Checked = True
+        Assert.Equal({"Device camera information set up finish."}, Save(f, "cmdSaveDevice_Click"))
+        Assert.Equal(0L, TestEnv.Query("AHERA.mdb", "select dno from deviceinfo where devicename='Door'").Rows(0)(0))
         f.Dispose()
     End Sub
 
@@ -180,6 +192,17 @@ Public Class DatabaseTests
             Threading.Thread.CurrentThread.CurrentCulture = ui
             f.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>bob (in the administrator group) leaves the account filter on its empty first entry.</summary>
+    <Fact>
+    Public Sub SystemLogOfAUserOtherThanAdminHoldsOnlyTheirOwnRows()
+        Dim f = OpenReport("bob")
+        Assert.Empty(TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, "cmdSearchSysLog_Click")))
+        Assert.Equal({"bob"}, f.SysLogDGridView.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)))
+        Save(f, "cmdDelSysLog_Click", DialogResult.Yes)
+        Assert.Equal(3, TestEnv.Query("AHERA.mdb", "select * from userlog where user_id='admin'").Rows.Count)
+        f.Dispose()
     End Sub
 
     <Fact>

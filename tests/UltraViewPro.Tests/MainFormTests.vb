@@ -196,6 +196,20 @@ Public Class MainFormTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AMissingSkinImageIsReported()
+        main.Hide() : main.Dispose()
+        Dim img = Path.Combine(Application.StartupPath, "skin", "resolution1", "Camera.jpg")
+        File.Move(img, img & ".away")
+        Dim f As New frmMain
+        Try
+            Assert.Contains("Camera.jpg", TestEnv.AnswerMessageBoxes(Sub() f.Show()).Single())
+        Finally
+            File.Move(img & ".away", img)
+            f.Hide() : f.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>Yes ends the process (End), so only the question and the No answer run here.</summary>
     <Fact>
     Public Sub CloseAsksBeforeExiting()

@@ -100,6 +100,21 @@ Public Class MediaTests
     End Sub
 
     <Fact>
+    Public Sub EventTriggerSavedTwiceForACameraSelectedFromTheKeyboardKeepsOneRow()
+        Dim f As New frmEventTrigger
+        f.Show()
+        serverStarted = True
+        ' selected as the arrow keys do: the click handler does not run
+        f.DeviceCamera.Items(0).Selected = True
+        f.chkTriggerOut.Checked = True
+        Answer(Sub() TestEnv.Raise(f, "cmdSave_Click"))
+        f.chkTriggerOut.Checked = True
+        Assert.Equal({"The camera event trigger set up finish."}, Answer(Sub() TestEnv.Raise(f, "cmdSave_Click")))
+        Dim row = TestEnv.Query("EVENT.mdb", "select * from Cam_Event").Rows.Cast(Of DataRow)().Single()
+        Assert.Equal({1L, 1L, -1L}, {row("el_cam_sqno"), row("el_ch_id"), row("EnableDO")})
+    End Sub
+
+    <Fact>
     Public Sub PlaybackFindsPlaysStopsAndDownloadsTheRecordingsOfARange()
         Directory.CreateDirectory(Path.Combine(dir, "rec"))
         File.WriteAllText(Path.Combine(dir, "rec", "ch02_0910.avi"), "video")

@@ -107,8 +107,11 @@ Public Class SystemFormsTests
         Assert.True(f.IsDisposed)
     End Sub
 
-    <Fact>
-    Public Sub BackupCopiesTheLiveDatabasesAndRestoreBringsThemBack()
+    ''' <summary>A backup without its Event copy restores the main database alone.</summary>
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub BackupCopiesTheLiveDatabasesAndRestoreBringsThemBack(ByVal withEvent As Boolean)
         Dim dir = TestEnv.LoginAdmin()
         ' The restore kills any watchdog: none of another run may be about.
         Assert.False(Module1.FindProc("watchdogpro"))
@@ -118,6 +121,7 @@ Public Class SystemFormsTests
         Assert.Equal(1, f.BackupList.Items.Count)
         Dim stamp = f.BackupList.Items(0).Text.Substring(5, 14)
         Assert.True(File.Exists(Path.Combine(dir, "Backup", "Event" & stamp & ".mdb")))
+        If Not withEvent Then File.Delete(Path.Combine(dir, "Backup", "Event" & stamp & ".mdb"))
 
         Dim db As New AccessDB(Module1.DBNewPath & "\AHERA.mdb", "")
         db.Execute("update systeminfo set sysdno=99")
@@ -132,8 +136,10 @@ Public Class SystemFormsTests
         Environment.SetEnvironmentVariable("XDG_RUNTIME_DIR", dir)
         Dim before = Diagnostics.Process.GetProcesses().Select(Function(p) p.Id).ToList()
         Dim texts As List(Of String)
+        Dim watchdog As Boolean
         Try
             texts = TestEnv.AnswerMessageBoxes(Sub() TestEnv.Raise(f, "cmdRestore_Click"), DialogResult.Yes)
+            watchdog = Module1.FindProc("watchdogpro")
         Finally
             ' Stop what the restore started: that stream server and the watchdog.
             TestEnv.StopServer()
@@ -144,7 +150,9 @@ Public Class SystemFormsTests
         End Try
         Assert.Equal({"Are you sure to restore the database backup file?", "Do you want to backup database before restore?", "Database backup file is restored."}, texts)
         Assert.Equal(30L, TestEnv.Query("AHERA.mdb", "select sysdno from systeminfo").Rows(0)(0))
-        Assert.Equal(0, TestEnv.Query("EVENT.mdb", "select * from EVENT_LIVE").Rows.Count)
+        Assert.Equal(If(withEvent, 0, 1), TestEnv.Query("EVENT.mdb", "select * from EVENT_LIVE").Rows.Count)
+        Assert.True(watchdog)
+        Assert.True(f.cmdRestore.Enabled)
         Assert.Equal(2, f.BackupList.Items.Count)
         f.Dispose()
     End Sub
