@@ -448,12 +448,13 @@ Partial Public Class frmMain
         listenState = "off"
         talkState = "off"
 
-        ' Process.Start can return before the server process is listed, so the second check may
-        ' still report it missing just after starting. In that case the menu offers to start it.
+        ' Process.Start can return before the server process is listed under its name, so a server
+        ' started here counts as running.
+        Dim started As Process = Nothing
         If FindProc("nvr stream server pro") = False Then
-            Process.Start(Application.StartupPath & "\NVR Stream Server Pro.exe")
+            started = Process.Start(Application.StartupPath & "\NVR Stream Server Pro.exe")
         End If
-        If FindProc("nvr stream server pro") = False Then
+        If FindProc("nvr stream server pro") = False And started Is Nothing Then
             ' Tag "Stop" marks the server as not running and "Start" as running; the menu text
             ' offers the opposite action. Both branches enable the same three recording items.
             StartStopAllRecordToolStripMenuItem.Tag = "Stop"
