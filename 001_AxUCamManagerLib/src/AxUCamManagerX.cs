@@ -87,7 +87,7 @@ namespace AxUCamManagerLib
 		[Browsable(false)]
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[ComAliasName("System.Int32")]
-		public virtual System.Int32 Window
+		public virtual int Window
 		{
 			get
 			{
@@ -500,9 +500,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("OpenFolder", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string ret = default(string);
-			ret = ocx.OpenFolder(sInitPath);
-			return ret;
+			return ocx.OpenFolder(sInitPath);
 		}
 
 		public virtual void MotionDetect()
@@ -520,9 +518,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("OpenFileDlg", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string ret = default(string);
-			ret = ocx.OpenFileDlg(sFilter);
-			return ret;
+			return ocx.OpenFileDlg(sFilter);
 		}
 
 		public virtual int SnapVideo()
@@ -531,9 +527,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("SnapVideo", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int ret = default(int);
-			ret = ocx.SnapVideo();
-			return ret;
+			return ocx.SnapVideo();
 		}
 
 		public virtual void PlayVideo(int lVal)
@@ -560,9 +554,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("PlayAudio", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int ret = default(int);
-			ret = ocx.PlayAudio();
-			return ret;
+			return ocx.PlayAudio();
 		}
 
 		public virtual void StopAudio()
@@ -580,9 +572,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("TalkOn", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int ret = default(int);
-			ret = ocx.TalkOn();
-			return ret;
+			return ocx.TalkOn();
 		}
 
 		public virtual void TalkOff()
@@ -609,9 +599,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("WavPlay", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int ret = default(int);
-			ret = ocx.WavPlay(sWavFile);
-			return ret;
+			return ocx.WavPlay(sWavFile);
 		}
 
 		public virtual void WavStop()
@@ -629,9 +617,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("CGI_ParamGet", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string ret = default(string);
-			ret = ocx.CGI_ParamGet(sGroup, sName);
-			return ret;
+			return ocx.CGI_ParamGet(sGroup, sName);
 		}
 
 		public virtual int CGI_ParamSet(string sGroup, string sName, string sVal)
@@ -640,9 +626,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("CGI_ParamSet", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int ret = default(int);
-			ret = ocx.CGI_ParamSet(sGroup, sName, sVal);
-			return ret;
+			return ocx.CGI_ParamSet(sGroup, sName, sVal);
 		}
 
 		public virtual void SetLanguage(int lVal)
@@ -714,9 +698,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("GetConfigValue", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string ret = default(string);
-			ret = ocx.GetConfigValue(sName);
-			return ret;
+			return ocx.GetConfigValue(sName);
 		}
 
 		/// <summary>
@@ -729,9 +711,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("SetConfigValue", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int ret = default(int);
-			ret = ocx.SetConfigValue(sName, newVal);
-			return ret;
+			return ocx.SetConfigValue(sName, newVal);
 		}
 
 		public virtual int GetCGIConfig()
@@ -740,9 +720,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("GetCGIConfig", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int ret = default(int);
-			ret = ocx.GetCGIConfig();
-			return ret;
+			return ocx.GetCGIConfig();
 		}
 
 		public virtual int SetCGIConfig()
@@ -751,9 +729,7 @@ namespace AxUCamManagerLib
 			{
 				throw new AxHost.InvalidActiveXStateException("SetCGIConfig", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int ret = default(int);
-			ret = ocx.SetCGIConfig();
-			return ret;
+			return ocx.SetCGIConfig();
 		}
 
 		public virtual void ClearParameter()
@@ -796,7 +772,7 @@ namespace AxUCamManagerLib
 		/// Called by eventMulticaster when the control raises its double-click event. With no
 		/// subscribers the event is dropped.
 		/// </summary>
-		internal void RaiseOnOnCamDBClick(object sender, EventArgs e)
+		internal void RaiseOnCamDBClick(object sender, EventArgs e)
 		{
 			if (onCamDBClickHandler != null)
 			{
@@ -807,7 +783,7 @@ namespace AxUCamManagerLib
 		/// <summary>
 		/// Called by eventMulticaster for right-clicks. With no subscribers nothing happens.
 		/// </summary>
-		internal void RaiseOnOnCamRClick(object sender, EventArgs e)
+		internal void RaiseOnCamRClick(object sender, EventArgs e)
 		{
 			if (onCamRClickHandler != null)
 			{

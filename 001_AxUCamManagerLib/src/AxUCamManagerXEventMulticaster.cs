@@ -17,15 +17,13 @@ namespace AxUCamManagerLib
 
         public virtual void OnCamDBClick()
         {
-            System.EventArgs e = new System.EventArgs();
             // Handlers receive the wrapper control as sender, not this sink.
-            this.parent.RaiseOnOnCamDBClick(this.parent, e);
+            this.parent.RaiseOnCamDBClick(this.parent, new System.EventArgs());
         }
 
         public virtual void OnCamRClick()
         {
-            System.EventArgs e = new System.EventArgs();
-            this.parent.RaiseOnOnCamRClick(this.parent, e);
+            this.parent.RaiseOnCamRClick(this.parent, new System.EventArgs());
         }
     }
 }
