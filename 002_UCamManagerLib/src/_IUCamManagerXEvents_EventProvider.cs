@@ -12,11 +12,9 @@ namespace UCamManagerLib
         private IConnectionPoint m_ConnectionPoint;
         private void Init()
         {
-            var tempConnectionPoint = default(IConnectionPoint);
             // This IID selects the event interface's connection point within the container.
             var iid_ref = new Guid(0xb8044121, 0x07f7, 0x4e9a, 0xaa, 0x3f, 0x6b, 0x4b, 0x6e, 0x8f, 0x18, 0x74);
-            m_ConnectionPointContainer.FindConnectionPoint(ref iid_ref, out tempConnectionPoint);
-            m_ConnectionPoint = (IConnectionPoint)tempConnectionPoint;
+            m_ConnectionPointContainer.FindConnectionPoint(ref iid_ref, out m_ConnectionPoint);
             m_aEventSinkHelpers = new ArrayList();
         }
         public void add_OnCamDBClick(_IUCamManagerXEvents_OnCamDBClickEventHandler handler)
@@ -27,17 +25,15 @@ namespace UCamManagerLib
             {
                 // The connection point is found lazily on the first add and is shared by both
                 // events.
-                if ((m_ConnectionPoint == null))
+                if (m_ConnectionPoint == null)
                 {
                     Init();
                 }
                 // Every add gets its own sink and cookie, even for a handler already added, so
                 // each needs its own Unadvise.
                 var helper = new _IUCamManagerXEvents_SinkHelper();
-                var cookie = 0;
                 // The cookie returned by Advise is stored on the sink because Unadvise needs it.
-                m_ConnectionPoint.Advise(helper, out cookie);
-                helper.m_dwCookie = cookie;
+                m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_OnCamDBClickDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
@@ -53,11 +49,11 @@ namespace UCamManagerLib
             {
                 // The list is null before the first add and after the last remove. Removing then,
                 // or removing an unknown handler, does nothing.
-                if ((this.m_aEventSinkHelpers != null))
+                if (this.m_aEventSinkHelpers != null)
                 {
                     var cnt = this.m_aEventSinkHelpers.Count;
                     var i = 0;
-                    if ((0 < cnt))
+                    if (0 < cnt)
                     {
                         do
                         {
@@ -65,15 +61,14 @@ namespace UCamManagerLib
                             // Each helper carries one delegate, so a null check skips helpers for
                             // the other event. Equals matches the same target and method. Only the
                             // first match is removed, so a handler added twice needs two removes.
-                            if (((helper.m_OnCamDBClickDelegate != null) 
-                                        && helper.m_OnCamDBClickDelegate.Equals(handler)))
+                            if (helper.m_OnCamDBClickDelegate != null && helper.m_OnCamDBClickDelegate.Equals(handler))
                             {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                                 // cnt was taken before RemoveAt, so 1 means the list is now empty:
                                 // the connection point is released and both fields are nulled, and
                                 // the next add calls Init again.
-                                if ((cnt == 1))
+                                if (cnt == 1)
                                 {
                                     Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                     this.m_ConnectionPoint = null;
@@ -81,9 +76,9 @@ namespace UCamManagerLib
                                 }
                                 break;
                             }
-                            i = (i + 1);
+                            i = i + 1;
                         }
-                        while ((i < cnt));
+                        while (i < cnt);
                     }
                 }
             }
@@ -97,14 +92,12 @@ namespace UCamManagerLib
             Monitor.Enter(this);
             try
             {
-                if ((m_ConnectionPoint == null))
+                if (m_ConnectionPoint == null)
                 {
                     Init();
                 }
                 var helper = new _IUCamManagerXEvents_SinkHelper();
-                var cookie = 0;
-                m_ConnectionPoint.Advise(helper, out cookie);
-                helper.m_dwCookie = cookie;
+                m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                 helper.m_OnCamRClickDelegate = handler;
                 m_aEventSinkHelpers.Add(helper);
             }
@@ -118,21 +111,20 @@ namespace UCamManagerLib
             Monitor.Enter(this);
             try
             {
-                if ((this.m_aEventSinkHelpers != null))
+                if (this.m_aEventSinkHelpers != null)
                 {
                     var cnt = this.m_aEventSinkHelpers.Count;
                     var i = 0;
-                    if ((0 < cnt))
+                    if (0 < cnt)
                     {
                         do
                         {
                             var helper = (_IUCamManagerXEvents_SinkHelper)this.m_aEventSinkHelpers[i];
-                            if (((helper.m_OnCamRClickDelegate != null) 
-                                        && helper.m_OnCamRClickDelegate.Equals(handler)))
+                            if (helper.m_OnCamRClickDelegate != null && helper.m_OnCamRClickDelegate.Equals(handler))
                             {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
-                                if ((cnt == 1))
+                                if (cnt == 1)
                                 {
                                     Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                     this.m_ConnectionPoint = null;
@@ -140,9 +132,9 @@ namespace UCamManagerLib
                                 }
                                 break;
                             }
-                            i = (i + 1);
+                            i = i + 1;
                         }
-                        while ((i < cnt));
+                        while (i < cnt);
                     }
                 }
             }
@@ -165,13 +157,13 @@ namespace UCamManagerLib
         public _IUCamManagerXEvents_EventProvider(object container)
         {
             // The cast throws if the object is not a connection point container.
-            this.m_ConnectionPointContainer = ((IConnectionPointContainer)(container));
+            this.m_ConnectionPointContainer = (IConnectionPointContainer)container;
         }
         public void Dispose()
         {
             // Every sink still attached is unadvised and the connection point released, as the
             // last remove does.
-            if ((this.m_ConnectionPoint != null))
+            if (this.m_ConnectionPoint != null)
             {
                 foreach (_IUCamManagerXEvents_SinkHelper helper in this.m_aEventSinkHelpers)
                     this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);

@@ -113,9 +113,9 @@ namespace AxUCamManagerLib
 			return "";
 		}
 
-		public int CGI_ParamSet(string sGroup, string sName, string SVal)
+		public int CGI_ParamSet(string sGroup, string sName, string sVal)
 		{
-			return Get("/cgi/admin/param.cgi?action=update&group=" + Uri.EscapeDataString(sGroup ?? "") + "&" + Uri.EscapeDataString(sName ?? "") + "=" + Uri.EscapeDataString(SVal ?? "")) != null ? 1 : 0;
+			return Get("/cgi/admin/param.cgi?action=update&group=" + Uri.EscapeDataString(sGroup ?? "") + "&" + Uri.EscapeDataString(sName ?? "") + "=" + Uri.EscapeDataString(sVal ?? "")) != null ? 1 : 0;
 		}
 
 		// SnapFileName names a folder; the current picture goes into it as snapshot.jpg.
@@ -170,7 +170,7 @@ namespace AxUCamManagerLib
 				}
 			}
 		}
-		public void AVIRecStart(string SVal) { AVIRecStatus = 1; }
+		public void AVIRecStart(string sVal) { AVIRecStatus = 1; }
 		public void AVIRecEnd() { AVIRecStatus = 0; }
 		public string GetConfigValue(string sName) { return ""; }
 		public int SetConfigValue(string sName, object newVal) { return 0; }
