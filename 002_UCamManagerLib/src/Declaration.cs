@@ -164,7 +164,7 @@ namespace UCamManagerLib {
         [System.Runtime.InteropServices.DispId(144)]
         void putUnavailableMsgCenter([System.Runtime.InteropServices.In] int lPutMsgCenter);
         /// <summary>
-        /// The control's properties, added at the end as the comment above asks.
+        /// The control's properties, after the methods.
         /// </summary>
         [System.Runtime.InteropServices.DispId(-514)]
         bool Enabled { [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] get; [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)] set; }
