@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 4: the database jobs run from their forms (AHERA.mdb and EVENT.mdb through AccessDB) on data
+''' The database jobs run from their forms (AHERA.mdb and EVENT.mdb through AccessDB) on data
 ''' made here. The report data lie on one day at 09:10, 15:10, 15:20 and 17:30; the searches ask for
 ''' 15:00-16:00. User bob (Userno 1, group 1) is given camera 2 only.
 ''' </summary>

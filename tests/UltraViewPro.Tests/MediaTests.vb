@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 7: the media player (AxWindowsMediaPlayer stand-in) in Event Trigger's sound test, in
+''' The media player (AxWindowsMediaPlayer stand-in) in Event Trigger's sound test, in
 ''' Playback and as frmMain's alarm. Camera Cam2 (cameraid 2) records on channel 2; map 1 "Floor 1"
 ''' shows it.
 ''' </summary>
