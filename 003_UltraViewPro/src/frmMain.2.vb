@@ -6,8 +6,8 @@ Partial Public Class frmMain
 
     Private Sub Getdiskinfo()
         'INS: ã¼¬d­ÈHDDŒêÅŸ
-        Dim driveCWin As System.IO.DriveInfo
-        Dim tstr As String
+        Dim recordDrive As System.IO.DriveInfo
+        Dim driveName As String
         ' An empty RecordPath blanks the label and skips the drive lookup entirely.
         If RecordPath = "" Then
             labDisk.Text = ""
@@ -15,27 +15,26 @@ Partial Public Class frmMain
         Else
             ' Keeps everything up to and including the first colon, so "D:\Rec\Cam" gives "D:".
             ' A path with no colon uses its root, so "/home/me/rec" gives "/".
-            tstr = Mid(RecordPath, 1, InStr(RecordPath, ":"))
-            If tstr = "" Then tstr = IO.Path.GetPathRoot(RecordPath)
+            driveName = Mid(RecordPath, 1, InStr(RecordPath, ":"))
+            If driveName = "" Then driveName = IO.Path.GetPathRoot(RecordPath)
         End If
 
         ' Any failure from the drive lookup shows the "??:   GB" placeholder instead of raising.
         Try
-            driveCWin = My.Computer.FileSystem.GetDriveInfo(tstr)
+            recordDrive = My.Computer.FileSystem.GetDriveInfo(driveName)
             ' Free bytes are divided by 1024 three times. CInt then rounds half to even:
             ' 53,687,091,200 bytes shows "D: 50GB", and 1,610,612,736 bytes (1.5) shows "D: 2GB".
-            labDisk.Text = tstr & " " & CInt(driveCWin.TotalFreeSpace / 1024 / 1024 / 1024) & "GB"
+            labDisk.Text = driveName & " " & CInt(recordDrive.TotalFreeSpace / 1024 / 1024 / 1024) & "GB"
         Catch ex As Exception
-            tstr = "??:   GB"
-            labDisk.Text = tstr
+            labDisk.Text = "??:   GB"
         End Try
     End Sub
 
     ''' <summary>
-    ''' Shows map mid with its title and background file, places one marker per permitted camera,
-    ''' then shows Panel3 on top.
+    ''' Shows map mapId with its title and background file, places one marker per permitted
+    ''' camera, then shows Panel3 on top.
     ''' </summary>
-    Private Sub LoadMapbyid(ByVal mid As Integer, ByVal mname As String, ByVal mpath As String)
+    Private Sub LoadMapbyid(ByVal mapId As Integer, ByVal mapName As String, ByVal mapPath As String)
         ' All 32 markers are hidden first so cameras from the previously shown map do not stay
         ' visible.
         Cam1.Visible = False
@@ -71,10 +70,10 @@ Partial Public Class frmMain
         Cam31.Visible = False
         Cam32.Visible = False
 
-        EMAPSQNO = mid
-        LabEmapname.Text = GL("map_name", "MAP Name") & " : " & mname
+        EMAPSQNO = mapId
+        LabEmapname.Text = GL("map_name", "MAP Name") & " : " & mapName
 
-        EMAPPAth = mpath
+        EMAPPAth = mapPath
         ' A missing map file clears the background instead of failing, so the markers still appear
         ' on a blank panel. The previous map's image is released with its file.
         If Panel16.BackgroundImage IsNot Nothing Then Panel16.BackgroundImage.Dispose()
@@ -88,7 +87,7 @@ Partial Public Class frmMain
         'get camxy
         Dim rs As DataTable
         Dim mySQL As String
-        Dim mydb4 As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
 
         mySQL = "select * from vEMAPSET where ms_mp_sqno=" & EMAPSQNO & " "
         ' Only "admin" sees every camera on the map. Other users get only cameras listed for
@@ -99,20 +98,18 @@ Partial Public Class frmMain
         ' Rows are placed in ms_sqno order. If two rows share an nvrcam value, the later row
         ' decides that marker's position and tooltip.
         mySQL = mySQL & " order by ms_sqno"
-        rs = mydb4.GetDataTable(mySQL)
+        rs = db.GetDataTable(mySQL)
         ' When no rows come back, every marker stays hidden, but the map panel is still shown
         ' below.
         If rs.Rows.Count = 0 Then
         Else
             Dim camname As String
             Dim mcamid As String
-            Dim tmpname As String
             For i = 0 To rs.Rows.Count - 1
                 mcamid = rs.Rows(i)("ms_camid")
                 ' The tooltip is the two-digit channel, a colon, then the camera name: channel 5
                 ' "Gate" gives "05:Gate", and channel 12 gives "12:...".
-                tmpname = Format(rs.Rows(i)("nvrcam"), "00") & ":" & rs.Rows(i)("cameraName")
-                camname = tmpname
+                camname = Format(rs.Rows(i)("nvrcam"), "00") & ":" & rs.Rows(i)("cameraName")
                 ' The nvrcam value picks the PictureBox: 1 to 32 map to Cam1 to Cam32. Any other
                 ' value places no marker.
                 Select Case CInt(rs.Rows(i)("nvrcam"))
@@ -280,7 +277,7 @@ Partial Public Class frmMain
             Next
         End If
         ' The connection is closed only after all rows have been read into markers.
-        mydb4.CloseDB()
+        db.CloseDB()
 
         ' Each resolution sets a fixed panel size and an offset from dtw and dth. Any other value
         ' keeps Panel3's current bounds but still shows it.
@@ -306,39 +303,39 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Opens the map that holds the camera stored at index camid of dev_camid. camid must be within
-    ''' the bounds of dev_camid.
+    ''' Opens the map that holds the camera stored at index devIndex of dev_camid. devIndex must be
+    ''' within the bounds of dev_camid.
     ''' </summary>
-    Private Sub LinkEMAP(ByVal camid As Integer)
-        Dim tmpcamid As Integer = 0
+    Private Sub LinkEMAP(ByVal devIndex As Integer)
+        Dim cameraId As Integer = 0
 
-        If dev_camid(camid) <> 0 Then
-            tmpcamid = dev_camid(camid)
+        If dev_camid(devIndex) <> 0 Then
+            cameraId = dev_camid(devIndex)
         Else
-            tmpcamid = 0
+            cameraId = 0
         End If
 
         ' A zero entry means no camera at that index, so no map is opened and no database
         ' connection is made.
-        If tmpcamid > 0 Then
-            Dim rsm As DataTable
-            Dim mySQL2 As String
-            Dim Mdb4 As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
+        If cameraId > 0 Then
+            Dim rs As DataTable
+            Dim mySQL As String
+            Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
             ' This lookup is not filtered by user. LoadMapbyid applies the user filter when it
             ' places the markers.
-            mySQL2 = "select * from vemapset where cameraid=" & tmpcamid
-            rsm = Mdb4.GetDataTable(mySQL2)
+            mySQL = "select * from vemapset where cameraid=" & cameraId
+            rs = db.GetDataTable(mySQL)
 
             ' Only the first returned row is used, so for a camera on several maps the row order
             ' decides which map opens. When no row matches, the current map stays as it is.
-            If rsm.Rows.Count > 0 Then
-                Dim mid As Integer = rsm.Rows(0).Item("mp_sqno")
-                Dim mname As String = rsm.Rows(0).Item("mp_title")
-                Dim mpath As String = rsm.Rows(0).Item("mp_file")
-                LoadMapbyid(mid, mname, mpath)
+            If rs.Rows.Count > 0 Then
+                Dim mapId As Integer = rs.Rows(0).Item("mp_sqno")
+                Dim mapName As String = rs.Rows(0).Item("mp_title")
+                Dim mapPath As String = rs.Rows(0).Item("mp_file")
+                LoadMapbyid(mapId, mapName, mapPath)
             End If
 
-            Mdb4.CloseDB()
+            db.CloseDB()
         End If
     End Sub
 
@@ -346,7 +343,7 @@ Partial Public Class frmMain
         Dim rs As DataTable
         Dim i As Integer
         Dim mySQL As String
-        Dim mydb3 As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
 
         ' Counts rows per group in vGroupcamera. For non-admin users the filter runs before
         ' grouping, so only permitted cameras are counted. A group with none of them does not
@@ -358,7 +355,7 @@ Partial Public Class frmMain
         mySQL = mySQL & " group by Groupid,Groupname "
 
         mySQL = mySQL & " order by Groupid"
-        rs = mydb3.GetDataTable(mySQL)
+        rs = db.GetDataTable(mySQL)
 
         ' Clear removes columns as well as items, so the three columns are added again on every
         ' call.
@@ -375,7 +372,7 @@ Partial Public Class frmMain
             MenuGroupList.Items(i).SubItems.Add(rs.Rows(i)("GroupName"))
             MenuGroupList.Items(i).SubItems.Add(rs.Rows(i)("CameraTotal"))
         Next
-        mydb3.CloseDB()
+        db.CloseDB()
         ' Column widths are fitted after the rows are filled, so they follow the actual content.
         MyAutoFitListView(MenuGroupList)
     End Sub
