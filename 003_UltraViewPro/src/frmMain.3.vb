@@ -6,12 +6,12 @@ Partial Public Class frmMain
     ''' picture so no map shows until one is chosen.
     ''' </summary>
     Private Sub GetMapData()
-        Dim mySQL As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim MyDT As DataTable
         Dim I As Integer
         Dim SQL As String
         SQL = "select mp_sqno as Mapid,mp_title as MapName,mp_file as Picture  from EMAP order by mp_sqno"
-        MyDT = mySQL.GetDataTable(SQL)
+        MyDT = db.GetDataTable(SQL)
         LabEmapname.Text = GL("map_name", "Map Name") & ":"
         MAPList1.Clear()
         MAPList1.View = View.Details
@@ -40,7 +40,7 @@ Partial Public Class frmMain
 
         Next
 
-        mySQL.CloseDB()
+        db.CloseDB()
         MyAutoFitListView(MAPList1)
         MyAutoFitListView(MAPList2)
         Cam1.Visible = False
@@ -133,9 +133,9 @@ Partial Public Class frmMain
             End If
         Next
 
-        Dim mySQL As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim MyDT As DataTable
-        Dim SQL, strchn, strname, chname As String
+        Dim SQL, strchn, chname As String
         Dim nvrcam As Integer
         SQL = "select * from vEMAPSET where ms_mp_sqno=" & EMAPSQNO & " "
         ' Any login other than admin sees only the cameras listed for its user number in
@@ -144,7 +144,7 @@ Partial Public Class frmMain
             SQL = SQL & " and cameraid in (select cameraid from usercamera where userno=" & LoginUserno & ") "
         End If
         SQL = SQL & " order by ms_sqno"
-        MyDT = mySQL.GetDataTable(SQL)
+        MyDT = db.GetDataTable(SQL)
         ' With no rows no icon is shown, but the map picture and panel are still updated below.
         If MyDT.Rows.Count = 0 Then
         Else
@@ -152,8 +152,7 @@ Partial Public Class frmMain
                 strchn = MyDT.Rows(I).Item("ms_camid")
                 ' The tooltip is the two-digit camera number, a colon and the camera name, e.g.
                 ' nvrcam 5 and name "Lobby" give "05:Lobby".
-                strname = Format(MyDT.Rows(I).Item("nvrcam"), "00") & ":" & MyDT.Rows(I).Item("cameraName")
-                chname = strname
+                chname = Format(MyDT.Rows(I).Item("nvrcam"), "00") & ":" & MyDT.Rows(I).Item("cameraName")
                 nvrcam = MyDT.Rows(I).Item("nvrcam")
                 ' Each nvrcam number owns one fixed picture box, so values outside 1 to 32 match
                 ' no case and get no icon. If two rows share an nvrcam, the later one in ms_sqno
@@ -326,7 +325,7 @@ Partial Public Class frmMain
             Next
         End If
 
-        mySQL.CloseDB()
+        db.CloseDB()
 
         ' Without this check Image.FromFile would throw on a missing map file; instead the panel
         ' is left without a background. The previous map's image is released with its file.
@@ -371,11 +370,11 @@ Partial Public Class frmMain
         ' Errors while looking up settings, playing sound or switching maps are caught and
         ' dropped, so a camera event never raises out of this method.
         Try
-            Dim mySQL As New AccessDB(DBNewPath & "\EVENT.mdb", "<db-password>")
+            Dim db As New AccessDB(DBNewPath & "\EVENT.mdb", "<db-password>")
             Dim MyDT As DataTable
             Dim SQL As String
             SQL = "select * from Cam_Event where el_ch_id=" & cid
-            MyDT = mySQL.GetDataTable(SQL)
+            MyDT = db.GetDataTable(SQL)
 
             ' Only the first settings row for the channel is used.
             If MyDT.Rows.Count > 0 Then
@@ -399,7 +398,7 @@ Partial Public Class frmMain
 
 
             End If
-            mySQL.CloseDB()
+            db.CloseDB()
         Catch ex As Exception
 
         End Try
