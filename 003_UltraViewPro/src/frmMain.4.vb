@@ -11,9 +11,9 @@ Partial Public Class frmMain
         Dim TMPtb, tb As DataTable
         Dim i, cnt As Integer
         Dim sStr As String
-        Dim db1 As AccessDB
-        Dim tb1 As DataTable
-        Dim vv As String
+        Dim userDb As AccessDB
+        Dim userCameras As DataTable
+        Dim cameraIds As String
         Try
             db = New AccessDB(DBNewPath & "\EVENT.mdb", "<db-password>")
 
@@ -30,18 +30,18 @@ Partial Public Class frmMain
             ' Users other than admin only see events for the cameras listed for them in
             ' usercamera.
             If LoginID <> "admin" Then
-                db1 = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
-                vv = ""
+                userDb = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
+                cameraIds = ""
                 ' Builds a comma-separated id list, e.g. rows 3, 7, 12 give "3,7,12". The comma is
                 ' added only between items, never after the last one.
-                tb1 = db1.GetDataTable("select cameraid from usercamera where userno=" & LoginUserno)
-                For i = 0 To tb1.Rows.Count - 1
-                    vv = vv & tb1.Rows(i)("cameraid")
-                    If i < tb1.Rows.Count - 1 Then vv = vv & ","
+                userCameras = userDb.GetDataTable("select cameraid from usercamera where userno=" & LoginUserno)
+                For i = 0 To userCameras.Rows.Count - 1
+                    cameraIds = cameraIds & userCameras.Rows(i)("cameraid")
+                    If i < userCameras.Rows.Count - 1 Then cameraIds = cameraIds & ","
                 Next
-                db1.CloseDB()
+                userDb.CloseDB()
 
-                sStr = sStr & " and el_cam_sqno in (" & vv & ") "
+                sStr = sStr & " and el_cam_sqno in (" & cameraIds & ") "
             End If
             sStr = sStr & " and (el_motion=1 or el_motion=2 or el_motion=3 or el_rec=1 or el_connect=1 or el_di1=1 or el_hd=1)"
 
