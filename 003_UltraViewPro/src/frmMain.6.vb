@@ -360,7 +360,7 @@ Partial Public Class frmMain
                 ' Timer4 is paused during the swap. Below, it is re-enabled only when LabSwitch
                 ' shows text.
                 Timer4.Enabled = False
-                Dim ptr As Integer, n As Integer
+                Dim frameRate As Integer, n As Integer
                 n = CType(sender, ToolStripMenuItem).Tag
                 '--------------------------------
                 CameraX = dd(Cameraindex).X
@@ -369,32 +369,32 @@ Partial Public Class frmMain
                 CameraHeight = dd(Cameraindex).Height
                 dd(Cameraindex).StopVideo()
                 dd(Cameraindex).Visible = False
-                ' The stream argument depends on the current layout. Only nowSplit 1 to 8 is
-                ' mapped, so any other value, such as 12 or 16, passes 0.
+                ' The frame rate depends on the current layout. Only nowSplit 1 to 8 is mapped,
+                ' so any other value, such as 12 or 16, passes 0.
                 Select Case nowSplit
                     Case 1
-                        ptr = 30
+                        frameRate = 30
                     Case 2
-                        ptr = 15
+                        frameRate = 15
                     Case 3
-                        ptr = 6
+                        frameRate = 6
                     Case 4
-                        ptr = 3
+                        frameRate = 3
                     Case 5
-                        ptr = 2
+                        frameRate = 2
                     Case 6
-                        ptr = 1
+                        frameRate = 1
                     Case 7
-                        ptr = 1
+                        frameRate = 1
                     Case 8
-                        ptr = 1
+                        frameRate = 1
                 End Select
                 ' Tile and device are indexed separately: the tile is dd(Cameraindex) and all
                 ' connection data comes from device n.
-                dd(Cameraindex).PlayVideo2(CameraX, CameraY, CameraWidth, CameraHeight, dev_dm(n), dev_ip(n), dev_port(n), dev_uid(n), dev_pwd(n), dev_txt1(n), Panel1, ptr, dev_format(n))
+                dd(Cameraindex).PlayVideo2(CameraX, CameraY, CameraWidth, CameraHeight, dev_dm(n), dev_ip(n), dev_port(n), dev_uid(n), dev_pwd(n), dev_txt1(n), Panel1, frameRate, dev_format(n))
                 ToolTip1.SetToolTip(pp(Cameraindex), GL("camera_name", "Camera Name") & ": " & dev_title(n) & vbCrLf & "IP: " & dev_ip(n) & vbCrLf & "Port: " & dev_port(n))
                 dd(Cameraindex).Visible = True
-                ' Waits about five Timer2 periods so the new stream can start before an auto tour
+                ' Waits about six Timer2 periods so the new stream can start before an auto tour
                 ' may resume.
                 MySleep(5)
                 If LabSwitch.Text = "" Then Timer4.Enabled = False Else Timer4.Enabled = True
@@ -416,8 +416,8 @@ Partial Public Class frmMain
                 CameraY = dd(Cameraindex).Y
                 CameraWidth = dd(Cameraindex).Width
                 CameraHeight = dd(Cameraindex).Height
-                ' In the 12 and 16 layouts the clicked camera is also replayed in d13 with stream
-                ' argument 7. Meanwhile iconc_Click is -1 and is set back to 0 afterwards.
+                ' In the 12 and 16 layouts the clicked camera is also replayed in d13 at frame
+                ' rate 7. Meanwhile iconc_Click is -1 and is set back to 0 afterwards.
                 If nowSplit = 16 Or nowSplit = 12 Then
                     iconc_Click = -1
                     ' d13's own bounds are used here, overwriting the clicked tile's bounds read
