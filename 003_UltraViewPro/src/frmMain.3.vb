@@ -405,10 +405,10 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Resets the control count to zero for a fresh event list.
+    ''' Resets the last event row count to zero for a fresh event list.
     ''' </summary>
     Private Sub InitEventList()
-        OldControlCnt = 0
+        LastEventRowCount = 0
     End Sub
 
 

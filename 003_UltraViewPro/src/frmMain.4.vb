@@ -86,7 +86,7 @@ Partial Public Class frmMain
                     End If
                 Next
 
-                OldControlCnt = TMPtb.Rows.Count
+                LastEventRowCount = TMPtb.Rows.Count
             Else
                 ' With no rows at all, every flag is cleared and playing audio is stopped. If some
                 ' rows remain, audio is left as it is.

@@ -75,7 +75,7 @@ Partial Public Class frmMain
     ''' </summary>
     Dim label2 As System.Windows.Forms.Label
 
-    Dim OldControlCnt As Integer
+    Dim LastEventRowCount As Integer
     Dim NextPage As Integer
     Dim PrePage As Integer
     Dim d13 As Video
