@@ -233,39 +233,39 @@ Partial Public Class frmMain
     ''' without calling SetVideo2 again.
     ''' </summary>
     Private Sub ChangeViewSize()
-        Dim i, Y, Z As Integer
+        Dim i, perPage, ch As Integer
 
-        Dim x, x2 As Integer
-        Dim y1, y2 As Integer
+        Dim tileLeft, tileWidth As Integer
+        Dim tileTop, tileHeight As Integer
 
         ' Splits 1 to 8 are square grids of nowSplit × nowSplit tiles. Page Page shows channels
-        ' (Page - 1) * Y through (Page - 1) * Y + Y - 1, and slots at or beyond nowCh are skipped.
+        ' (Page - 1) * perPage through Page * perPage - 1, and slots at or beyond nowCh are skipped.
         If nowSplit >= 1 And nowSplit <= 8 Then
-            Y = nowSplit * nowSplit
+            perPage = nowSplit * nowSplit
             colCh = nowSplit
             colPage = Page
 
-            For i = 0 To Y - 1
-                Z = (Page - 1) * Y + i
-                If Z < nowCh Then
-                    x = (i Mod colCh) * (Panel1.Width \ colCh) + 1
-                    y1 = (i \ colCh) * (Panel1.Height \ colCh) + 1
-                    x2 = Panel1.Width \ colCh
-                    y2 = Panel1.Height \ colCh
+            For i = 0 To perPage - 1
+                ch = (Page - 1) * perPage + i
+                If ch < nowCh Then
+                    tileLeft = (i Mod colCh) * (Panel1.Width \ colCh) + 1
+                    tileTop = (i \ colCh) * (Panel1.Height \ colCh) + 1
+                    tileWidth = Panel1.Width \ colCh
+                    tileHeight = Panel1.Height \ colCh
                     ' Tile sizes are rounded down to even. A 1001-pixel panel split 3 ways gives
-                    ' 333, sent as 332, while x still steps by 333.
-                    If x2 Mod 2 = 1 Then
-                        x2 -= 1
+                    ' 333, sent as 332, while tileLeft still steps by 333.
+                    If tileWidth Mod 2 = 1 Then
+                        tileWidth -= 1
                     End If
-                    If y2 Mod 2 = 1 Then
-                        y2 -= 1
+                    If tileHeight Mod 2 = 1 Then
+                        tileHeight -= 1
                     End If
-                    dd(Z).ChangeSize2(x, y1, x2, y2, dev_format(Z))
+                    dd(ch).ChangeSize2(tileLeft, tileTop, tileWidth, tileHeight, dev_format(ch))
                     ' The corner icon is moved only for splits 1 to 4, the only splits for which
                     ' DisplayVideo2 shows it.
                     If nowSplit <> 5 And nowSplit <> 6 And nowSplit <> 7 And nowSplit <> 8 Then
-                        pp(Z).Left = x + x2 - pp(Z).Width
-                        pp(Z).Top = y1
+                        pp(ch).Left = tileLeft + tileWidth - pp(ch).Width
+                        pp(ch).Top = tileTop
                     End If
                 End If
             Next
@@ -273,175 +273,175 @@ Partial Public Class frmMain
         ' Split 12 places 12 tiles round the edge of a 4 × 4 grid and leaves the middle 2 × 2
         ' cells to d13. The Select Case replaces the grid position computed above for each tile.
         If nowSplit = 12 Then
-            Y = 12
+            perPage = 12
             colCh = 4
             colPage = Page
-            For i = 0 To Y - 1
-                Z = (Page - 1) * Y + i
-                If Z < nowCh Then
-                    x = (i Mod colCh) * (Panel1.Width \ colCh) + 1
-                    y1 = (i \ colCh) * (Panel1.Height \ colCh) + 1
-                    x2 = Panel1.Width \ colCh
-                    y2 = Panel1.Height \ colCh
-                    If x2 Mod 2 = 1 Then
-                        x2 -= 1
+            For i = 0 To perPage - 1
+                ch = (Page - 1) * perPage + i
+                If ch < nowCh Then
+                    tileLeft = (i Mod colCh) * (Panel1.Width \ colCh) + 1
+                    tileTop = (i \ colCh) * (Panel1.Height \ colCh) + 1
+                    tileWidth = Panel1.Width \ colCh
+                    tileHeight = Panel1.Height \ colCh
+                    If tileWidth Mod 2 = 1 Then
+                        tileWidth -= 1
                     End If
-                    If y2 Mod 2 = 1 Then
-                        y2 -= 1
+                    If tileHeight Mod 2 = 1 Then
+                        tileHeight -= 1
                     End If
                     Select Case i
                         Case 0
-                            x = 1
-                            y1 = 1
+                            tileLeft = 1
+                            tileTop = 1
                         Case 1
-                            ' Tiles step by the even-rounded size plus one pixel, so with x2 = 250
+                            ' Tiles step by the even-rounded size plus one pixel, so with tileWidth = 250
                             ' the second column starts at 252.
-                            x = 1 + (x2 + 1) * 1
-                            y1 = 1
+                            tileLeft = 1 + (tileWidth + 1) * 1
+                            tileTop = 1
                         Case 2
-                            x = 1 + (x2 + 1) * 2
-                            y1 = 1
+                            tileLeft = 1 + (tileWidth + 1) * 2
+                            tileTop = 1
                         Case 3
-                            x = 1 + (x2 + 1) * 3
-                            y1 = 1
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1
                         Case 4
-                            x = 1
-                            y1 = 1 + (y2 + 1) * 1
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 1
                         Case 5
-                            x = 1 + (x2 + 1) * 3
-                            y1 = 1 + (y2 + 1) * 1
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1 + (tileHeight + 1) * 1
                         Case 6
-                            x = 1
-                            y1 = 1 + (y2 + 1) * 2
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 2
                         Case 7
-                            x = 1 + (x2 + 1) * 3
-                            y1 = 1 + (y2 + 1) * 2
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1 + (tileHeight + 1) * 2
                         Case 8
-                            x = 1
-                            y1 = 1 + (y2 + 1) * 3
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 9
-                            x = 1 + (x2 + 1) * 1
-                            y1 = 1 + (y2 + 1) * 3
+                            tileLeft = 1 + (tileWidth + 1) * 1
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 10
-                            x = 1 + (x2 + 1) * 2
-                            y1 = 1 + (y2 + 1) * 3
+                            tileLeft = 1 + (tileWidth + 1) * 2
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 11
-                            x = 1 + (x2 + 1) * 3
-                            y1 = 1 + (y2 + 1) * 3
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1 + (tileHeight + 1) * 3
                     End Select
-                    dd(Z).ChangeSize2(x, y1, x2, y2, dev_format(Z))
-                    pp(Z).Left = x + x2 - pp(Z).Width
-                    pp(Z).Top = y1
+                    dd(ch).ChangeSize2(tileLeft, tileTop, tileWidth, tileHeight, dev_format(ch))
+                    pp(ch).Left = tileLeft + tileWidth - pp(ch).Width
+                    pp(ch).Top = tileTop
                 End If
             Next
-            ' After the loop Z is the page's last slot. It is clamped to the last channel so
-            ' dev_format(Z) stays in range, and d13 uses that channel's format.
-            If Z >= nowCh Then
-                Z = nowCh - 1
+            ' After the loop ch is the page's last slot. It is clamped to the last channel so
+            ' dev_format(ch) stays in range, and d13 uses that channel's format.
+            If ch >= nowCh Then
+                ch = nowCh - 1
             End If
-            x = 1 + (x2 + 1) * 1
-            y1 = 1 + (y2 + 1) * 1
-            ' d13 spans two tiles plus the gap between them: with x2 = 250 it is 502 wide and
+            tileLeft = 1 + (tileWidth + 1) * 1
+            tileTop = 1 + (tileHeight + 1) * 1
+            ' d13 spans two tiles plus the gap between them: with tileWidth = 250 it is 502 wide and
             ' starts at 252.
-            x2 = (x2 + 1) * 2
-            y2 = (y2 + 1) * 2
-            If x2 Mod 2 = 1 Then
-                x2 -= 1
+            tileWidth = (tileWidth + 1) * 2
+            tileHeight = (tileHeight + 1) * 2
+            If tileWidth Mod 2 = 1 Then
+                tileWidth -= 1
             End If
-            If y2 Mod 2 = 1 Then
-                y2 -= 1
+            If tileHeight Mod 2 = 1 Then
+                tileHeight -= 1
             End If
-            d13.ChangeSize2(x, y1, x2, y2, dev_format(Z))
+            d13.ChangeSize2(tileLeft, tileTop, tileWidth, tileHeight, dev_format(ch))
         End If
         ' Split 16 uses a 5 × 5 grid, with 16 tiles round the edge and the 3 × 3 centre left to
         ' d13.
         If nowSplit = 16 Then
-            Y = 16 : colCh = 5 : colPage = Page
+            perPage = 16 : colCh = 5 : colPage = Page
             Dim nowHk As Integer = 3
-            For i = 0 To Y - 1
-                Z = (Page - 1) * Y + i
-                If Z < nowCh Then
+            For i = 0 To perPage - 1
+                ch = (Page - 1) * perPage + i
+                If ch < nowCh Then
                     nowHk = 3
-                    x = (i Mod colCh) * (Panel1.Width \ colCh) + 1
-                    y1 = (i \ colCh) * (Panel1.Height \ colCh) + 1
-                    x2 = Panel1.Width \ colCh
-                    y2 = Panel1.Height \ colCh
-                    If x2 Mod 2 = 1 Then
-                        x2 -= 1
+                    tileLeft = (i Mod colCh) * (Panel1.Width \ colCh) + 1
+                    tileTop = (i \ colCh) * (Panel1.Height \ colCh) + 1
+                    tileWidth = Panel1.Width \ colCh
+                    tileHeight = Panel1.Height \ colCh
+                    If tileWidth Mod 2 = 1 Then
+                        tileWidth -= 1
                     End If
-                    If y2 Mod 2 = 1 Then
-                        y2 -= 1
+                    If tileHeight Mod 2 = 1 Then
+                        tileHeight -= 1
                     End If
                     Select Case i
                         Case 0
-                            x = 1
-                            y1 = 1
+                            tileLeft = 1
+                            tileTop = 1
                         Case 1
-                            x = 1 + (x2 + 1) * 1
-                            y1 = 1
+                            tileLeft = 1 + (tileWidth + 1) * 1
+                            tileTop = 1
                         Case 2
-                            x = 1 + (x2 + 1) * 2
-                            y1 = 1
+                            tileLeft = 1 + (tileWidth + 1) * 2
+                            tileTop = 1
                         Case 3
-                            x = 1 + (x2 + 1) * 3
-                            y1 = 1
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1
                         Case 4
-                            x = 1 + (x2 + 1) * 4
-                            y1 = 1
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1
                         Case 5
-                            x = 1
-                            y1 = 1 + (y2 + 1) * 1
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 1
                         Case 6
-                            x = 1 + (x2 + 1) * 4
-                            y1 = 1 + (y2 + 1) * 1
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1 + (tileHeight + 1) * 1
                         Case 7
-                            x = 1
-                            y1 = 1 + (y2 + 1) * 2
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 2
                         Case 8
-                            x = 1 + (x2 + 1) * 4
-                            y1 = 1 + (y2 + 1) * 2
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1 + (tileHeight + 1) * 2
                         Case 9
-                            x = 1
-                            y1 = 1 + (y2 + 1) * 3
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 10
-                            x = 1 + (x2 + 1) * 4
-                            y1 = 1 + (y2 + 1) * 3
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 11
-                            x = 1
-                            y1 = 1 + (y2 + 1) * 4
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 4
                         Case 12
-                            x = 1 + (x2 + 1) * 1
-                            y1 = 1 + (y2 + 1) * 4
+                            tileLeft = 1 + (tileWidth + 1) * 1
+                            tileTop = 1 + (tileHeight + 1) * 4
                         Case 13
-                            x = 1 + (x2 + 1) * 2
-                            y1 = 1 + (y2 + 1) * 4
+                            tileLeft = 1 + (tileWidth + 1) * 2
+                            tileTop = 1 + (tileHeight + 1) * 4
                         Case 14
-                            x = 1 + (x2 + 1) * 3
-                            y1 = 1 + (y2 + 1) * 4
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1 + (tileHeight + 1) * 4
                         Case 15
-                            x = 1 + (x2 + 1) * 4
-                            y1 = 1 + (y2 + 1) * 4
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1 + (tileHeight + 1) * 4
                     End Select
-                    dd(Z).ChangeSize2(x, y1, x2, y2, dev_format(Z))
-                    pp(Z).Left = x + x2 - pp(Z).Width
-                    pp(Z).Top = y1
+                    dd(ch).ChangeSize2(tileLeft, tileTop, tileWidth, tileHeight, dev_format(ch))
+                    pp(ch).Left = tileLeft + tileWidth - pp(ch).Width
+                    pp(ch).Top = tileTop
                 End If
             Next
-            If Z >= nowCh Then
-                Z = nowCh - 1
+            If ch >= nowCh Then
+                ch = nowCh - 1
             End If
-            x = 1 + (x2 + 1) * 1
-            y1 = 1 + (y2 + 1) * 1
-            ' Three tiles plus gaps: with x2 = 200 the centre view is 603, rounded down to 602.
-            x2 = (x2 + 1) * 3
-            y2 = (y2 + 1) * 3
-            If x2 Mod 2 = 1 Then
-                x2 -= 1
+            tileLeft = 1 + (tileWidth + 1) * 1
+            tileTop = 1 + (tileHeight + 1) * 1
+            ' Three tiles plus gaps: with tileWidth = 200 the centre view is 603, rounded down to 602.
+            tileWidth = (tileWidth + 1) * 3
+            tileHeight = (tileHeight + 1) * 3
+            If tileWidth Mod 2 = 1 Then
+                tileWidth -= 1
             End If
-            If y2 Mod 2 = 1 Then
-                y2 -= 1
+            If tileHeight Mod 2 = 1 Then
+                tileHeight -= 1
             End If
-            d13.ChangeSize2(x, y1, x2, y2, dev_format(Z))
+            d13.ChangeSize2(tileLeft, tileTop, tileWidth, tileHeight, dev_format(ch))
         End If
 
     End Sub
@@ -466,66 +466,66 @@ Partial Public Class frmMain
             d13.Visible = False
         End If
 
-        Dim Y, n, nowHk As Integer
-        Dim x, y1, x2, y2 As Integer
-        Y = split * split
+        Dim perPage, ch, frameRate As Integer
+        Dim tileLeft, tileTop, tileWidth, tileHeight As Integer
+        perPage = split * split
         colCh = split
         colPage = Page
-        ' The value passed to SetVideo2 falls as tiles get smaller: 30 for one or two per row, 15
+        ' The frame rate passed to SetVideo2 falls as tiles get smaller: 30 for one or two per row, 15
         ' for 3, 8 for 4, 3 for 5, and 1 for 6 to 8. Any other split keeps 5.
-        nowHk = 5
-        For i As Integer = 0 To Y - 1
-            n = (Page - 1) * Y + i
-            If n < nowCh Then
+        frameRate = 5
+        For i As Integer = 0 To perPage - 1
+            ch = (Page - 1) * perPage + i
+            If ch < nowCh Then
                 Select Case split
                     Case 1
-                        nowHk = 30
+                        frameRate = 30
                     Case 2
-                        nowHk = 30
+                        frameRate = 30
                     Case 3
-                        nowHk = 15
+                        frameRate = 15
                     Case 4
-                        nowHk = 8
+                        frameRate = 8
                     Case 5
-                        nowHk = 3
+                        frameRate = 3
                     Case 6
-                        nowHk = 1
+                        frameRate = 1
                     Case 7
-                        nowHk = 1
+                        frameRate = 1
                     Case 8
-                        nowHk = 1
+                        frameRate = 1
                 End Select
                 ' Geometry comes from sender through late binding, while ChangeViewSize later
                 ' measures Panel1. Both must be the same size for tiles to line up.
-                x = (i Mod colCh) * (sender.Width \ colCh) + 1
-                y1 = (i \ colCh) * (sender.Height \ colCh) + 1
+                tileLeft = (i Mod colCh) * (sender.Width \ colCh) + 1
+                tileTop = (i \ colCh) * (sender.Height \ colCh) + 1
 
-                x2 = sender.Width \ colCh
-                y2 = sender.Height \ colCh
-                If x2 Mod 2 = 1 Then
-                    x2 -= 1
+                tileWidth = sender.Width \ colCh
+                tileHeight = sender.Height \ colCh
+                If tileWidth Mod 2 = 1 Then
+                    tileWidth -= 1
                 End If
-                If y2 Mod 2 = 1 Then
-                    y2 -= 1
+                If tileHeight Mod 2 = 1 Then
+                    tileHeight -= 1
                 End If
 
-                dd(n).SetVideo2(dev_dm(n), dev_ip(n), dev_port(n), dev_uid(n), dev_pwd(n), x, y1, x2, y2, nowHk, dev_format(n))
-                dd(n).Visible = True
+                dd(ch).SetVideo2(dev_dm(ch), dev_ip(ch), dev_port(ch), dev_uid(ch), dev_pwd(ch), tileLeft, tileTop, tileWidth, tileHeight, frameRate, dev_format(ch))
+                dd(ch).Visible = True
 
                 ' This tests nowSplit, not split, so nowSplit must already hold the new split
                 ' before the call.
                 If nowSplit <= 4 Then
-                    pp(n).Load(imgPath & "ball_i2.png")
-                    pp(n).Visible = True
+                    pp(ch).Load(imgPath & "ball_i2.png")
+                    pp(ch).Visible = True
                     ' AutoSize is set before Width is read, so the icon's right edge lines up with
                     ' the tile's right edge.
-                    pp(n).SizeMode = PictureBoxSizeMode.AutoSize
-                    pp(n).Left = x + x2 - pp(n).Width
-                    pp(n).Top = y1
-                    ' Tag holds the channel index n for this icon.
-                    pp(n).Tag = n
-                    ToolTip1.SetToolTip(pp(n), Module1.GL("camera_name", "Camera Name") & ": " & dev_title(n) & vbCrLf & "IP: " & dev_ip(n) & vbCrLf & "Port: " & CStr(dev_port(n)))
-                    pp(n).BringToFront()
+                    pp(ch).SizeMode = PictureBoxSizeMode.AutoSize
+                    pp(ch).Left = tileLeft + tileWidth - pp(ch).Width
+                    pp(ch).Top = tileTop
+                    ' Tag holds the channel index ch for this icon.
+                    pp(ch).Tag = ch
+                    ToolTip1.SetToolTip(pp(ch), Module1.GL("camera_name", "Camera Name") & ": " & dev_title(ch) & vbCrLf & "IP: " & dev_ip(ch) & vbCrLf & "Port: " & CStr(dev_port(ch)))
+                    pp(ch).BringToFront()
                 End If
             End If
         Next
