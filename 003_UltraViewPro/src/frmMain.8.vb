@@ -8,12 +8,12 @@ Partial Public Class frmMain
     ''' the big tile below.
     ''' </summary>
     Private Sub DisplayVideo23(ByVal sender As Object)
-        Dim i, j, k As Integer
-        Dim dvw, dvh, VSpace, HSpace, VGap As Integer
+        Dim i, j, perPage As Integer
+        Dim tileLeft, tileTop, tileHeight, tileWidth, frameRate As Integer
 
         If (nowCh > 0) Then
 
-            k = 12
+            perPage = 12
             ' Hides every tile and icon first, so cells left over from an earlier page or layout
             ' don't stay on screen.
             For i = 0 To totalCh - 1
@@ -30,66 +30,66 @@ Partial Public Class frmMain
 
             colCh = 4
             colPage = Page
-            VGap = 3
+            frameRate = 3
             '           顯示第一排子視窗 no.1 2 3 4 5 6 7
-            For j = 0 To k - 1 '   顯示子視窗數目
+            For j = 0 To perPage - 1 '   顯示子視窗數目
                 ' Page is 1-based and each page holds 12 channels, so page 2 starts at channel 12.
                 ' Channels at or past nowCh leave their cell empty.
-                i = (Page - 1) * k + j
+                i = (Page - 1) * perPage + j
                 If (i < nowCh) Then
-                    VGap = 10
-                    dvw = j Mod colCh * (sender.Width \ colCh) + 1
-                    dvh = j \ colCh * (sender.Height \ colCh) + 1
+                    frameRate = 10
+                    tileLeft = j Mod colCh * (sender.Width \ colCh) + 1
+                    tileTop = j \ colCh * (sender.Height \ colCh) + 1
                     ' Cell size is a quarter of the panel, rounded down to an even number. For
-                    ' example, an 800 x 600 panel gives HSpace 200 and VSpace 150.
-                    HSpace = sender.Width \ colCh
-                    VSpace = sender.Height \ colCh
-                    If HSpace Mod 2 = 1 Then
-                        HSpace = HSpace - 1
+                    ' example, an 800 x 600 panel gives tileWidth 200 and tileHeight 150.
+                    tileWidth = sender.Width \ colCh
+                    tileHeight = sender.Height \ colCh
+                    If tileWidth Mod 2 = 1 Then
+                        tileWidth = tileWidth - 1
                     End If
-                    If VSpace Mod 2 = 1 Then
-                        VSpace = VSpace - 1
+                    If tileHeight Mod 2 = 1 Then
+                        tileHeight = tileHeight - 1
                     End If
-                    ' Cells step by HSpace + 1, leaving a 1-pixel gap. Rows 0 and 3 use all four
+                    ' Cells step by tileWidth + 1, leaving a 1-pixel gap. Rows 0 and 3 use all four
                     ' columns, rows 1 and 2 only columns 0 and 3, which leaves the centre free for
-                    ' d13. With HSpace 200, the columns start at x = 1, 202, 403 and 604.
+                    ' d13. With tileWidth 200, the columns start at x = 1, 202, 403 and 604.
                     Select Case j
                         Case 0
-                            dvw = 1
-                            dvh = 1
+                            tileLeft = 1
+                            tileTop = 1
                         Case 1
-                            dvw = 1 + (HSpace + 1) * 1
-                            dvh = 1
+                            tileLeft = 1 + (tileWidth + 1) * 1
+                            tileTop = 1
                         Case 2
-                            dvw = 1 + (HSpace + 1) * 2
-                            dvh = 1
+                            tileLeft = 1 + (tileWidth + 1) * 2
+                            tileTop = 1
                         Case 3
-                            dvw = 1 + (HSpace + 1) * 3
-                            dvh = 1
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1
                         Case 4
-                            dvw = 1
-                            dvh = 1 + (VSpace + 1) * 1
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 1
                         Case 5
-                            dvw = 1 + (HSpace + 1) * 3
-                            dvh = 1 + (VSpace + 1) * 1
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1 + (tileHeight + 1) * 1
                         Case 6
-                            dvw = 1
-                            dvh = 1 + (VSpace + 1) * 2
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 2
                         Case 7
-                            dvw = 1 + (HSpace + 1) * 3
-                            dvh = 1 + (VSpace + 1) * 2
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1 + (tileHeight + 1) * 2
                         Case 8
-                            dvw = 1
-                            dvh = 1 + (VSpace + 1) * 3
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 9
-                            dvw = 1 + (HSpace + 1) * 1
-                            dvh = 1 + (VSpace + 1) * 3
+                            tileLeft = 1 + (tileWidth + 1) * 1
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 10
-                            dvw = 1 + (HSpace + 1) * 2
-                            dvh = 1 + (VSpace + 1) * 3
+                            tileLeft = 1 + (tileWidth + 1) * 2
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 11
-                            dvw = 1 + (HSpace + 1) * 3
-                            dvh = 1 + (VSpace + 1) * 3
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1 + (tileHeight + 1) * 3
                     End Select
                     dd(i).SetVideo2( _
                     dev_dm(i), _
@@ -97,11 +97,11 @@ Partial Public Class frmMain
                     dev_port(i), _
                     dev_uid(i), _
                     dev_pwd(i), _
-                    dvw, _
-                    dvh, _
-                    HSpace, _
-                    VSpace, _
-                    VGap, dev_format(i))
+                    tileLeft, _
+                    tileTop, _
+                    tileWidth, _
+                    tileHeight, _
+                    frameRate, dev_format(i))
 
                     dd(i).Visible = True
                     ' AutoSize is set after Load, and Left is computed after that, so the image's
@@ -109,8 +109,8 @@ Partial Public Class frmMain
                     pp(i).Load(imgPath & "ball_c.png")
                     pp(i).Visible = True
                     pp(i).SizeMode = PictureBoxSizeMode.AutoSize
-                    pp(i).Left = dvw + HSpace - pp(i).Width
-                    pp(i).Top = dvh
+                    pp(i).Left = tileLeft + tileWidth - pp(i).Width
+                    pp(i).Top = tileTop
                     ' Tag carries the channel index for the click handler attached in Form1_Load.
                     pp(i).Tag = i
                     ToolTip1.SetToolTip(pp(i), GL("camera_name", "Camera Name") & ": " & dev_title(i) & vbCrLf & _
@@ -128,16 +128,16 @@ Partial Public Class frmMain
                 i = nowCh - 1
             End If
             ' The big tile starts at cell (1, 1) and spans two cells plus the gap, kept even. With
-            ' HSpace 200 and VSpace 150, it sits at (202, 152) with size 400 x 300.
-            dvw = 1 + (HSpace + 1) * 1
-            dvh = 1 + (VSpace + 1) * 1
-            HSpace = (HSpace + 1) * 2 - 1
-            VSpace = (VSpace + 1) * 2 - 1
-            If HSpace Mod 2 = 1 Then
-                HSpace = HSpace - 1
+            ' tileWidth 200 and tileHeight 150, it sits at (202, 152) with size 400 x 300.
+            tileLeft = 1 + (tileWidth + 1) * 1
+            tileTop = 1 + (tileHeight + 1) * 1
+            tileWidth = (tileWidth + 1) * 2 - 1
+            tileHeight = (tileHeight + 1) * 2 - 1
+            If tileWidth Mod 2 = 1 Then
+                tileWidth = tileWidth - 1
             End If
-            If VSpace Mod 2 = 1 Then
-                VSpace = VSpace - 1
+            If tileHeight Mod 2 = 1 Then
+                tileHeight = tileHeight - 1
             End If
             ' StopVideo comes before SetVideo and PlayVideo, so d13 is reset on every redraw
             ' before it gets its new camera.
@@ -149,12 +149,12 @@ Partial Public Class frmMain
             dev_uid(i), _
             dev_pwd(i), _
             dev_txt1(i), _
-            VGap)
+            frameRate)
             d13.PlayVideo( _
-            dvw, _
-            dvh, _
-            HSpace, _
-            VSpace, dev_format(i))
+            tileLeft, _
+            tileTop, _
+            tileWidth, _
+            tileHeight, dev_format(i))
             d13.Visible = True
         End If
     End Sub
@@ -163,12 +163,12 @@ Partial Public Class frmMain
     ''' 3 x 3 block holds d13. It follows the same rules as DisplayVideo23.
     ''' </summary>
     Private Sub DisplayVideo27(ByVal sender As Object)
-        Dim i, j, k As Integer
-        Dim dvw, dvh, VSpace, HSpace, VGap As Integer
+        Dim i, j, perPage As Integer
+        Dim tileLeft, tileTop, tileHeight, tileWidth, frameRate As Integer
 
         If (nowCh > 0) Then
 
-            k = 16
+            perPage = 16
             For i = 0 To totalCh - 1
                 pp(i).Visible = False
             Next
@@ -182,76 +182,76 @@ Partial Public Class frmMain
 
             colCh = 5
             colPage = Page
-            VGap = 2
+            frameRate = 2
             '           顯示第一排子視窗 no.1 2 3 4 5 6 7
-            For j = 0 To k - 1 '   顯示子視窗數目
+            For j = 0 To perPage - 1 '   顯示子視窗數目
                 ' Each page holds 16 channels here, so page 2 starts at channel 16.
-                i = (Page - 1) * k + j
+                i = (Page - 1) * perPage + j
                 If (i < nowCh) Then
-                    VGap = 8
-                    dvw = j Mod colCh * (sender.Width \ colCh) + 1
-                    dvh = j \ colCh * (sender.Height \ colCh) + 1
+                    frameRate = 8
+                    tileLeft = j Mod colCh * (sender.Width \ colCh) + 1
+                    tileTop = j \ colCh * (sender.Height \ colCh) + 1
                     ' Cell size is a fifth of the panel minus one, rounded down to even. For
-                    ' example, 800 x 600 gives HSpace 158 and VSpace 118, so cells step by 159 and
+                    ' example, 800 x 600 gives tileWidth 158 and tileHeight 118, so cells step by 159 and
                     ' 119.
-                    HSpace = sender.Width \ colCh - 1
-                    VSpace = sender.Height \ colCh - 1
-                    If HSpace Mod 2 = 1 Then
-                        HSpace = HSpace - 1
+                    tileWidth = sender.Width \ colCh - 1
+                    tileHeight = sender.Height \ colCh - 1
+                    If tileWidth Mod 2 = 1 Then
+                        tileWidth = tileWidth - 1
                     End If
-                    If VSpace Mod 2 = 1 Then
-                        VSpace = VSpace - 1
+                    If tileHeight Mod 2 = 1 Then
+                        tileHeight = tileHeight - 1
                     End If
                     ' Rows 0 and 4 use all five columns, rows 1 to 3 only columns 0 and 4.
                     Select Case j
                         Case 0
-                            dvw = 1
-                            dvh = 1
+                            tileLeft = 1
+                            tileTop = 1
                         Case 1
-                            dvw = 1 + (HSpace + 1) * 1
-                            dvh = 1
+                            tileLeft = 1 + (tileWidth + 1) * 1
+                            tileTop = 1
                         Case 2
-                            dvw = 1 + (HSpace + 1) * 2
-                            dvh = 1
+                            tileLeft = 1 + (tileWidth + 1) * 2
+                            tileTop = 1
                         Case 3
-                            dvw = 1 + (HSpace + 1) * 3
-                            dvh = 1
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1
                         Case 4
-                            dvw = 1 + (HSpace + 1) * 4
-                            dvh = 1
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1
                         Case 5
-                            dvw = 1
-                            dvh = 1 + (VSpace + 1) * 1
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 1
                         Case 6
-                            dvw = 1 + (HSpace + 1) * 4
-                            dvh = 1 + (VSpace + 1) * 1
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1 + (tileHeight + 1) * 1
                         Case 7
-                            dvw = 1
-                            dvh = 1 + (VSpace + 1) * 2
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 2
                         Case 8
-                            dvw = 1 + (HSpace + 1) * 4
-                            dvh = 1 + (VSpace + 1) * 2
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1 + (tileHeight + 1) * 2
                         Case 9
-                            dvw = 1
-                            dvh = 1 + (VSpace + 1) * 3
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 10
-                            dvw = 1 + (HSpace + 1) * 4
-                            dvh = 1 + (VSpace + 1) * 3
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1 + (tileHeight + 1) * 3
                         Case 11
-                            dvw = 1
-                            dvh = 1 + (VSpace + 1) * 4
+                            tileLeft = 1
+                            tileTop = 1 + (tileHeight + 1) * 4
                         Case 12
-                            dvw = 1 + (HSpace + 1) * 1
-                            dvh = 1 + (VSpace + 1) * 4
+                            tileLeft = 1 + (tileWidth + 1) * 1
+                            tileTop = 1 + (tileHeight + 1) * 4
                         Case 13
-                            dvw = 1 + (HSpace + 1) * 2
-                            dvh = 1 + (VSpace + 1) * 4
+                            tileLeft = 1 + (tileWidth + 1) * 2
+                            tileTop = 1 + (tileHeight + 1) * 4
                         Case 14
-                            dvw = 1 + (HSpace + 1) * 3
-                            dvh = 1 + (VSpace + 1) * 4
+                            tileLeft = 1 + (tileWidth + 1) * 3
+                            tileTop = 1 + (tileHeight + 1) * 4
                         Case 15
-                            dvw = 1 + (HSpace + 1) * 4
-                            dvh = 1 + (VSpace + 1) * 4
+                            tileLeft = 1 + (tileWidth + 1) * 4
+                            tileTop = 1 + (tileHeight + 1) * 4
                     End Select
                     dd(i).SetVideo2( _
                     dev_dm(i), _
@@ -259,18 +259,18 @@ Partial Public Class frmMain
                     dev_port(i), _
                     dev_uid(i), _
                     dev_pwd(i), _
-                    dvw, _
-                    dvh, _
-                    HSpace, _
-                    VSpace, _
-                    VGap, dev_format(i))
+                    tileLeft, _
+                    tileTop, _
+                    tileWidth, _
+                    tileHeight, _
+                    frameRate, dev_format(i))
 
                     dd(i).Visible = True
                     pp(i).Load(imgPath & "ball_c.png")
                     pp(i).Visible = True
                     pp(i).SizeMode = PictureBoxSizeMode.AutoSize
-                    pp(i).Left = dvw + HSpace - pp(i).Width
-                    pp(i).Top = dvh
+                    pp(i).Left = tileLeft + tileWidth - pp(i).Width
+                    pp(i).Top = tileTop
                     pp(i).Tag = i
                     ToolTip1.SetToolTip(pp(i), GL("camera_name", "Camera Name") & ": " & dev_title(i) & vbCrLf & _
                     "IP: " & dev_ip(i) & vbCrLf & _
@@ -282,17 +282,17 @@ Partial Public Class frmMain
             If (i >= nowCh) Then
                 i = nowCh - 1
             End If
-            ' The big tile starts at cell (1, 1) and spans three cells. With HSpace 158 and VSpace
+            ' The big tile starts at cell (1, 1) and spans three cells. With tileWidth 158 and tileHeight
             ' 118, it sits at (160, 120) with size 476 x 356.
-            dvw = 1 + (HSpace + 1) * 1
-            dvh = 1 + (VSpace + 1) * 1
-            HSpace = (HSpace + 1) * 3 - 1
-            VSpace = (VSpace + 1) * 3 - 1
-            If HSpace Mod 2 = 1 Then
-                HSpace = HSpace - 1
+            tileLeft = 1 + (tileWidth + 1) * 1
+            tileTop = 1 + (tileHeight + 1) * 1
+            tileWidth = (tileWidth + 1) * 3 - 1
+            tileHeight = (tileHeight + 1) * 3 - 1
+            If tileWidth Mod 2 = 1 Then
+                tileWidth = tileWidth - 1
             End If
-            If VSpace Mod 2 = 1 Then
-                VSpace = VSpace - 1
+            If tileHeight Mod 2 = 1 Then
+                tileHeight = tileHeight - 1
             End If
             d13.StopVideo()
             d13.SetVideo( _
@@ -302,12 +302,12 @@ Partial Public Class frmMain
             dev_uid(i), _
             dev_pwd(i), _
             dev_txt1(i), _
-            VGap)
+            frameRate)
             d13.PlayVideo( _
-            dvw, _
-            dvh, _
-            HSpace, _
-            VSpace, dev_format(i))
+            tileLeft, _
+            tileTop, _
+            tileWidth, _
+            tileHeight, dev_format(i))
             d13.Visible = True
         End If
     End Sub
