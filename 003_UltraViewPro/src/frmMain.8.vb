@@ -318,10 +318,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub frmMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
-        Dim rcdsst As String
-
-        rcdsst = Module1.nvrver
-        Select Case (rcdsst)
+        Select Case (Module1.nvrver)
             Case "1"
                 labRecSt.Text = GL("menu_rec_all_1", "ALL REC")
             Case "2"
@@ -554,8 +551,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim res As Integer
-
         DateLabel.Text = Date.Now.ToShortDateString '得到現在日期
         TimeLabel.Text = Format(Date.Now, "HH:mm:ss")
 
@@ -573,8 +568,7 @@ Partial Public Class frmMain
         End If
         ' Disk info reloads on every tick that falls in second 0. With a one-second interval that
         ' is about once a minute; a shorter interval runs it more than once.
-        res = Now.Second
-        If res = 0 Then
+        If Now.Second = 0 Then
             Getdiskinfo()
         End If
     End Sub
