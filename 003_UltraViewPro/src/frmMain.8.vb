@@ -111,7 +111,7 @@ Partial Public Class frmMain
                     pp(i).SizeMode = PictureBoxSizeMode.AutoSize
                     pp(i).Left = tileLeft + tileWidth - pp(i).Width
                     pp(i).Top = tileTop
-                    ' Tag carries the channel index for the click handler attached in Form1_Load.
+                    ' Tag carries the channel index for the click handler attached in frmMain_Load.
                     pp(i).Tag = i
                     ToolTip1.SetToolTip(pp(i), GL("camera_name", "Camera Name") & ": " & dev_title(i) & vbCrLf & _
                     "IP: " & dev_ip(i) & vbCrLf & _
@@ -374,7 +374,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
 
         Me.Text = GL("system_name", "UltraView Pro")
