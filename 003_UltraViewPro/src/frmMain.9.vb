@@ -17,17 +17,17 @@ Partial Public Class frmMain
         Dim i As Integer
         Dim rs As DataTable
         Dim sql As String
-        Dim tmpid As Integer
+        Dim nvrCam As Integer
         ' Rotation is paused while the modal dialog is open. LabSwitch.Text is the rotation on/off
         ' flag: non-empty means on. Every dialog handler restores Timer4 from it afterwards.
         Timer4.Enabled = False
 
         Dim FormSet As New frmDevice
-        Dim cht As Integer
+        Dim playingCh As Integer
 
         ' The camera count is captured before the dialog and reload so the stop loop covers every
         ' stream that was playing, even if nowCh changes afterwards.
-        cht = nowCh
+        playingCh = nowCh
 
         FormSet.Owner = Me
         FormSet.ShowDialog()
@@ -36,7 +36,7 @@ Partial Public Class frmMain
         ' A non-empty DeviceChangeMode means the dialog changed devices. It is cleared below so
         ' the next open does not reload again.
         If DeviceChangeMode <> "" Then
-            For i = 0 To cht - 1
+            For i = 0 To playingCh - 1
                 pp(i).Visible = False
                 dd(i).StopAudio()
                 dd(i).StopVideo()
@@ -99,17 +99,17 @@ Partial Public Class frmMain
                     For i = 0 To rs.Rows.Count - 1
                         ' One message is sent per row, so a server id that appears on several rows
                         ' is messaged several times.
-                        tmpid = rs.Rows(i).Item("nvrcam")
+                        nvrCam = rs.Rows(i).Item("nvrcam")
                         ' A successful send is followed by a 1 s pause. A failure waits 2 s and
                         ' retries once. A second failure shows the busy message, but the loop
                         ' still continues with the next row.
-                        If SendMSG(tmpid, 15) = True Then
+                        If SendMSG(nvrCam, 15) = True Then
                             ' Sleep runs on the UI thread. For example, 3 rows that all succeed
                             ' freeze the window for about 3 s.
                             Sleep(1000)
                         Else
                             Sleep(2000)
-                            If SendMSG(tmpid, 15) = False Then
+                            If SendMSG(nvrCam, 15) = False Then
                                 MsgBox(GL("nvr_msg1", "NVR server is busy,please do the operation later!"))
                             End If
                         End If
@@ -367,7 +367,7 @@ Partial Public Class frmMain
         Dim i As Integer
         Dim rs As DataTable
         Dim sql As String
-        Dim tmpid As Integer
+        Dim nvrCam As Integer
 
         PictureBox19.Load(imgPath & "M_Button_r2_c7.jpg")
         Timer4.Enabled = False
@@ -391,12 +391,12 @@ Partial Public Class frmMain
             rs = dbtmp.GetDataTable(sql)
             If rs.Rows.Count > 0 Then
                 For i = 0 To rs.Rows.Count - 1
-                    tmpid = rs.Rows(i).Item("nvrcam")
-                    If SendMSG(tmpid, 15) = True Then
+                    nvrCam = rs.Rows(i).Item("nvrcam")
+                    If SendMSG(nvrCam, 15) = True Then
                         Sleep(1000)
                     Else
                         Sleep(2000)
-                        If SendMSG(tmpid, 15) = False Then
+                        If SendMSG(nvrCam, 15) = False Then
                             MsgBox(GL("nvr_msg1", "NVR server is busy,please do the operation later!"))
                         End If
                     End If
