@@ -594,7 +594,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        ' WaitSec grows by one per Timer2 tick and is never reset in this file.
+        ' WaitSec grows by one per Timer2 tick; MySleep resets it to 0 and waits until it passes its argument.
         WaitSec += 1
     End Sub
 
