@@ -289,8 +289,7 @@ Partial Public Class frmMain
             Dim myAccessDB As AccessDB
             Dim myAccessDT As DataTable
             Dim i As Integer
-            Dim campath As String
-            Dim mysql, cam As String
+            Dim mysql, tipText As String
             Dim camid As String
             myAccessDB = New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
             ' EMAPSQNO comes from the first column of the clicked row and is joined into the SQL
@@ -311,8 +310,7 @@ Partial Public Class frmMain
                     camid = myAccessDT.Rows(i)("ms_camid")
                     ' The tooltip is the camera number padded to two digits, a colon, then the
                     ' name. For example, nvrcam 3 named Gate gives "03:Gate".
-                    cam = Format(myAccessDT.Rows(i)("nvrcam"), "00") & ":" & myAccessDT.Rows(i)("cameraName")
-                    campath = cam
+                    tipText = Format(myAccessDT.Rows(i)("nvrcam"), "00") & ":" & myAccessDT.Rows(i)("cameraName")
                     ' Only nvrcam values 1 to 32 have a marker; any other value is skipped. If two
                     ' rows carry the same nvrcam, the later row in ms_sqno order sets that
                     ' marker's position and tooltip.
@@ -322,168 +320,168 @@ Partial Public Class frmMain
                             ' field fails the implicit conversion, and no Try here catches it.
                             Cam1.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam1.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam1, campath)
+                            ToolTip1.SetToolTip(Cam1, tipText)
                             Cam1.Visible = True
                         Case 2
                             Cam2.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam2.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam2, campath)
+                            ToolTip1.SetToolTip(Cam2, tipText)
                             Cam2.Visible = True
                         Case 3
                             Cam3.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam3.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam3, campath)
+                            ToolTip1.SetToolTip(Cam3, tipText)
                             Cam3.Visible = True
                         Case 4
                             Cam4.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam4.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam4, campath)
+                            ToolTip1.SetToolTip(Cam4, tipText)
                             Cam4.Visible = True
 
                         Case 5
                             Cam5.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam5.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam5, campath)
+                            ToolTip1.SetToolTip(Cam5, tipText)
                             Cam5.Visible = True
                         Case 6
                             Cam6.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam6.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam6, campath)
+                            ToolTip1.SetToolTip(Cam6, tipText)
                             Cam6.Visible = True
                         Case 7
                             Cam7.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam7.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam7, campath)
+                            ToolTip1.SetToolTip(Cam7, tipText)
                             Cam7.Visible = True
                         Case 8
                             Cam8.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam8.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam8, campath)
+                            ToolTip1.SetToolTip(Cam8, tipText)
                             Cam8.Visible = True
                         Case 9
                             Cam9.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam9.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam9, campath)
+                            ToolTip1.SetToolTip(Cam9, tipText)
                             Cam9.Visible = True
                         Case 10
                             Cam10.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam10.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam10, campath)
+                            ToolTip1.SetToolTip(Cam10, tipText)
                             Cam10.Visible = True
                         Case 11
                             Cam11.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam11.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam11, campath)
+                            ToolTip1.SetToolTip(Cam11, tipText)
                             Cam11.Visible = True
 
                         Case 12
                             Cam12.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam12.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam12, campath)
+                            ToolTip1.SetToolTip(Cam12, tipText)
                             Cam12.Visible = True
                         Case 13
                             Cam13.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam13.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam13, campath)
+                            ToolTip1.SetToolTip(Cam13, tipText)
                             Cam13.Visible = True
                         Case 14
                             Cam14.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam14.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam14, campath)
+                            ToolTip1.SetToolTip(Cam14, tipText)
                             Cam14.Visible = True
                         Case 15
                             Cam15.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam15.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam15, campath)
+                            ToolTip1.SetToolTip(Cam15, tipText)
                             Cam15.Visible = True
                         Case 16
                             Cam16.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam16.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam16, campath)
+                            ToolTip1.SetToolTip(Cam16, tipText)
                             Cam16.Visible = True
                         Case 17
                             Cam17.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam17.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam17, campath)
+                            ToolTip1.SetToolTip(Cam17, tipText)
                             Cam17.Visible = True
 
                         Case 18
                             Cam18.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam18.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam18, campath)
+                            ToolTip1.SetToolTip(Cam18, tipText)
                             Cam18.Visible = True
                         Case 19
                             Cam19.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam19.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam19, campath)
+                            ToolTip1.SetToolTip(Cam19, tipText)
                             Cam19.Visible = True
                         Case 20
                             Cam20.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam20.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam20, campath)
+                            ToolTip1.SetToolTip(Cam20, tipText)
                             Cam20.Visible = True
                         Case 21
                             Cam21.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam21.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam21, campath)
+                            ToolTip1.SetToolTip(Cam21, tipText)
                             Cam21.Visible = True
 
                         Case 22
                             Cam22.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam22.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam22, campath)
+                            ToolTip1.SetToolTip(Cam22, tipText)
                             Cam22.Visible = True
                         Case 23
                             Cam23.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam23.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam23, campath)
+                            ToolTip1.SetToolTip(Cam23, tipText)
                             Cam23.Visible = True
                         Case 24
                             Cam24.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam24.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam24, campath)
+                            ToolTip1.SetToolTip(Cam24, tipText)
                             Cam24.Visible = True
                         Case 25
                             Cam25.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam25.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam25, campath)
+                            ToolTip1.SetToolTip(Cam25, tipText)
                             Cam25.Visible = True
 
                         Case 26
                             Cam26.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam26.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam26, campath)
+                            ToolTip1.SetToolTip(Cam26, tipText)
                             Cam26.Visible = True
                         Case 27
                             Cam27.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam27.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam27, campath)
+                            ToolTip1.SetToolTip(Cam27, tipText)
                             Cam27.Visible = True
                         Case 28
                             Cam28.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam28.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam28, campath)
+                            ToolTip1.SetToolTip(Cam28, tipText)
                             Cam28.Visible = True
                         Case 29
                             Cam29.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam29.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam29, campath)
+                            ToolTip1.SetToolTip(Cam29, tipText)
                             Cam29.Visible = True
 
                         Case 30
                             Cam30.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam30.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam30, campath)
+                            ToolTip1.SetToolTip(Cam30, tipText)
                             Cam30.Visible = True
                         Case 31
                             Cam31.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam31.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam31, campath)
+                            ToolTip1.SetToolTip(Cam31, tipText)
                             Cam31.Visible = True
                         Case 32
                             Cam32.Top = myAccessDT.Rows(i)("ms_direct")
                             Cam32.Left = myAccessDT.Rows(i)("ms_posindex")
-                            ToolTip1.SetToolTip(Cam32, campath)
+                            ToolTip1.SetToolTip(Cam32, tipText)
                             Cam32.Visible = True
                     End Select
 
