@@ -12,8 +12,8 @@ Partial Public Class frmMain
     ''' screen. Only the markers for cameras found below are shown again.
     ''' </summary>
     Private Sub MAPList2_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MAPList2.MouseClick
-        Dim sql, ss, tt As String
-        Dim ns As Integer
+        Dim sql, tipText, camId As String
+        Dim nvrCam As Integer
         If MAPList2.Items.Count > 0 Then
             Cam1.Visible = False
             Cam2.Visible = False
@@ -98,182 +98,181 @@ Partial Public Class frmMain
             End If
 
             For i = 0 To dt.Rows.Count - 1
-                tt = dt.Rows(i).Item("ms_camid")
+                camId = dt.Rows(i).Item("ms_camid")
                 ' The tooltip text is a two-digit channel, a colon and the name, e.g. nvrcam 3 and
                 ' "Lobby" give "03:Lobby". Cam1_Click reads the channel back from the first two
                 ' characters, so both places must keep this format.
-                ss = Format(dt.Rows(i).Item("nvrcam"), "00") & ":" & dt.Rows(i).Item("cameraName")
-                sql = ss
-                ns = dt.Rows(i).Item("nvrcam")
+                tipText = Format(dt.Rows(i).Item("nvrcam"), "00") & ":" & dt.Rows(i).Item("cameraName")
+                nvrCam = dt.Rows(i).Item("nvrcam")
 
                 ' Only nvrcam values 1 to 32 have a marker; rows with any other value are skipped.
                 ' ms_direct becomes the marker's Top and ms_posindex its Left.
-                Select Case ns
+                Select Case nvrCam
 
                     Case 1
                         Cam1.Top = dt.Rows(i).Item("ms_direct")
                         Cam1.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam1, sql)
+                        ToolTip1.SetToolTip(Cam1, tipText)
                         Cam1.Visible = True
                     Case 2
                         Cam2.Top = dt.Rows(i).Item("ms_direct")
                         Cam2.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam2, sql)
+                        ToolTip1.SetToolTip(Cam2, tipText)
                         Cam2.Visible = True
                     Case 3
                         Cam3.Top = dt.Rows(i).Item("ms_direct")
                         Cam3.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam3, sql)
+                        ToolTip1.SetToolTip(Cam3, tipText)
                         Cam3.Visible = True
                     Case 4
                         Cam4.Top = dt.Rows(i).Item("ms_direct")
                         Cam4.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam4, sql)
+                        ToolTip1.SetToolTip(Cam4, tipText)
                         Cam4.Visible = True
                     Case 5
                         Cam5.Top = dt.Rows(i).Item("ms_direct")
                         Cam5.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam5, sql)
+                        ToolTip1.SetToolTip(Cam5, tipText)
                         Cam5.Visible = True
                     Case 6
                         Cam6.Top = dt.Rows(i).Item("ms_direct")
                         Cam6.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam6, sql)
+                        ToolTip1.SetToolTip(Cam6, tipText)
                         Cam6.Visible = True
                     Case 7
                         Cam7.Top = dt.Rows(i).Item("ms_direct")
                         Cam7.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam7, sql)
+                        ToolTip1.SetToolTip(Cam7, tipText)
                         Cam7.Visible = True
                     Case 8
                         Cam8.Top = dt.Rows(i).Item("ms_direct")
                         Cam8.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam8, sql)
+                        ToolTip1.SetToolTip(Cam8, tipText)
                         Cam8.Visible = True
                     Case 9
                         Cam9.Top = dt.Rows(i).Item("ms_direct")
                         Cam9.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam9, sql)
+                        ToolTip1.SetToolTip(Cam9, tipText)
                         Cam9.Visible = True
                     Case 10
                         Cam10.Top = dt.Rows(i).Item("ms_direct")
                         Cam10.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam10, sql)
+                        ToolTip1.SetToolTip(Cam10, tipText)
                         Cam10.Visible = True
                     Case 11
                         Cam11.Top = dt.Rows(i).Item("ms_direct")
                         Cam11.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam11, sql)
+                        ToolTip1.SetToolTip(Cam11, tipText)
                         Cam11.Visible = True
                     Case 12
                         Cam12.Top = dt.Rows(i).Item("ms_direct")
                         Cam12.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam12, sql)
+                        ToolTip1.SetToolTip(Cam12, tipText)
                         Cam12.Visible = True
 
                     Case 13
                         Cam13.Top = dt.Rows(i).Item("ms_direct")
                         Cam13.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam13, sql)
+                        ToolTip1.SetToolTip(Cam13, tipText)
                         Cam13.Visible = True
                     Case 14
                         Cam14.Top = dt.Rows(i).Item("ms_direct")
                         Cam14.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam14, sql)
+                        ToolTip1.SetToolTip(Cam14, tipText)
                         Cam14.Visible = True
                     Case 15
                         Cam15.Top = dt.Rows(i).Item("ms_direct")
                         Cam15.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam15, sql)
+                        ToolTip1.SetToolTip(Cam15, tipText)
                         Cam15.Visible = True
                     Case 16
                         Cam16.Top = dt.Rows(i).Item("ms_direct")
                         Cam16.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam16, sql)
+                        ToolTip1.SetToolTip(Cam16, tipText)
                         Cam16.Visible = True
 
 
                     Case 17
                         Cam17.Top = dt.Rows(i).Item("ms_direct")
                         Cam17.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam17, sql)
+                        ToolTip1.SetToolTip(Cam17, tipText)
                         Cam17.Visible = True
                     Case 18
                         Cam18.Top = dt.Rows(i).Item("ms_direct")
                         Cam18.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam18, sql)
+                        ToolTip1.SetToolTip(Cam18, tipText)
                         Cam18.Visible = True
                     Case 19
                         Cam19.Top = dt.Rows(i).Item("ms_direct")
                         Cam19.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam19, sql)
+                        ToolTip1.SetToolTip(Cam19, tipText)
                         Cam19.Visible = True
                     Case 20
                         Cam20.Top = dt.Rows(i).Item("ms_direct")
                         Cam20.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam20, sql)
+                        ToolTip1.SetToolTip(Cam20, tipText)
                         Cam20.Visible = True
                     Case 21
                         Cam21.Top = dt.Rows(i).Item("ms_direct")
                         Cam21.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam21, sql)
+                        ToolTip1.SetToolTip(Cam21, tipText)
                         Cam21.Visible = True
                     Case 22
                         Cam22.Top = dt.Rows(i).Item("ms_direct")
                         Cam22.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam22, sql)
+                        ToolTip1.SetToolTip(Cam22, tipText)
                         Cam22.Visible = True
                     Case 23
                         Cam23.Top = dt.Rows(i).Item("ms_direct")
                         Cam23.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam23, sql)
+                        ToolTip1.SetToolTip(Cam23, tipText)
                         Cam23.Visible = True
                     Case 24
                         Cam24.Top = dt.Rows(i).Item("ms_direct")
                         Cam24.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam24, sql)
+                        ToolTip1.SetToolTip(Cam24, tipText)
                         Cam24.Visible = True
 
 
                     Case 25
                         Cam25.Top = dt.Rows(i).Item("ms_direct")
                         Cam25.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam25, sql)
+                        ToolTip1.SetToolTip(Cam25, tipText)
                         Cam25.Visible = True
                     Case 26
                         Cam26.Top = dt.Rows(i).Item("ms_direct")
                         Cam26.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam26, sql)
+                        ToolTip1.SetToolTip(Cam26, tipText)
                         Cam26.Visible = True
                     Case 27
                         Cam27.Top = dt.Rows(i).Item("ms_direct")
                         Cam27.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam27, sql)
+                        ToolTip1.SetToolTip(Cam27, tipText)
                         Cam27.Visible = True
                     Case 28
                         Cam28.Top = dt.Rows(i).Item("ms_direct")
                         Cam28.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam28, sql)
+                        ToolTip1.SetToolTip(Cam28, tipText)
                         Cam28.Visible = True
                     Case 29
                         Cam29.Top = dt.Rows(i).Item("ms_direct")
                         Cam29.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam29, sql)
+                        ToolTip1.SetToolTip(Cam29, tipText)
                         Cam29.Visible = True
                     Case 30
                         Cam30.Top = dt.Rows(i).Item("ms_direct")
                         Cam30.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam30, sql)
+                        ToolTip1.SetToolTip(Cam30, tipText)
                         Cam30.Visible = True
                     Case 31
                         Cam31.Top = dt.Rows(i).Item("ms_direct")
                         Cam31.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam31, sql)
+                        ToolTip1.SetToolTip(Cam31, tipText)
                         Cam31.Visible = True
                     Case 32
                         Cam32.Top = dt.Rows(i).Item("ms_direct")
                         Cam32.Left = dt.Rows(i).Item("ms_posindex")
-                        ToolTip1.SetToolTip(Cam32, sql)
+                        ToolTip1.SetToolTip(Cam32, tipText)
                         Cam32.Visible = True
 
                 End Select
@@ -289,10 +288,10 @@ Partial Public Class frmMain
     ''' control's name.
     ''' </summary>
     Private Sub Cam1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cam32.Click, Cam31.Click, Cam30.Click, Cam29.Click, Cam28.Click, Cam27.Click, Cam26.Click, Cam25.Click, Cam24.Click, Cam23.Click, Cam22.Click, Cam21.Click, Cam20.Click, Cam19.Click, Cam18.Click, Cam17.Click, Cam16.Click, Cam15.Click, Cam14.Click, Cam13.Click, Cam12.Click, Cam11.Click, Cam10.Click, Cam9.Click, Cam8.Click, Cam7.Click, Cam6.Click, Cam5.Click, Cam4.Click, Cam3.Click, Cam2.Click, Cam1.Click
-        Dim ss As String
-        Dim camk, i As Integer
+        Dim tipText As String
+        Dim channel, i As Integer
         Dim fmc As frmMapView
-        ss = ToolTip1.GetToolTip(CType(sender, System.Windows.Forms.Control))
+        tipText = ToolTip1.GetToolTip(CType(sender, System.Windows.Forms.Control))
         ' Reset to 0 so that a click whose channel matches nothing opens no view, instead of
         ' reusing the previous camera.
         ShowCameraID = 0
@@ -300,9 +299,9 @@ Partial Public Class frmMain
 
             ' The first two tooltip characters, e.g. "03", convert to channel 3. It is compared
             ' with the first nowCh entries of dev_ch.
-            camk = Mid(ss, 1, 2)
+            channel = Mid(tipText, 1, 2)
 
-            If camk = dev_ch(i) Then
+            If channel = dev_ch(i) Then
                 ShowCameraID = dev_camid(i)
                 Exit For
             End If
