@@ -339,10 +339,8 @@ Partial Public Class frmMain
     ''' setting leaves the panel where it was.
     ''' </summary>
     Private Sub EMAPToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EMAPToolStripMenuItem.Click
-        Dim sk As String
         GetMapData()
-        sk = resolution
-        Select Case sk
+        Select Case resolution
 
 
             Case "resolution0"
@@ -684,14 +682,14 @@ Partial Public Class frmMain
 
 
     Private Sub AlarmToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlarmToolStripMenuItem.Click
-        Dim fsys As frmEventTrigger
+        Dim fTrigger As frmEventTrigger
         Timer4.Enabled = False
-        fsys = New frmEventTrigger
+        fTrigger = New frmEventTrigger
 
-        fsys.Owner = Me
+        fTrigger.Owner = Me
 
-        fsys.ShowDialog()
-        fsys.Close()
+        fTrigger.ShowDialog()
+        fTrigger.Close()
 
         If LabSwitch.Text = "" Then
             Timer4.Enabled = False
