@@ -119,7 +119,7 @@ Partial Public Class frmMain
 
             ' TalkFile's last write time is used to tell whether the stream server is still alive;
             ' see the 3-minute check below.
-            Dim fi5 As FileInfo = New FileInfo(DBNewPath & "\" & "TalkFile")
+            Dim talkFile As FileInfo = New FileInfo(DBNewPath & "\" & "TalkFile")
 
             Dim objThisProcess As System.Diagnostics.Process
             '檢查資料庫檔是否完整
@@ -182,18 +182,18 @@ Partial Public Class frmMain
                     My.Computer.FileSystem.CopyFile(SourceFile_1, Backup_ahera, True)
                     My.Computer.FileSystem.CopyFile(SourceFile_2, Backup_event, True)
 
-                    'Add code to restore database from files
+                    ' The databases are restored from the .mdc defaults in the startup folder.
                     Dim DB = DBNewPath & "\" & "AHERA.mdb"
                     Dim DBevent = DBNewPath & "\" & "EVENT.mdb"
-                    Dim DBaa = Application.StartupPath & "\" & "AHERA.mdc"
-                    Dim DBbb = Application.StartupPath & "\" & "EVENT.mdc"
+                    Dim DBdefault = Application.StartupPath & "\" & "AHERA.mdc"
+                    Dim DBeventDefault = Application.StartupPath & "\" & "EVENT.mdc"
                     ' If an .mdc default is missing, that database is left as it is, but the
                     ' completion message and the removal of DBLog.txt still happen.
-                    If My.Computer.FileSystem.FileExists(DBaa) Then
-                        My.Computer.FileSystem.CopyFile(DBaa, DB, True)
+                    If My.Computer.FileSystem.FileExists(DBdefault) Then
+                        My.Computer.FileSystem.CopyFile(DBdefault, DB, True)
                     End If
-                    If My.Computer.FileSystem.FileExists(DBbb) Then
-                        My.Computer.FileSystem.CopyFile(DBbb, DBevent, True)
+                    If My.Computer.FileSystem.FileExists(DBeventDefault) Then
+                        My.Computer.FileSystem.CopyFile(DBeventDefault, DBevent, True)
                     End If
                     MsgBox(GL("bk_message17", "Database reset completed."))
                     ' Removing DBLog.txt stops the damage prompt from appearing again on the next
@@ -225,12 +225,12 @@ Partial Public Class frmMain
                 If Not FindProc("nvr stream server pro") Then
                     System.Diagnostics.Process.Start(Application.StartupPath + "\NVR Stream Server Pro.exe")
                 Else
-                    If fi5.Exists Then
-                        Dim ttm1 As DateTime = fi5.LastWriteTime
-                        Dim ttm2 As TimeSpan = Now() - ttm1
+                    If talkFile.Exists Then
+                        Dim lastWrite As DateTime = talkFile.LastWriteTime
+                        Dim sinceWrite As TimeSpan = Now() - lastWrite
                         ' If TalkFile has not been written for more than 3 minutes, the server is
                         ' killed, and the branch above restarts it on a later cycle.
-                        If ttm2.TotalMinutes > 3 Then
+                        If sinceWrite.TotalMinutes > 3 Then
                             If FindProc("nvr stream server pro") Then
                                 For Each objThisProcess In System.Diagnostics.Process.GetProcesses()
                                     If ProcName(objThisProcess) Like "nvr stream server pro" Then
