@@ -18,9 +18,9 @@ Partial Public Class frmMain
         ' DisplayVideo2 with nowSplit passed in.
         Select Case nowSplit
             Case 12
-                DisplayVideo23(Panel1)
+                DisplayVideo12(Panel1)
             Case 16
-                DisplayVideo27(Panel1)
+                DisplayVideo16(Panel1)
             Case Else
                 DisplayVideo2(Panel1, nowSplit)
         End Select

@@ -7,7 +7,7 @@ Partial Public Class frmMain
     ''' 2 x 2 block holds the big tile d13. The nowCh &gt; 0 guard keeps nowCh - 1 a valid index for
     ''' the big tile below.
     ''' </summary>
-    Private Sub DisplayVideo23(ByVal sender As Object)
+    Private Sub DisplayVideo12(ByVal sender As Object)
         Dim i, j, perPage As Integer
         Dim tileLeft, tileTop, tileHeight, tileWidth, frameRate As Integer
 
@@ -160,9 +160,9 @@ Partial Public Class frmMain
     End Sub
     ''' <summary>
     ''' Draws the 16-tile layout: a 5 x 5 grid whose border cells hold small tiles and whose centre
-    ''' 3 x 3 block holds d13. It follows the same rules as DisplayVideo23.
+    ''' 3 x 3 block holds d13. It follows the same rules as DisplayVideo12.
     ''' </summary>
-    Private Sub DisplayVideo27(ByVal sender As Object)
+    Private Sub DisplayVideo16(ByVal sender As Object)
         Dim i, j, perPage As Integer
         Dim tileLeft, tileTop, tileHeight, tileWidth, frameRate As Integer
 

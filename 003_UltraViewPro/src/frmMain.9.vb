@@ -591,7 +591,7 @@ Partial Public Class frmMain
 
         Page = 1
         ' The 12-camera layout has its own routine instead of DisplayVideo2.
-        DisplayVideo23(Panel1)
+        DisplayVideo12(Panel1)
         ' For example, 13 cameras give (12 \ 12) + 1 = 2 pages.
         totalPage = ((nowCh - 1) \ 12) + 1
 
@@ -626,9 +626,9 @@ Partial Public Class frmMain
         nowSplit = 16
         SwitchFunction()
         Page = 1
-        ' nowSplit 16 uses DisplayVideo27. Its page size matches the 4x4 layout, but it is drawn
+        ' nowSplit 16 uses DisplayVideo16. Its page size matches the 4x4 layout, but it is drawn
         ' by a different routine.
-        DisplayVideo27(Panel1)
+        DisplayVideo16(Panel1)
         totalPage = ((nowCh - 1) \ 16) + 1
         If totalPage > 1 Then
             PictureBox14.Visible = True
@@ -816,9 +816,9 @@ Partial Public Class frmMain
         ' as the grid side, giving nowSplit × nowSplit cameras per page.
         Select Case nowSplit
             Case 12
-                DisplayVideo23(Panel1)
+                DisplayVideo12(Panel1)
             Case 16
-                DisplayVideo27(Panel1)
+                DisplayVideo16(Panel1)
             Case Else
                 DisplayVideo2(Panel1, nowSplit)
         End Select
