@@ -309,8 +309,8 @@ Partial Public Class frmDevice
         NowFun = "Device Setting"
         SaveSystemLog(NowFun)
 
-        ' Clear removes columns as well as rows, so the columns must be rebuilt here before the
-        ' search fills the list.
+        ' Clear removes columns as well as rows, so the columns are built here; the search below
+        ' clears the list and builds them again before filling it.
         InitDeviceList()
 
         Call cmdSearchCamera_Click(sender, e)

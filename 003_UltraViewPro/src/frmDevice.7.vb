@@ -328,7 +328,7 @@ Partial Public Class frmDevice
                         Dim tmpEWTid As String, tmpCh As Integer
                         tmpCh = TmpNo
 
-                        '  insert dev_ew_tid where edit in new.
+                        '  link the new camera to its schedule in DEV_EW_REL.
                         tmpEWTid = CStr(sch_sqno(cboSchedule.SelectedIndex))
                         strSQL = "insert into DEV_EW_REL (der_cam_sqno,der_ch_id,der_ew_sqno) values (" & CameraID & "," & tmpCh & "," & tmpEWTid & ")"
 

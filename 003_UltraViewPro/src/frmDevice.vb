@@ -79,7 +79,7 @@ Partial Public Class frmDevice
     ''' <summary>
     ''' As a String this field is compared as text, and it stays Nothing until a mode is assigned.
     ''' </summary>
-    Private DeviceMode As String  '0 : Add device, 1 : Modify device
+    Private DeviceMode As String  '"New" : Add device, "Modify" : Modify device
     Private WaitSec As Integer
     ''' <summary>
     ''' All three are Integer; each starts at 0 until assigned.
@@ -100,7 +100,7 @@ Partial Public Class frmDevice
     Private dev_def3() As Integer
 
     'in devices setting options the View OCX can't establish two times. for this reason Flag is added.
-    Private ViewOCX_Flag1 As Integer = 0 'for Quality
+    Private ViewOCX_Flag1 As Integer = 0 'for Preview: -1 while AxUltraCamX2 is playing
     Private ViewOCX_Flag2 As Integer = 0 'for CropRatio and c_handler_flag
     Private ViewOCX_Flag3 As Integer = 0 'for CropRatio 8F
     Private ViewOCX_Flag4 As Integer = 0 'for CropRatio 9L
