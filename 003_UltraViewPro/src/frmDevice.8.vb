@@ -85,13 +85,12 @@ Partial Public Class frmDevice
     Private Function GetCameraInfo() As Boolean
 
 
-        Dim strT As String
-        Dim InitStr As String = ""
+        Dim cgiReply As String = ""
         'Initial the return buffer of CGI data
         For nPad As Integer = 0 To 4095
             ' The buffer is padded to exactly 4096 characters because the same size is passed to
             ' OnGetCGI as nBufferSize, and the call writes the reply into it.
-            InitStr = InitStr & " "
+            cgiReply = cgiReply & " "
         Next
 
         ' Capabilities are reset before any early exit, so a failed query leaves no values from a
@@ -117,13 +116,13 @@ Partial Public Class frmDevice
             Exit Function
         End If
 
-        Dim port As Integer = 0
+        Dim cgiResult As Integer = 0
 
 
         Try
             ' A non-numeric or empty port makes CLng throw; the message is shown and the function
             ' returns False.
-            port = OnGetCGI(Trim(txtIPAddress.Text), CLng(txtWebport.Text), Trim(txtConnectAct.Text), Trim(txtConnectPwd.Text), "/cgi/admin/param.cgi?action=alllist", 4096, StrPtr(InitStr))
+            cgiResult = OnGetCGI(Trim(txtIPAddress.Text), CLng(txtWebport.Text), Trim(txtConnectAct.Text), Trim(txtConnectPwd.Text), "/cgi/admin/param.cgi?action=alllist", 4096, StrPtr(cgiReply))
 
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -131,35 +130,33 @@ Partial Public Class frmDevice
             Exit Function
         End Try
 
-        InitStr = RTrim(InitStr)
+        cgiReply = RTrim(cgiReply)
 
         ' A return value of zero or less is treated as a failed request.
-        If port <= 0 Then
+        If cgiResult <= 0 Then
             GetCameraInfo = False
             Exit Function
         End If
 
-        strT = InitStr
-
         ' The reply is split on CR only, so lines may keep a leading LF; IndexOf still finds the
         ' key.
-        Dim srtlist() As String = strT.Split(Microsoft.VisualBasic.vbCr)
+        Dim replyLines() As String = cgiReply.Split(Microsoft.VisualBasic.vbCr)
 
         Dim i As Integer
-        Dim strTT As String = ""
-        For Each strTT In srtlist
+        Dim replyLine As String = ""
+        For Each replyLine In replyLines
 
-            i = strTT.IndexOf("ModelName=")
+            i = replyLine.IndexOf("ModelName=")
             If i <> -1 Then
                 ' Mid is 1-based, so i + 11 skips the 10 characters of "ModelName=". For example,
                 ' "ModelName=ABC" gives i = 0 and returns "ABC". Only the first match is used.
-                strModelName = Mid(strTT, i + 11, strTT.Length - 10)
+                strModelName = Mid(replyLine, i + 11, replyLine.Length - 10)
                 Exit For
             End If
 
         Next
 
-        i = InitStr.IndexOf("[Hardware]")
+        i = cgiReply.IndexOf("[Hardware]")
         If i = -1 Then
 
             GetCameraInfo = False
@@ -169,7 +166,7 @@ Partial Public Class frmDevice
 
         ' Only the 200 characters from the section header onward are searched; keys placed later
         ' are not seen.
-        strCameraCap = Mid(InitStr, i + 1, 200)
+        strCameraCap = Mid(cgiReply, i + 1, 200)
         If strCameraCap.Contains("H.264=1") Then
             H264_t = 1
         End If
@@ -205,9 +202,9 @@ Partial Public Class frmDevice
 
         End If
 
-        i = InitStr.IndexOf("[System.Info]")
+        i = cgiReply.IndexOf("[System.Info]")
         If i <> -1 Then
-            strCameraSystem = Mid(InitStr, i + 1, 200)
+            strCameraSystem = Mid(cgiReply, i + 1, 200)
             If strCameraSystem.Contains("PlatformType=") Then
                 ' Platform types other than 2 to 5 leave m_nPlatFormType at 0.
                 If strCameraSystem.Contains("PlatformType=2") Then

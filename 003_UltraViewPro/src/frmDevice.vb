@@ -111,9 +111,9 @@ Partial Public Class frmDevice
     ''' is copied into a new buffer for the call.
     ''' </summary>
     Private Declare Function OnGetCGI Lib "CGIServer.dll" _
-       (ByVal strIP As String, ByVal strPort As Integer, _
+       (ByVal strIP As String, ByVal nPort As Integer, _
                 ByVal strID As String, ByVal strPwd As String, _
-                     ByVal cstrUrl As String, ByVal nBufferSize As Integer, ByVal str As Long) As Integer
+                     ByVal cstrUrl As String, ByVal nBufferSize As Integer, ByVal pBuffer As Long) As Integer
 
     ''' <summary>
     ''' Nothing until sized, so it must be allocated before any index is read.
