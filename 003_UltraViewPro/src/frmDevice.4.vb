@@ -153,7 +153,7 @@ Partial Public Class frmDevice
     ''' Queues a recording command for the recording server. The row is written to CMD_REC first,
     ''' and then the server is told through SendMSG. s1 to s3 go to the three sensitivity columns.
     ''' </summary>
-    Public Sub INS_CMD_REC(ByVal act As Integer, ByVal cameraid As String, ByVal nvrcam As Integer, ByVal deviceip As String, ByVal webport As String, ByVal Account As String, ByVal passwd As String, ByVal cameraname As String, ByVal fun As String, ByVal s1 As Integer, ByVal s2 As Integer, ByVal s3 As Integer)
+    Public Sub INS_CMD_REC(ByVal recType As Integer, ByVal cameraid As String, ByVal nvrcam As Integer, ByVal deviceip As String, ByVal webport As String, ByVal Account As String, ByVal passwd As String, ByVal cameraname As String, ByVal fun As String, ByVal s1 As Integer, ByVal s2 As Integer, ByVal s3 As Integer)
         Dim Db4 As AccessDB
         Dim sql As String
         Dim sqno As Integer
@@ -163,12 +163,12 @@ Partial Public Class frmDevice
         sqno = Getsqno()
 
         sql = "INSERT INTO CMD_REC(cr_cl_sqno,cr_cameraid,cr_nvrcam,cr_rec_type,cr_rec_path,cr_ip,cr_wport,cr_tport,cr_acc,cr_pwd,cr_crt_date,cr_crt_su,cr_upd_date,cr_upd_su,cr_txt1,cr_txt2,cr_sensitivity1,cr_sensitivity2,cr_sensitivity3) VALUES("
-        ' sqno, cameraid, nvrcam, act and s1 to s3 are written without quotes, so cameraid must
+        ' sqno, cameraid, nvrcam, recType and s1 to s3 are written without quotes, so cameraid must
         ' hold numeric text or the insert fails.
         sql = sql & sqno
         sql = sql & "," & cameraid
         sql = sql & "," & nvrcam
-        sql = sql & "," & act
+        sql = sql & "," & recType
         ' Text values are quoted with any single quote doubled, so a name like "O'Hare" is stored
         ' as written.
         sql = sql & ",'" & Replace(RecordPath, "'", "''") & "'"

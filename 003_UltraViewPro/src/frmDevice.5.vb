@@ -5,7 +5,7 @@ Partial Public Class frmDevice
     Private Sub cmdSearchCamera_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearchCamera.Click
         Dim m_DBrel As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim rstCam As System.Data.DataTable, sql As String
-        Dim cntCam As Integer, strCMD As String
+        Dim cntCam As Integer, recStatus As String
 
         ' Only cameras attached to a device are listed, ordered by their recorder channel.
         sql = "select * from vDeviceCamera where camerainfo.deviceid>0 "
@@ -43,8 +43,8 @@ Partial Public Class frmDevice
             DeviceCamera.Items(cntCam).SubItems.Add(rstCam.Rows(cntCam)("camerainfo.nvrcam"))
             DeviceCamera.Items(cntCam).SubItems.Add(rstCam.Rows(cntCam)("db_title"))
             DeviceCamera.Items(cntCam).SubItems.Add(rstCam.Rows(cntCam)("camerainfo.remark"))
-            strCMD = GetEvent_Live_Rec(rstCam.Rows(cntCam)("camerainfo.nvrcam"))
-            DeviceCamera.Items(cntCam).SubItems.Add(strCMD)
+            recStatus = GetEvent_Live_Rec(rstCam.Rows(cntCam)("camerainfo.nvrcam"))
+            DeviceCamera.Items(cntCam).SubItems.Add(recStatus)
             DeviceCamera.Items(cntCam).SubItems.Add(rstCam.Rows(cntCam)("Cameraid"))
             DeviceCamera.Items(cntCam).SubItems.Add(rstCam.Rows(cntCam)("Account"))
             DeviceCamera.Items(cntCam).SubItems.Add(rstCam.Rows(cntCam)("Passwd"))
@@ -190,7 +190,7 @@ Partial Public Class frmDevice
     End Sub
     Private Sub cmdModifyDevice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdModifyDevice.Click
         Dim cntD As Integer
-        Dim rtd As String, tmpsq As String, SchedName As String, SchedName2 As String
+        Dim recTypeText As String, tmpsq As String, SchedNo As String, SchedNo2 As String
 
         If DeviceCamera.SelectedItems.Count > 0 Then
             DeviceMode = "Modify"
@@ -259,11 +259,11 @@ Partial Public Class frmDevice
 
             ' The record mode is recovered from its localized display text in column 12, not from
             ' the stored code.
-            rtd = DeviceCamera.SelectedItems(0).SubItems(12).Text
+            recTypeText = DeviceCamera.SelectedItems(0).SubItems(12).Text
             ' If no schedule matches below, the combos stay at -1, with nothing selected.
             cboSchedule.SelectedIndex = -1
             cboSchedule2.SelectedIndex = -1
-            Select Case rtd
+            Select Case recTypeText
                 Case GL("rec_type0", "No Record")
                     RBRecord.Checked = True
                     RBRecordType0.Enabled = True
@@ -284,12 +284,12 @@ Partial Public Class frmDevice
                     RBRecord1.Checked = True
                     RBRecordType1.Enabled = True
                     RBRecordType1.Checked = True
-                    SchedName = DeviceCamera.SelectedItems(0).SubItems(11).Text
+                    SchedNo = DeviceCamera.SelectedItems(0).SubItems(11).Text
                     For cntD = 0 To cboSchedule.Items.Count - 1
                         ' sch_sqno(cntD) is taken as the schedule number of combo entry cntD. It
                         ' is compared with the dno value from column 11.
                         tmpsq = sch_sqno(cntD)
-                        If tmpsq = SchedName Then
+                        If tmpsq = SchedNo Then
                             cboSchedule.SelectedIndex = cntD
                             Exit For
                         End If
@@ -298,12 +298,12 @@ Partial Public Class frmDevice
                     RBRecord1.Checked = True
                     RBRecordType4.Enabled = True
                     RBRecordType4.Checked = True
-                    SchedName2 = DeviceCamera.SelectedItems(0).SubItems(11).Text
+                    SchedNo2 = DeviceCamera.SelectedItems(0).SubItems(11).Text
                     For cntD = 0 To cboSchedule2.Items.Count - 1
                         ' The same sch_sqno table is used for cboSchedule2, so both combos must
                         ' list schedules in the same order.
                         tmpsq = sch_sqno(cntD)
-                        If tmpsq = SchedName2 Then
+                        If tmpsq = SchedNo2 Then
                             cboSchedule2.SelectedIndex = cntD
                             Exit For
                         End If
@@ -329,7 +329,7 @@ Partial Public Class frmDevice
         End If
     End Sub
     Private Sub cmdRemoveDevice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemoveDevice.Click
-        Dim m_ID As String, m_Dev As String, m_Item As Integer, mno As Integer, cid As Integer, cname As String, devip As String, Webport As String, user As String, passwd As String
+        Dim m_ID As String, m_Dev As String, m_Item As Integer, recType As Integer, channel As Integer, cname As String, devip As String, Webport As String, user As String, passwd As String
 
 
         If DeviceCamera.SelectedItems.Count > 0 Then
@@ -350,10 +350,10 @@ Partial Public Class frmDevice
                     ' CLng makes a non-numeric id throw before any delete runs. The Catch then
                     ' reports it.
                     m_ID = CLng(m_ID).ToString()
-                    mno = 0
+                    recType = 0
                     ' The channel from column 3 converts to Integer here, so a non-numeric value
                     ' also ends in the Catch.
-                    cid = DeviceCamera.SelectedItems(0).SubItems(3).Text
+                    channel = DeviceCamera.SelectedItems(0).SubItems(3).Text
                     devip = DeviceCamera.SelectedItems(0).SubItems(1).Text
                     Webport = DeviceCamera.SelectedItems(0).SubItems(2).Text
                     user = DeviceCamera.SelectedItems(0).SubItems(8).Text
@@ -384,9 +384,9 @@ Partial Public Class frmDevice
                         m_evnt.Execute("delete from EVENT_LIVE where el_type=1 and el_cam_sqno=" & m_ID)
 
                         ' Live events are also cleared by channel number, not only by camera id.
-                        m_evnt.Execute("delete from EVENT_LIVE where el_type=1 and el_ch_id=" & cid)
+                        m_evnt.Execute("delete from EVENT_LIVE where el_type=1 and el_ch_id=" & channel)
                     Else
-                        Call INS_CMD_REC(mno, m_ID, cid, devip, Webport, user, passwd, cname, "3", 100, 100, 100)
+                        Call INS_CMD_REC(recType, m_ID, channel, devip, Webport, user, passwd, cname, "3", 100, 100, 100)
                         Call MySleep(3)
                     End If
 
