@@ -6,11 +6,11 @@ Partial Public Class frmDevice
 
         Dim MyDB As New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         Dim strSQL As String
-        Dim CameraID, DeviceID, FirstCam, CamFMT, RecType As String
+        Dim CameraID, DeviceID, FirstCam, CamFMT, StreamModeNo As String
         Dim MyTable As DataTable
-        Dim TmpNo As Integer
+        Dim newChannel As Integer
         Dim EWid As String
-        Dim sETime() As String = {"100", "100", "100"}
+        Dim sensitivities() As String = {"100", "100", "100"}
         Dim RetVal As String
         Dim TSensty1, TSensty2, TSensty3 As Integer
         cmdSaveDevice.Enabled = False
@@ -82,27 +82,27 @@ Partial Public Class frmDevice
                     Dim CamNo As Integer
                     Dim i As Integer
                     CamNo = 1
-                    TmpNo = 0
+                    newChannel = 0
 
-                    While TmpNo = 0
-                        TmpNo = CamNo
+                    While newChannel = 0
+                        newChannel = CamNo
 
                         For i = 0 To DeviceCamera.Items.Count - 1
                             If CInt(DeviceCamera.Items.Item(i).SubItems(3).Text) = CamNo Then
-                                TmpNo = 0
+                                newChannel = 0
                                 Exit For
                             End If
                         Next
                         CamNo = CamNo + 1
 
                         If CamNo > TotalRecChannel + 1 Then
-                            TmpNo = 0
+                            newChannel = 0
                             Exit While
                         End If
 
                     End While
 
-                    If TmpNo = 0 Then
+                    If newChannel = 0 Then
                         MsgBox("The system can only manage up to " & TotalRecChannel & " network cameras.")
                         cmdSaveDevice.Enabled = True
                         Exit Sub
@@ -137,32 +137,32 @@ Partial Public Class frmDevice
                     'insert camera info
                     FirstCam = "0"
 
-                    RecType = "0"
+                    StreamModeNo = "0"
 
-                    RecType = "4"
+                    StreamModeNo = "4"
 
                     If nStreamMode = 1 Then
-                        RecType = "1"
+                        StreamModeNo = "1"
                     ElseIf nStreamMode = 2 Then
-                        RecType = "2"
+                        StreamModeNo = "2"
                     ElseIf nStreamMode = 4 Then
-                        RecType = "4"
+                        StreamModeNo = "4"
                     End If
 
-                    Dim ttmp As String
-                    ttmp = Trim(txtCameraTitle.Text)
-                    ttmp = Replace(ttmp, "'", "")
+                    Dim camTitle As String
+                    camTitle = Trim(txtCameraTitle.Text)
+                    camTitle = Replace(camTitle, "'", "")
 
                     strSQL = "Insert into Deviceinfo"
 
                     If Trim(dev_BrandNo(0)) <> "" Then
-                        strSQL = strSQL & "(dv_db_sqno,dv_dm_sqno,cameranum,Devicename,Deviceip,Webport,Account,Passwd,nvrtype,nvrcam,cstatus,inputdate,inputuser,dno) values (" & Trim(dev_BrandNo(0)) & "," & RecType & ",1,'" & ttmp & "','" & Replace(Trim(txtIPAddress.Text), "'", "''") & "','" & Replace(Trim(txtWebport.Text), "'", "''") & "','" & Replace(Trim(txtConnectAct.Text), "'", "''") & "','" & Replace(Trim(txtConnectPwd.Text), "'", "''") & "','1',"
+                        strSQL = strSQL & "(dv_db_sqno,dv_dm_sqno,cameranum,Devicename,Deviceip,Webport,Account,Passwd,nvrtype,nvrcam,cstatus,inputdate,inputuser,dno) values (" & Trim(dev_BrandNo(0)) & "," & StreamModeNo & ",1,'" & camTitle & "','" & Replace(Trim(txtIPAddress.Text), "'", "''") & "','" & Replace(Trim(txtWebport.Text), "'", "''") & "','" & Replace(Trim(txtConnectAct.Text), "'", "''") & "','" & Replace(Trim(txtConnectPwd.Text), "'", "''") & "','1',"
                     Else
-                        strSQL = strSQL & "(dv_dm_sqno,cameranum,Devicename,Deviceip,Webport,Account,Passwd,nvrtype,nvrcam,cstatus,inputdate,inputuser,dno) values (" & RecType & ",1,'" & ttmp & "','" & Replace(Trim(txtIPAddress.Text), "'", "''") & "','" & Replace(Trim(txtWebport.Text), "'", "''") & "','" & Replace(Trim(txtConnectAct.Text), "'", "''") & "','" & Replace(Trim(txtConnectPwd.Text), "'", "''") & "','1',"
+                        strSQL = strSQL & "(dv_dm_sqno,cameranum,Devicename,Deviceip,Webport,Account,Passwd,nvrtype,nvrcam,cstatus,inputdate,inputuser,dno) values (" & StreamModeNo & ",1,'" & camTitle & "','" & Replace(Trim(txtIPAddress.Text), "'", "''") & "','" & Replace(Trim(txtWebport.Text), "'", "''") & "','" & Replace(Trim(txtConnectAct.Text), "'", "''") & "','" & Replace(Trim(txtConnectPwd.Text), "'", "''") & "','1',"
                     End If
 
-                    If TmpNo <= TotalRecChannel Then
-                        strSQL = strSQL & TmpNo & "," & 2 & ",'"
+                    If newChannel <= TotalRecChannel Then
+                        strSQL = strSQL & newChannel & "," & 2 & ",'"
                     Else
                         strSQL = strSQL & 0 & "," & 2 & ",'"
                     End If
@@ -187,9 +187,9 @@ Partial Public Class frmDevice
                     'insert  camera info, default is cam no =1
 
                     strSQL = "Insert into Camerainfo (Deviceid,Camerano,Cameraname,nvrcam,rec_status,cam_format,inputdate,inputuser,rec_type,sensitivity1,sensitivity2,sensitivity3,remark) "
-                    strSQL = strSQL & "values (" & DeviceID & ",1,'" & ttmp & "',"
-                    If TmpNo <= TotalRecChannel Then
-                        strSQL = strSQL & TmpNo & ","
+                    strSQL = strSQL & "values (" & DeviceID & ",1,'" & camTitle & "',"
+                    If newChannel <= TotalRecChannel Then
+                        strSQL = strSQL & newChannel & ","
                     Else
                         strSQL = strSQL & 0 & ","
                     End If
@@ -233,7 +233,7 @@ Partial Public Class frmDevice
                                 For i = 1 To UBound(p) - 1
 
                                     If InStr(p(i), "sensitivity") > 0 Then
-                                        sETime(k) = Mid$(p(i), InStr(p(i), "=") + 1)
+                                        sensitivities(k) = Mid$(p(i), InStr(p(i), "=") + 1)
                                         k = k + 1
                                     End If
 
@@ -266,7 +266,7 @@ Partial Public Class frmDevice
                                 For i = 1 To UBound(p) - 1
 
                                     If InStr(p(i), "sensitivity") > 0 Then
-                                        sETime(k) = Mid$(p(i), InStr(p(i), "=") + 1)
+                                        sensitivities(k) = Mid$(p(i), InStr(p(i), "=") + 1)
                                         k = k + 1
                                     End If
 
@@ -297,7 +297,7 @@ Partial Public Class frmDevice
 
                     strSQL = strSQL & "," & tmpRectype & ","
 
-                    strSQL = strSQL & CInt(sETime(0)) & "," & CInt(sETime(1)) & "," & CInt(sETime(2)) & ","
+                    strSQL = strSQL & CInt(sensitivities(0)) & "," & CInt(sensitivities(1)) & "," & CInt(sensitivities(2)) & ","
 
                     strSQL = strSQL & "'" & Replace(txtModelName.Text, "'", "''") & "')"
 
@@ -326,7 +326,7 @@ Partial Public Class frmDevice
 
                     If tmpRectype = 4 Then
                         Dim tmpEWTid As String, tmpCh As Integer
-                        tmpCh = TmpNo
+                        tmpCh = newChannel
 
                         '  link the new camera to its schedule in DEV_EW_REL.
                         tmpEWTid = CStr(sch_sqno(cboSchedule.SelectedIndex))
@@ -339,7 +339,7 @@ Partial Public Class frmDevice
 
                     If tmpRectype = 5 Then
                         Dim tmpEWTid As String, tmpCh As Integer
-                        tmpCh = TmpNo
+                        tmpCh = newChannel
                         tmpEWTid = CStr(sch_sqno(cboSchedule2.SelectedIndex))
                         strSQL = "insert into DEV_EW_REL (der_cam_sqno,der_ch_id,der_ew_sqno) values (" & CameraID & "," & tmpCh & "," & tmpEWTid & ")"
 
@@ -354,16 +354,16 @@ Partial Public Class frmDevice
 
                         MyDB_EVENT = New AccessDB(DBNewPath & "\" & "EVENT.mdb", "<db-password>")
 
-                        strSQL_EVENT = "insert into EVENT_LIVE (el_cam_sqno,el_ch_id,el_dev_title,el_type,el_smtp,el_ftp) values(" & CameraID & "," & CStr(TmpNo) & "," & "'" & ttmp & "'" & ",1" & ",9,9)"
+                        strSQL_EVENT = "insert into EVENT_LIVE (el_cam_sqno,el_ch_id,el_dev_title,el_type,el_smtp,el_ftp) values(" & CameraID & "," & CStr(newChannel) & "," & "'" & camTitle & "'" & ",1" & ",9,9)"
                         MyDB_EVENT.Execute(strSQL_EVENT)
                         MySleep(1)
 
-                        strSQL_EVENT = "insert into Cam_Event (el_cam_sqno,el_ch_id) values(" & CameraID & "," & CStr(TmpNo) & ")"
+                        strSQL_EVENT = "insert into Cam_Event (el_cam_sqno,el_ch_id) values(" & CameraID & "," & CStr(newChannel) & ")"
 
                         MyDB_EVENT.Execute(strSQL_EVENT)
                         MySleep(1)
                     Else
-                        INS_CMD_REC(tmpRectype, CameraID, TmpNo, Trim(txtIPAddress.Text), Trim(txtWebport.Text), Trim(txtConnectAct.Text), Trim(txtConnectPwd.Text), ttmp, "1", CInt(sETime(0)), CInt(sETime(1)), CInt(sETime(2)))
+                        INS_CMD_REC(tmpRectype, CameraID, newChannel, Trim(txtIPAddress.Text), Trim(txtWebport.Text), Trim(txtConnectAct.Text), Trim(txtConnectPwd.Text), camTitle, "1", CInt(sensitivities(0)), CInt(sensitivities(1)), CInt(sensitivities(2)))
 
                         MySleep(2)
                     End If
@@ -471,11 +471,11 @@ Partial Public Class frmDevice
                     cboSchedule2.Enabled = False
 
 
-                    Dim ttmp As String
-                    ttmp = Trim(txtCameraTitle.Text)
-                    ttmp = Replace(ttmp, "'", "")
+                    Dim camTitle As String
+                    camTitle = Trim(txtCameraTitle.Text)
+                    camTitle = Replace(camTitle, "'", "")
 
-                    strSQL = "update Deviceinfo set Devicename='" & ttmp & "',Deviceip='" & Replace(Trim(txtIPAddress.Text), "'", "''") & "',WebPort='" & Replace(Trim(txtWebport.Text), "'", "''") & "',Account='" & Replace(Trim(txtConnectAct.Text), "'", "''") & "',Passwd='" & Replace(txtConnectPwd.Text, "'", "''") & "',cstatus="
+                    strSQL = "update Deviceinfo set Devicename='" & camTitle & "',Deviceip='" & Replace(Trim(txtIPAddress.Text), "'", "''") & "',WebPort='" & Replace(Trim(txtWebport.Text), "'", "''") & "',Account='" & Replace(Trim(txtConnectAct.Text), "'", "''") & "',Passwd='" & Replace(txtConnectPwd.Text, "'", "''") & "',cstatus="
                     If RBRecordType1.Checked And RBRecord1.Checked Then
                         EWid = CStr(sch_sqno(cboSchedule.SelectedIndex))
                         strSQL = strSQL & CStr(2) & ",dno=" & EWid & " "
@@ -509,7 +509,7 @@ Partial Public Class frmDevice
                     MyDB.Execute(strSQL)
 
 
-                    strSQL = "update Camerainfo set Cameraname='" & ttmp & "',rec_status="
+                    strSQL = "update Camerainfo set Cameraname='" & camTitle & "',rec_status="
                     Dim tmpRectype As Integer
                     If RBRecord.Checked = True Then
                         strSQL = strSQL & "0,"
@@ -547,7 +547,7 @@ Partial Public Class frmDevice
                                 For i = 1 To UBound(p) - 1
 
                                     If InStr(p(i), "sensitivity") > 0 Then
-                                        sETime(k) = Mid$(p(i), InStr(p(i), "=") + 1)
+                                        sensitivities(k) = Mid$(p(i), InStr(p(i), "=") + 1)
                                         k = k + 1
                                     End If
 
@@ -579,7 +579,7 @@ Partial Public Class frmDevice
                                 For i = 1 To UBound(p) - 1
 
                                     If InStr(p(i), "sensitivity") > 0 Then
-                                        sETime(k) = Mid$(p(i), InStr(p(i), "=") + 1)
+                                        sensitivities(k) = Mid$(p(i), InStr(p(i), "=") + 1)
                                         k = k + 1
                                     End If
 
@@ -603,9 +603,9 @@ Partial Public Class frmDevice
                     End If
 
                     strSQL = strSQL & ",rec_type=" & tmpRectype
-                    strSQL = strSQL & ",sensitivity1=" & CInt(sETime(0))
-                    strSQL = strSQL & ",sensitivity2=" & CInt(sETime(1))
-                    strSQL = strSQL & ",sensitivity3=" & CInt(sETime(2))
+                    strSQL = strSQL & ",sensitivity1=" & CInt(sensitivities(0))
+                    strSQL = strSQL & ",sensitivity2=" & CInt(sensitivities(1))
+                    strSQL = strSQL & ",sensitivity3=" & CInt(sensitivities(2))
                     strSQL = strSQL & ",remark='" & Replace(txtModelName.Text, "'", "''") & "'"
 
                     strSQL = strSQL & " where cameraid=" & txtCameraID.Text
@@ -663,7 +663,7 @@ Partial Public Class frmDevice
                         Dim strSQL_EVENT As String
 
                         MyDB_EVENT = New AccessDB(DBNewPath & "\" & "EVENT.mdb", "<db-password>")
-                        strSQL_EVENT = "update EVENT_LIVE set el_dev_title ='" & ttmp & "'  "
+                        strSQL_EVENT = "update EVENT_LIVE set el_dev_title ='" & camTitle & "'  "
                         strSQL_EVENT = strSQL_EVENT & " where el_cam_sqno = " & CameraID
 
                         MyDB_EVENT.Execute(strSQL_EVENT)
@@ -671,7 +671,7 @@ Partial Public Class frmDevice
                         MySleep(2)
 
                     Else
-                        INS_CMD_REC(tmpRectype, CameraID, tmpCh, Trim(txtIPAddress.Text), Trim(txtWebport.Text), Trim(txtConnectAct.Text), Trim(txtConnectPwd.Text), ttmp, "2", CInt(sETime(0)), CInt(sETime(1)), CInt(sETime(2)))
+                        INS_CMD_REC(tmpRectype, CameraID, tmpCh, Trim(txtIPAddress.Text), Trim(txtWebport.Text), Trim(txtConnectAct.Text), Trim(txtConnectPwd.Text), camTitle, "2", CInt(sensitivities(0)), CInt(sensitivities(1)), CInt(sensitivities(2)))
 
                         MySleep(2)
                     End If
