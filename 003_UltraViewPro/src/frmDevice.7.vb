@@ -307,17 +307,11 @@ Partial Public Class frmDevice
                     If RBRecordType3.Enabled And RBRecord1.Checked = True Then
                         If RBRecordType3.Checked = True Then
 
-                            Dim ss As String
-                            ss = "/admin/gpiotrig.cgi?enable=1&triggerout=1"
-
-                            CGI_SET(ss)
+                            CGI_SET("/admin/gpiotrig.cgi?enable=1&triggerout=1")
 
                         Else
 
-                            Dim ss As String
-                            ss = "/admin/gpiotrig.cgi?enable=0&triggerout=0"
-
-                            CGI_SET(ss)
+                            CGI_SET("/admin/gpiotrig.cgi?enable=0&triggerout=0")
                         End If
                     End If
                     MyTable = MyDB.GetDataTable("select max(cameraid) from Camerainfo")
@@ -325,12 +319,11 @@ Partial Public Class frmDevice
 
 
                     If tmpRectype = 4 Then
-                        Dim tmpEWTid As String, tmpCh As Integer
-                        tmpCh = newChannel
+                        Dim tmpEWTid As String
 
                         '  link the new camera to its schedule in DEV_EW_REL.
                         tmpEWTid = CStr(sch_sqno(cboSchedule.SelectedIndex))
-                        strSQL = "insert into DEV_EW_REL (der_cam_sqno,der_ch_id,der_ew_sqno) values (" & CameraID & "," & tmpCh & "," & tmpEWTid & ")"
+                        strSQL = "insert into DEV_EW_REL (der_cam_sqno,der_ch_id,der_ew_sqno) values (" & CameraID & "," & newChannel & "," & tmpEWTid & ")"
 
                         MyDB.Execute(strSQL)
 
@@ -338,10 +331,9 @@ Partial Public Class frmDevice
                     End If
 
                     If tmpRectype = 5 Then
-                        Dim tmpEWTid As String, tmpCh As Integer
-                        tmpCh = newChannel
+                        Dim tmpEWTid As String
                         tmpEWTid = CStr(sch_sqno(cboSchedule2.SelectedIndex))
-                        strSQL = "insert into DEV_EW_REL (der_cam_sqno,der_ch_id,der_ew_sqno) values (" & CameraID & "," & tmpCh & "," & tmpEWTid & ")"
+                        strSQL = "insert into DEV_EW_REL (der_cam_sqno,der_ch_id,der_ew_sqno) values (" & CameraID & "," & newChannel & "," & tmpEWTid & ")"
 
                         MyDB.Execute(strSQL)
                     End If
@@ -615,16 +607,10 @@ Partial Public Class frmDevice
                     If RBRecordType3.Enabled = True Then
                         If RBRecordType3.Checked = True And RBRecord1.Checked = True Then
 
-                            Dim ss As String
-                            ss = "/admin/gpiotrig.cgi?enable=1&triggerout=1"
-
-                            CGI_SET(ss)
+                            CGI_SET("/admin/gpiotrig.cgi?enable=1&triggerout=1")
                         Else
 
-                            Dim ss As String
-                            ss = "/admin/gpiotrig.cgi?enable=0&triggerout=0"
-
-                            CGI_SET(ss)
+                            CGI_SET("/admin/gpiotrig.cgi?enable=0&triggerout=0")
 
 
                         End If
