@@ -32,7 +32,7 @@ Partial Public Class frmDevice
         RBRecordType4.Enabled = False
         RBRecordType3.Enabled = False
         cboSchedule2.Enabled = False
-        Dim WHTTP1 As String
+        Dim accountCode As String
         ' When the query fails, the motion and trigger options stay disabled because the camera's
         ' capabilities are unknown.
         If Not GetCameraInfo() Then
@@ -187,8 +187,8 @@ Partial Public Class frmDevice
                 AxUltraCamX2.RemoteHost = Trim(txtIPAddress.Text)
                 ' The account and password are joined as "account:password" and encoded with
                 ' b64encs before the control gets them.
-                WHTTP1 = Trim(txtConnectAct.Text) & ":" & Trim(txtConnectPwd.Text)
-                WHTTP1 = b64encs(WHTTP1)
+                accountCode = Trim(txtConnectAct.Text) & ":" & Trim(txtConnectPwd.Text)
+                accountCode = b64encs(accountCode)
                 ' A blank port is written back as 80, so later camera requests built from
                 ' txtWebport use the same port.
                 If Trim(txtWebport.Text) <> "" Then
@@ -198,7 +198,7 @@ Partial Public Class frmDevice
                     AxUltraCamX2.RemotePort = 80
                     txtWebport.Text = "80"
                 End If
-                AxUltraCamX2.AccountCode = WHTTP1
+                AxUltraCamX2.AccountCode = accountCode
                 AxUltraCamX2.SetAutoScale(1)
                 AxUltraCamX2.SetUnavailableMsg(80, RGB(0, 0, 0), RGB(255, 204, 0), 32, "Connecting...")
                 ' The stream number must match the radio button: 0 for RBStreamType, 2 for H.264,
