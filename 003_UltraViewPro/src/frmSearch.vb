@@ -55,15 +55,13 @@ Public Class frmSearch
             Dim name As String = ""
             Dim count As Integer
             Dim counter As Integer
-            Dim template As String
             ' 執行掃描
-            Dim i As Integer = ScanIP(ip, mac, ModelName, name)
+            Dim scanResult As Integer = ScanIP(ip, mac, ModelName, name)
             ' 讀取結果
-            If i = 1 Then
+            If scanResult = 1 Then
                 ' Encoding.Default is the system ANSI code page, so the file is read in whatever
                 ' encoding the DLL wrote it.
-                template = My.Computer.FileSystem.ReadAllText(DBNewPath & "\ipfinder.txt", Encoding.Default)
-                retdata = template
+                retdata = My.Computer.FileSystem.ReadAllText(DBNewPath & "\ipfinder.txt", Encoding.Default)
             Else
                 retdata = ""
             End If
@@ -181,9 +179,9 @@ Public Class frmSearch
         Dim counter As Integer
         ' 讀取文字檔
         If My.Computer.FileSystem.FileExists(DBNewPath & "\ipfinder.txt") Then
-            Dim template As String = My.Computer.FileSystem.ReadAllText(DBNewPath & "\ipfinder.txt", Encoding.Default)
+            Dim fileText As String = My.Computer.FileSystem.ReadAllText(DBNewPath & "\ipfinder.txt", Encoding.Default)
             ' 處理掃描結果
-            Dim DeviceString As String = Trim(template)
+            Dim DeviceString As String = Trim(fileText)
             If DeviceString <> "" Then
                 ' 搜尋找到的個數
                 Dim countstring As String = DeviceString.Substring(0, DeviceString.IndexOfAny("^.^y"))
@@ -191,7 +189,7 @@ Public Class frmSearch
                 If count > 0 Then
                     counter = count
                     If DeviceString.Length > 0 Then ' 刪掉第一個LABEL
-                        DeviceString = Mid$(DeviceString, InStr(template, "^.^y") + 4)
+                        DeviceString = Mid$(DeviceString, InStr(fileText, "^.^y") + 4)
                     End If
                     Dim i2 As Integer = 0
                     Do While DeviceString <> ""
