@@ -69,10 +69,8 @@ Public Class frmReport
     Private Sub LoadReportTitle()
         Dim Db As New AccessDB(DBNewPath + "\EVENT.mdb", "<DB_PASSWORD>")
         Dim dt As DataTable
-        Dim SQL As String
 
-        SQL = "select * from reporttitle"
-        dt = Db.GetDataTable(SQL)
+        dt = Db.GetDataTable("select * from reporttitle")
         ' Only the first row of reporttitle is used. A null value becomes an empty title.
         If dt.Rows.Count > 0 Then
             If IsDBNull(dt.Rows(0)("reporttitle")) Then
@@ -98,7 +96,7 @@ Public Class frmReport
         Dim dt As DataTable
         Dim SQL As String
         Dim i As Integer
-        Dim s0 As String
+        Dim entry As String
 
         SQL = "select program_id from program order by program_group,program_order"
         dt = Db.GetDataTable(SQL)
@@ -106,8 +104,8 @@ Public Class frmReport
         cboProgram.Items.Add("")
 
         For i = 0 To dt.Rows.Count - 1
-            s0 = dt.Rows(i)("program_id")
-            cboProgram.Items.Add(s0)
+            entry = dt.Rows(i)("program_id")
+            cboProgram.Items.Add(entry)
         Next
 
         cboAccount.Items.Clear()
@@ -127,9 +125,9 @@ Public Class frmReport
         dt = Db.GetDataTable(SQL)
 
         For i = 0 To dt.Rows.Count - 1
-            s0 = dt.Rows(i)("userid")
-            cboAccount.Items.Add(s0)
-            cboAccount1.Items.Add(s0)
+            entry = dt.Rows(i)("userid")
+            cboAccount.Items.Add(entry)
+            cboAccount1.Items.Add(entry)
         Next
 
         ' Only the time pickers are set, and the date pickers keep their defaults. Left unchanged,
@@ -174,7 +172,7 @@ Public Class frmReport
         Dim dt As DataTable
         Dim SQL As String
         Dim i As Integer
-        Dim s0 As String
+        Dim entry As String
 
         SQL = "select * from vDeviceCamera "
         If LoginID <> "admin" Then
@@ -189,8 +187,8 @@ Public Class frmReport
             ' Each item is built as nvrcam:DeviceName(Deviceip)-Cameraid. The playback filters
             ' parse the text before the first colon, so the leading field and the colon must stay
             ' first. The joined field is read by its qualified name camerainfo.nvrcam.
-            s0 = dt.Rows(i)("camerainfo.nvrcam") & ":" & dt.Rows(i)("DeviceName") & "(" & dt.Rows(i)("Deviceip") & ")-" & dt.Rows(i)("Cameraid")
-            cboCameraL1.Items.Add(s0)
+            entry = dt.Rows(i)("camerainfo.nvrcam") & ":" & dt.Rows(i)("DeviceName") & "(" & dt.Rows(i)("Deviceip") & ")-" & dt.Rows(i)("Cameraid")
+            cboCameraL1.Items.Add(entry)
         Next
 
         DTP_BT2.Value = Now
@@ -231,7 +229,7 @@ Public Class frmReport
         Dim dt As DataTable
         Dim SQL As String
         Dim i As Integer
-        Dim s0 As String
+        Dim entry As String
 
         SQL = "select * from vDeviceCamera "
         If LoginID <> "admin" Then
@@ -245,8 +243,8 @@ Public Class frmReport
         For i = 0 To dt.Rows.Count - 1
             ' Same item format as cboCameraL1. The event log filters parse the text before the
             ' first colon and compare it with el_ch_id.
-            s0 = dt.Rows(i)("camerainfo.nvrcam") & ":" & dt.Rows(i)("DeviceName") & "(" & dt.Rows(i)("Deviceip") & ")-" & dt.Rows(i)("Cameraid")
-            cboCameraL2.Items.Add(s0)
+            entry = dt.Rows(i)("camerainfo.nvrcam") & ":" & dt.Rows(i)("DeviceName") & "(" & dt.Rows(i)("Deviceip") & ")-" & dt.Rows(i)("Cameraid")
+            cboCameraL2.Items.Add(entry)
         Next
 
         DTP_BT3.Value = Now
@@ -358,16 +356,16 @@ Public Class frmReport
     Private Sub Button44_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button44.Click
         Dim Db As AccessDB
         Dim SQL As String
-        Dim s0 As String
+        Dim title As String
 
         ' An all-blank title is refused. The stored value is trimmed, with quotes doubled.
         If Trim(txtReport.Text) <> "" Then
             Db = New AccessDB(DBNewPath + "\EVENT.mdb", "<DB_PASSWORD>")
-            s0 = Trim(txtReport.Text)
-            s0 = Replace(s0, "'", "''")
+            title = Trim(txtReport.Text)
+            title = Replace(title, "'", "''")
             ' The update has no WHERE clause, so it rewrites every row in ReportTitle. It inserts
             ' nothing, so the title is stored only if a row already exists.
-            SQL = "update ReportTitle set ReportTitle='" & s0 & "',Upddate='" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "'"
+            SQL = "update ReportTitle set ReportTitle='" & title & "',Upddate='" & Now.ToString("yyyy-MM-dd HH:mm:ss") & "'"
             Db.Execute(SQL)
             MsgBox(Gl("rep_msg1", "Report title information setup finish."))
             ReportTitle = Trim(txtReport.Text)
@@ -391,13 +389,13 @@ Public Class frmReport
         Dim SQL As String
         Dim dt As DataTable
         Dim i As Integer
-        Dim str1 As String, str2 As String
+        Dim beginTime As String, endTime As String
         ' Both ends are zero-padded, fixed-width "yyyy/MM/dd HH:mm" text, so the plain string
         ' comparison below orders them by time. Seconds are dropped: a begin time of 09:30:45
         ' becomes 09:30, which takes in rows from 09:30:00.
-        str1 = Format(DTP_BD1.Value, "yyyy/MM/dd") + " " + Format(DTP_BT1.Value, "HH:mm")
-        str2 = Format(DTP_ED1.Value, "yyyy/MM/dd") + " " + Format(DTP_ET1.Value, "HH:mm")
-        If str1 > str2 Then
+        beginTime = Format(DTP_BD1.Value, "yyyy/MM/dd") + " " + Format(DTP_BT1.Value, "HH:mm")
+        endTime = Format(DTP_ED1.Value, "yyyy/MM/dd") + " " + Format(DTP_ET1.Value, "HH:mm")
+        If beginTime > endTime Then
             MsgBox("The end date time is earily then begin date time")
             Exit Sub
         End If
@@ -421,8 +419,8 @@ Public Class frmReport
 
         ' Both bounds are Jet date literals delimited by # and both are inclusive. The end bound
         ' is the start of its minute, so rows later within that minute fall outside the range.
-        SQL += " and logtime >=#" & str1 & "#"
-        SQL += " and logtime <= #" & str2 & "#"
+        SQL += " and logtime >=#" & beginTime & "#"
+        SQL += " and logtime <= #" & endTime & "#"
         SQL += " order by logtime desc"
 
         Try
@@ -450,21 +448,21 @@ Public Class frmReport
         'Function name:Delete System Log
         Dim Db As AccessDB
         Dim SQL As String
-        Dim i As Integer
-        Dim str1 As String, str2 As String
+        Dim answer As Integer
+        Dim beginTime As String, endTime As String
 
 
         ' The delete is built from the filter controls as they are now, not from the rows in the
         ' grid. If the filters were changed after the last search, the new filters decide what is
         ' removed. Having rows in the grid is only the gate to get here.
         If SysLogDGridView.RowCount > 0 Then
-            i = MsgBox(Gl("rep_msg5", "Are you sure?"), vbYesNo, Gl("rep_msg6", "Delete system log"))
-            If i = vbYes Then
+            answer = MsgBox(Gl("rep_msg5", "Are you sure?"), vbYesNo, Gl("rep_msg6", "Delete system log"))
+            If answer = vbYes Then
                 ' The range is checked again after the confirmation because the pickers may have
                 ' changed since the search.
-                str1 = Format(DTP_BD1.Value, "yyyy/MM/dd") + " " + Format(DTP_BT1.Value, "HH:mm")
-                str2 = Format(DTP_ED1.Value, "yyyy/MM/dd") + " " + Format(DTP_ET1.Value, "HH:mm")
-                If str1 > str2 Then
+                beginTime = Format(DTP_BD1.Value, "yyyy/MM/dd") + " " + Format(DTP_BT1.Value, "HH:mm")
+                endTime = Format(DTP_ED1.Value, "yyyy/MM/dd") + " " + Format(DTP_ET1.Value, "HH:mm")
+                If beginTime > endTime Then
                     MsgBox("The end date time is earily then begin date time")
                     Exit Sub
                 End If
@@ -486,8 +484,8 @@ Public Class frmReport
                     SQL += " and User_id = @p0"
                 End If
 
-                SQL += " and logtime >=#" & str1 & "#"
-                SQL += " and logtime <= #" & str2 & "#"
+                SQL += " and logtime >=#" & beginTime & "#"
+                SQL += " and logtime <= #" & endTime & "#"
 
                 Try
                     Db.Execute(SQL, LoginID)
@@ -512,11 +510,11 @@ Public Class frmReport
         Dim SQL As String
         Dim dt As DataTable
         Dim i As Long
-        Dim str1 As String, str2 As String
-        Dim s1 As String
-        str1 = Format(DTP_BD1.Value, "yyyy/MM/dd") + " " + Format(DTP_BT1.Value, "HH:mm")
-        str2 = Format(DTP_ED1.Value, "yyyy/MM/dd") + " " + Format(DTP_ET1.Value, "HH:mm")
-        If str1 > str2 Then
+        Dim beginTime As String, endTime As String
+        Dim csvPath As String
+        beginTime = Format(DTP_BD1.Value, "yyyy/MM/dd") + " " + Format(DTP_BT1.Value, "HH:mm")
+        endTime = Format(DTP_ED1.Value, "yyyy/MM/dd") + " " + Format(DTP_ET1.Value, "HH:mm")
+        If beginTime > endTime Then
             MsgBox("The end date time is earily then begin date time")
             Exit Sub
         End If
@@ -536,8 +534,8 @@ Public Class frmReport
             SQL += " and User_id = @p0"
         End If
 
-        SQL += " and logtime >=#" & str1 & "#"
-        SQL += " and logtime <= #" & str2 & "#"
+        SQL += " and logtime >=#" & beginTime & "#"
+        SQL += " and logtime <= #" & endTime & "#"
         SQL += " order by logtime desc"
 
         ' The export runs its own query from the current filters instead of reading the grid. It
@@ -546,23 +544,23 @@ Public Class frmReport
         dt = Db.GetDataTable(SQL, LoginID)
 
         If dt.Rows.Count > 0 Then
-            Dim fline As String = ""
+            Dim csvText As String = ""
             ' Cancelling the folder dialog skips the export without any message. The file name is
             ' fixed, and WriteAllText with append False overwrites an existing file.
             If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK AndAlso FolderBrowserDialog1.SelectedPath <> "" Then
-                s1 = FolderBrowserDialog1.SelectedPath + "\SysLog.csv"
+                csvPath = FolderBrowserDialog1.SelectedPath + "\SysLog.csv"
                 ' The first line is the title kept in ReportTitle. If no title has been loaded or
                 ' saved, it concatenates as an empty line.
-                fline = fline + ReportTitle + vbCrLf
-                fline = fline + Gl("rep_tab2", "System Log") + vbCrLf
-                fline = fline + Gl("rep_syslog_col1", "User ID") + "," + Gl("rep_syslog_col2", "Program ID") + "," + Gl("rep_syslog_col3", "Log Time") + "," + Gl("rep_syslog_col4", "Host") + vbCrLf
+                csvText = csvText + ReportTitle + vbCrLf
+                csvText = csvText + Gl("rep_tab2", "System Log") + vbCrLf
+                csvText = csvText + Gl("rep_syslog_col1", "User ID") + "," + Gl("rep_syslog_col2", "Program ID") + "," + Gl("rep_syslog_col3", "Log Time") + "," + Gl("rep_syslog_col4", "Host") + vbCrLf
 
                 For i = 0 To dt.Rows.Count - 1
-                    fline += dt.Rows(i)("User_id") & "," & dt.Rows(i)("Program_id") & "," & dt.Rows(i)("Logtime") & "," & dt.Rows(i)("Host") & vbCrLf
+                    csvText += dt.Rows(i)("User_id") & "," & dt.Rows(i)("Program_id") & "," & dt.Rows(i)("Logtime") & "," & dt.Rows(i)("Host") & vbCrLf
                 Next
 
                 Try
-                    My.Computer.FileSystem.WriteAllText(s1, fline, False)
+                    My.Computer.FileSystem.WriteAllText(csvPath, csvText, False)
                     MsgBox(Gl("rep_msg10", "System log data export finish!"))
 
                 Catch ex As Exception
@@ -588,13 +586,13 @@ Public Class frmReport
         Dim SQL As String
         Dim dt As DataTable
         Dim i As Integer
-        Dim str1 As String, str2 As String
+        Dim beginTime As String, endTime As String
 
 
-        str1 = Format(DTP_BD2.Value, "yyyy/MM/dd") + " " + Format(DTP_BT2.Value, "HH:mm")
-        str2 = Format(DTP_ED2.Value, "yyyy/MM/dd") + " " + Format(DTP_ET2.Value, "HH:mm")
+        beginTime = Format(DTP_BD2.Value, "yyyy/MM/dd") + " " + Format(DTP_BT2.Value, "HH:mm")
+        endTime = Format(DTP_ED2.Value, "yyyy/MM/dd") + " " + Format(DTP_ET2.Value, "HH:mm")
 
-        If str1 > str2 Then
+        If beginTime > endTime Then
             MsgBox("The end date time is earily then begin date time")
             Exit Sub
         End If
@@ -610,16 +608,16 @@ Public Class frmReport
         End If
 
         If Trim(cboCameraL1.Text) <> "" Then
-            Dim s0 As String
-            Dim c As String
-            c = cboCameraL1.Text
+            Dim cameraNo As String
+            Dim cameraItem As String
+            cameraItem = cboCameraL1.Text
             ' The camera item text starts with the part before its first colon, and that part is
             ' the value compared with Cameraid. IndexOf is zero-based and Mid is one-based, so the
-            ' length taken is exactly the prefix. For "12:Gate(...)-5", IndexOf gives 2 and Mid(c,
+            ' length taken is exactly the prefix. For "12:Gate(...)-5", IndexOf gives 2 and Mid(cameraItem,
             ' 1, 2) gives "12". The empty first item never gets here because of the Trim check.
-            s0 = Mid(c, 1, c.IndexOf(":"))
+            cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
 
-            SQL += " and Cameraid =" & s0 & ""
+            SQL += " and Cameraid =" & cameraNo & ""
 
         End If
 
@@ -629,8 +627,8 @@ Public Class frmReport
 
         ' A playback row matches only if it both starts at or after the begin time and ends at or
         ' before the end time. A session that overlaps either edge is left out.
-        SQL += " and Startdate >=#" & str1 & "#"
-        SQL += " and Enddate <= #" & str2 & "#"
+        SQL += " and Startdate >=#" & beginTime & "#"
+        SQL += " and Enddate <= #" & endTime & "#"
         SQL += " order by Cameraid,Startdate"
 
         Try
@@ -656,16 +654,16 @@ Public Class frmReport
     Private Sub cmdDelPBLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelPBLog.Click
         Dim Db As AccessDB
         Dim SQL As String
-        Dim i As Integer
-        Dim str1 As String, str2 As String
+        Dim answer As Integer
+        Dim beginTime As String, endTime As String
 
         If PBLogDGridView.RowCount > 0 Then
-            i = MsgBox(Gl("rep_msg15", "Are you sure?"), vbYesNo, Gl("rep_msg16", "Delete playback log"))
-            If i = vbYes Then
-                str1 = Format(DTP_BD2.Value, "yyyy/MM/dd") + " " + Format(DTP_BT2.Value, "HH:mm")
-                str2 = Format(DTP_ED2.Value, "yyyy/MM/dd") + " " + Format(DTP_ET2.Value, "HH:mm")
+            answer = MsgBox(Gl("rep_msg15", "Are you sure?"), vbYesNo, Gl("rep_msg16", "Delete playback log"))
+            If answer = vbYes Then
+                beginTime = Format(DTP_BD2.Value, "yyyy/MM/dd") + " " + Format(DTP_BT2.Value, "HH:mm")
+                endTime = Format(DTP_ED2.Value, "yyyy/MM/dd") + " " + Format(DTP_ET2.Value, "HH:mm")
 
-                If str1 > str2 Then
+                If beginTime > endTime Then
                     MsgBox("The end date time is earily then begin date time")
                     Exit Sub
                 End If
@@ -676,20 +674,20 @@ Public Class frmReport
                 End If
 
                 If Trim(cboCameraL1.Text) <> "" Then
-                    Dim c As String
-                    Dim s0 As String
-                    c = cboCameraL1.Text
-                    s0 = Mid(c, 1, c.IndexOf(":"))
+                    Dim cameraItem As String
+                    Dim cameraNo As String
+                    cameraItem = cboCameraL1.Text
+                    cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
 
-                    SQL += " and Cameraid =" & s0 & ""
+                    SQL += " and Cameraid =" & cameraNo & ""
 
                 End If
                 If Trim(cboAccount1.Text) <> "" Then
                     SQL += " and INP_USER ='" & Replace(Trim(cboAccount1.Text), "'", "''") & "'"
                 End If
 
-                SQL += " and Startdate >=#" & str1 & "#"
-                SQL += " and Enddate <= #" & str2 & "#"
+                SQL += " and Startdate >=#" & beginTime & "#"
+                SQL += " and Enddate <= #" & endTime & "#"
 
                 Try
                     Db.Execute(SQL)
@@ -716,11 +714,11 @@ Public Class frmReport
         Dim SQL As String
         Dim dt As DataTable
         Dim i As Long
-        Dim str1 As String, str2 As String
-        Dim s1 As String
-        str1 = Format(DTP_BD2.Value, "yyyy/MM/dd") + " " + Format(DTP_BT2.Value, "HH:mm")
-        str2 = Format(DTP_ED2.Value, "yyyy/MM/dd") + " " + Format(DTP_ET2.Value, "HH:mm")
-        If str1 > str2 Then
+        Dim beginTime As String, endTime As String
+        Dim csvPath As String
+        beginTime = Format(DTP_BD2.Value, "yyyy/MM/dd") + " " + Format(DTP_BT2.Value, "HH:mm")
+        endTime = Format(DTP_ED2.Value, "yyyy/MM/dd") + " " + Format(DTP_ET2.Value, "HH:mm")
+        If beginTime > endTime Then
             MsgBox("The end date time is earily then begin date time")
             Exit Sub
         End If
@@ -734,38 +732,38 @@ Public Class frmReport
         End If
 
         If Trim(cboCameraL1.Text) <> "" Then
-            Dim c As String
-            Dim s00 As String
-            c = cboCameraL1.Text
-            s00 = Mid(c, 1, c.IndexOf(":"))
-            SQL += " and Cameraid =" & s00 & ""
+            Dim cameraItem As String
+            Dim cameraNo As String
+            cameraItem = cboCameraL1.Text
+            cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
+            SQL += " and Cameraid =" & cameraNo & ""
 
         End If
         If Trim(cboAccount1.Text) <> "" Then
             SQL += " and INP_USER ='" & Replace(Trim(cboAccount1.Text), "'", "''") & "'"
         End If
 
-        SQL += " and Startdate >=#" & str1 & "#"
-        SQL += " and Enddate <= #" & str2 & "#"
+        SQL += " and Startdate >=#" & beginTime & "#"
+        SQL += " and Enddate <= #" & endTime & "#"
         SQL += " order by Cameraid,Startdate"
 
         dt = Db.GetDataTable(SQL)
 
         If dt.Rows.Count > 0 Then
-            Dim fline As String = ""
+            Dim csvText As String = ""
             If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK AndAlso FolderBrowserDialog1.SelectedPath <> "" Then
-                s1 = FolderBrowserDialog1.SelectedPath + "\PlaybackLog.csv"
-                fline = fline + ReportTitle + vbCrLf
-                fline = fline + Gl("rep_tab3", "Playback Log") + vbCrLf
-                fline = fline + Gl("rep_pblog_col1", "Camera ID") + "," + Gl("rep_pblog_col2", "Start Date") + "," + Gl("rep_pblog_col3", "End Date") + "," + Gl("rep_pblog_col4", "Account") + vbCrLf
+                csvPath = FolderBrowserDialog1.SelectedPath + "\PlaybackLog.csv"
+                csvText = csvText + ReportTitle + vbCrLf
+                csvText = csvText + Gl("rep_tab3", "Playback Log") + vbCrLf
+                csvText = csvText + Gl("rep_pblog_col1", "Camera ID") + "," + Gl("rep_pblog_col2", "Start Date") + "," + Gl("rep_pblog_col3", "End Date") + "," + Gl("rep_pblog_col4", "Account") + vbCrLf
 
                 For i = 0 To dt.Rows.Count - 1
-                    fline += dt.Rows(i)("Camera") & "," & dt.Rows(i)("Startdate") & "," & dt.Rows(i)("Enddate") & "," & dt.Rows(i)("Account") & vbCrLf
+                    csvText += dt.Rows(i)("Camera") & "," & dt.Rows(i)("Startdate") & "," & dt.Rows(i)("Enddate") & "," & dt.Rows(i)("Account") & vbCrLf
 
                 Next
 
                 Try
-                    My.Computer.FileSystem.WriteAllText(s1, fline, False)
+                    My.Computer.FileSystem.WriteAllText(csvPath, csvText, False)
                     MsgBox(Gl("rep_msg20", "Playback log data export finish!"))
 
                 Catch ex As Exception
@@ -790,10 +788,10 @@ Public Class frmReport
         Dim SQL As String
         Dim dt As DataTable
         Dim i As Integer
-        Dim str1 As String, str2 As String
-        str1 = Format(DTP_BD3.Value, "yyyy/MM/dd") + " " + Format(DTP_BT3.Value, "HH:mm")
-        str2 = Format(DTP_ED3.Value, "yyyy/MM/dd") + " " + Format(DTP_ET3.Value, "HH:mm")
-        If str1 > str2 Then
+        Dim beginTime As String, endTime As String
+        beginTime = Format(DTP_BD3.Value, "yyyy/MM/dd") + " " + Format(DTP_BT3.Value, "HH:mm")
+        endTime = Format(DTP_ED3.Value, "yyyy/MM/dd") + " " + Format(DTP_ET3.Value, "HH:mm")
+        If beginTime > endTime Then
             MsgBox("The end date time is earily then begin date time")
             Exit Sub
         End If
@@ -816,12 +814,12 @@ Public Class frmReport
 
                     SQL += " and el_type=1 "
                     If Trim(cboCameraL2.Text) <> "" Then
-                        Dim s0 As String
-                        Dim c As String
-                        c = cboCameraL2.Text
-                        s0 = Mid(c, 1, c.IndexOf(":"))
+                        Dim cameraNo As String
+                        Dim cameraItem As String
+                        cameraItem = cboCameraL2.Text
+                        cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
 
-                        SQL += " and el_ch_id=" & s0 & ""
+                        SQL += " and el_ch_id=" & cameraNo & ""
 
                     End If
                 ' Server events are not narrowed by camera.
@@ -834,19 +832,19 @@ Public Class frmReport
             ' With no event type chosen, the camera filter still applies, matching el_ch_id
             ' against the parsed prefix.
             If Trim(cboCameraL2.Text) <> "" Then
-                Dim s0 As String
-                Dim c As String
-                c = cboCameraL2.Text
-                s0 = Mid(c, 1, c.IndexOf(":"))
+                Dim cameraNo As String
+                Dim cameraItem As String
+                cameraItem = cboCameraL2.Text
+                cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
 
-                SQL += " and el_ch_id=" & s0 & ""
+                SQL += " and el_ch_id=" & cameraNo & ""
 
             End If
 
         End If
 
-        SQL += " and el_upd_date >=#" & str1 & "#"
-        SQL += " and el_upd_date <= #" & str2 & "#"
+        SQL += " and el_upd_date >=#" & beginTime & "#"
+        SQL += " and el_upd_date <= #" & endTime & "#"
         SQL += " order by el_upd_date"
 
         Dim s_m, s_c, s_r, s_f, s_s, s_h, s_type As String
@@ -981,15 +979,15 @@ Public Class frmReport
     Private Sub cmdDelEventLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelEventLog.Click
         Dim Db As AccessDB
         Dim SQL As String
-        Dim i As Integer
-        Dim str1 As String, str2 As String
+        Dim answer As Integer
+        Dim beginTime As String, endTime As String
 
         If EventLogDGridView.RowCount > 0 Then
-            i = MsgBox(Gl("rep_msg25", "Are you sure?"), vbYesNo, Gl("rep_msg26", "Delete event log"))
-            If i = vbYes Then
-                str1 = Format(DTP_BD3.Value, "yyyy/MM/dd") + " " + Format(DTP_BT3.Value, "HH:mm")
-                str2 = Format(DTP_ED3.Value, "yyyy/MM/dd") + " " + Format(DTP_ET3.Value, "HH:mm")
-                If str1 > str2 Then
+            answer = MsgBox(Gl("rep_msg25", "Are you sure?"), vbYesNo, Gl("rep_msg26", "Delete event log"))
+            If answer = vbYes Then
+                beginTime = Format(DTP_BD3.Value, "yyyy/MM/dd") + " " + Format(DTP_BT3.Value, "HH:mm")
+                endTime = Format(DTP_ED3.Value, "yyyy/MM/dd") + " " + Format(DTP_ET3.Value, "HH:mm")
+                If beginTime > endTime Then
                     MsgBox("The end date time is earily then begin date time")
                     Exit Sub
                 End If
@@ -1007,12 +1005,12 @@ Public Class frmReport
 
                             SQL += " and el_type=1 "
                             If Trim(cboCameraL2.Text) <> "" Then
-                                Dim s0 As String
-                                Dim c As String
-                                c = cboCameraL2.Text
-                                s0 = Mid(c, 1, c.IndexOf(":"))
+                                Dim cameraNo As String
+                                Dim cameraItem As String
+                                cameraItem = cboCameraL2.Text
+                                cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
 
-                                SQL += " and el_ch_id=" & s0 & ""
+                                SQL += " and el_ch_id=" & cameraNo & ""
 
                             End If
                         Case 2
@@ -1022,19 +1020,19 @@ Public Class frmReport
 
                 Else
                     If Trim(cboCameraL2.Text) <> "" Then
-                        Dim s0 As String
-                        Dim c As String
-                        c = cboCameraL2.Text
-                        s0 = Mid(c, 1, c.IndexOf(":"))
+                        Dim cameraNo As String
+                        Dim cameraItem As String
+                        cameraItem = cboCameraL2.Text
+                        cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
 
-                        SQL += " and el_ch_id=" & s0 & ""
+                        SQL += " and el_ch_id=" & cameraNo & ""
 
                     End If
 
                 End If
 
-                SQL += " and el_upd_date >=#" & str1 & "#"
-                SQL += " and el_upd_date <= #" & str2 & "#"
+                SQL += " and el_upd_date >=#" & beginTime & "#"
+                SQL += " and el_upd_date <= #" & endTime & "#"
                 Try
                     Db.Execute(SQL)
                     MsgBox(Gl("rep_msg27", "Event log delete finish."))
@@ -1060,12 +1058,12 @@ Public Class frmReport
         Dim SQL As String
         Dim dt As DataTable
         Dim i As Long
-        Dim str1 As String, str2 As String
-        Dim s1 As String, s2 As String
+        Dim beginTime As String, endTime As String
+        Dim csvPath As String, description As String
         Dim event_type As String
-        str1 = Format(DTP_BD3.Value, "yyyy/MM/dd") + " " + Format(DTP_BT3.Value, "HH:mm")
-        str2 = Format(DTP_ED3.Value, "yyyy/MM/dd") + " " + Format(DTP_ET3.Value, "HH:mm")
-        If str1 > str2 Then
+        beginTime = Format(DTP_BD3.Value, "yyyy/MM/dd") + " " + Format(DTP_BT3.Value, "HH:mm")
+        endTime = Format(DTP_ED3.Value, "yyyy/MM/dd") + " " + Format(DTP_ET3.Value, "HH:mm")
+        If beginTime > endTime Then
             MsgBox("The end date time is earily then begin date time")
             Exit Sub
         End If
@@ -1081,11 +1079,11 @@ Public Class frmReport
 
                     SQL += " and el_type=1 "
                     If Trim(cboCameraL2.Text) <> "" Then
-                        Dim s00 As String
-                        Dim c As String
-                        c = cboCameraL2.Text
-                        s00 = Mid(c, 1, c.IndexOf(":"))
-                        SQL += " and el_ch_id=" & s00 & ""
+                        Dim cameraNo As String
+                        Dim cameraItem As String
+                        cameraItem = cboCameraL2.Text
+                        cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
+                        SQL += " and el_ch_id=" & cameraNo & ""
                     End If
                 Case 2
                     SQL += " and el_type>1 "
@@ -1094,52 +1092,52 @@ Public Class frmReport
 
         Else
             If Trim(cboCameraL2.Text) <> "" Then
-                Dim s00 As String
-                Dim c As String
-                c = cboCameraL2.Text
-                s00 = Mid(c, 1, c.IndexOf(":"))
-                SQL += " and el_ch_id=" & s00 & ""
+                Dim cameraNo As String
+                Dim cameraItem As String
+                cameraItem = cboCameraL2.Text
+                cameraNo = Mid(cameraItem, 1, cameraItem.IndexOf(":"))
+                SQL += " and el_ch_id=" & cameraNo & ""
             End If
         End If
 
 
-        SQL += " and el_upd_date >=#" & str1 & "#"
-        SQL += " and el_upd_date <= #" & str2 & "#"
+        SQL += " and el_upd_date >=#" & beginTime & "#"
+        SQL += " and el_upd_date <= #" & endTime & "#"
         SQL += " order by el_upd_date"
         dt = Db.GetDataTable(SQL)
 
         If dt.Rows.Count > 0 Then
-            Dim fline As String = ""
+            Dim csvText As String = ""
             If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK AndAlso FolderBrowserDialog1.SelectedPath <> "" Then
-                s1 = FolderBrowserDialog1.SelectedPath + "\EventLog.csv"
-                fline = fline + ReportTitle + vbCrLf
-                fline = fline + Gl("rep_tab4", "Event Log") + vbCrLf
+                csvPath = FolderBrowserDialog1.SelectedPath + "\EventLog.csv"
+                csvText = csvText + ReportTitle + vbCrLf
+                csvText = csvText + Gl("rep_tab4", "Event Log") + vbCrLf
                 ' The CSV column order (name, channel, time, type, description) differs from the
                 ' grid's. The six status columns are folded into a single description column.
-                fline = fline + Gl("rep_evlog_col2", "Camera Name") + "," + Gl("rep_evlog_col1", "Channel") + "," + Gl("rep_evlog_col10", "Event Time") + "," + Gl("rep_evlog_col3", "Event Type") + "," + Gl("rep_evlog_col11", "Descript") + vbCrLf
+                csvText = csvText + Gl("rep_evlog_col2", "Camera Name") + "," + Gl("rep_evlog_col1", "Channel") + "," + Gl("rep_evlog_col10", "Event Time") + "," + Gl("rep_evlog_col3", "Event Type") + "," + Gl("rep_evlog_col11", "Descript") + vbCrLf
 
                 For i = 0 To dt.Rows.Count - 1
-                    s2 = ""
+                    description = ""
                     ' Unlike the grid, the export names a flag only when it equals 1, or for
                     ' motion when it is 1 or 2. Values such as a record status of 2, which the
                     ' grid shows as Standby, add nothing to the description.
                     If dt.Rows(i)("el_motion") = 1 Or dt.Rows(i)("el_motion") = 2 Then
-                        s2 = s2 + Gl("rep_evlog_col4", "Motion") + Gl("cs_status2", "Alarm") + " "
+                        description = description + Gl("rep_evlog_col4", "Motion") + Gl("cs_status2", "Alarm") + " "
                     End If
                     If dt.Rows(i)("el_connect") = 1 Then
-                        s2 = s2 + Gl("rep_evlog_col5", "Connect") + Gl("cs_status2", "Alarm") + " "
+                        description = description + Gl("rep_evlog_col5", "Connect") + Gl("cs_status2", "Alarm") + " "
                     End If
                     If dt.Rows(i)("el_rec") = 1 Then
-                        s2 = s2 + Gl("rep_evlog_col6", "Record") + Gl("cs_status2", "Alarm") + " "
+                        description = description + Gl("rep_evlog_col6", "Record") + Gl("cs_status2", "Alarm") + " "
                     End If
                     If dt.Rows(i)("el_ftp") = 1 Then
-                        s2 = s2 + Gl("rep_evlog_col7", "FTP") + Gl("cs_status2", "Alarm") + " "
+                        description = description + Gl("rep_evlog_col7", "FTP") + Gl("cs_status2", "Alarm") + " "
                     End If
                     If dt.Rows(i)("el_smtp") = 1 Then
-                        s2 = s2 + Gl("rep_evlog_col8", "SMTP") + Gl("cs_status2", "Alarm") + " "
+                        description = description + Gl("rep_evlog_col8", "SMTP") + Gl("cs_status2", "Alarm") + " "
                     End If
                     If dt.Rows(i)("el_hd") = 1 Then
-                        s2 = s2 + Gl("rep_evlog_col9", "Disk") + Gl("cs_status2", "Alarm") + " "
+                        description = description + Gl("rep_evlog_col9", "Disk") + Gl("cs_status2", "Alarm") + " "
 
                     End If
 
@@ -1154,12 +1152,12 @@ Public Class frmReport
                         Case Else
                             event_type = Gl("rep_event_type1", "Record")
                     End Select
-                    fline += dt.Rows(i)("el_dev_title") & "," & dt.Rows(i)("el_ch_id") & "," & dt.Rows(i)("el_upd_date") & "," & event_type & "," & s2 & vbCrLf
+                    csvText += dt.Rows(i)("el_dev_title") & "," & dt.Rows(i)("el_ch_id") & "," & dt.Rows(i)("el_upd_date") & "," & event_type & "," & description & vbCrLf
 
                 Next
 
                 Try
-                    My.Computer.FileSystem.WriteAllText(s1, fline, False)
+                    My.Computer.FileSystem.WriteAllText(csvPath, csvText, False)
                     MsgBox(Gl("rep_msg30", "Event log data export finish!"))
 
                 Catch ex As Exception
