@@ -204,10 +204,10 @@ Public Class frmBackup
         Dim dbtmpdb As String
         Dim dbtmpdblog As String
         Dim stime As String
-        Dim dbpath2 As String
-        Dim tmpdblog As String
-        Dim dblogpath As String
-        Dim tmpdblog2 As String
+        Dim liveDb As String
+        Dim safetyDb As String
+        Dim liveEventDb As String
+        Dim safetyEventDb As String
         Dim proc As System.Diagnostics.Process
 
         cmdRestore.Enabled = False
@@ -229,25 +229,25 @@ Public Class frmBackup
                 End If
 
                 stime = Format(Now, "yyyyMMddHHmmss")
-                tmpdblog = tmppath & "\AHERA" & stime & ".mdb"
-                tmpdblog2 = tmppath & "\Event" & stime & ".mdb"
-                dbpath2 = DBNewPath & "\AHERA.mdb"
-                dblogpath = DBNewPath & "\EVENT.mdb"
+                safetyDb = tmppath & "\AHERA" & stime & ".mdb"
+                safetyEventDb = tmppath & "\Event" & stime & ".mdb"
+                liveDb = DBNewPath & "\AHERA.mdb"
+                liveEventDb = DBNewPath & "\EVENT.mdb"
 
-                If My.Computer.FileSystem.FileExists(tmpdblog) Then
-                    My.Computer.FileSystem.DeleteFile(tmpdblog, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+                If My.Computer.FileSystem.FileExists(safetyDb) Then
+                    My.Computer.FileSystem.DeleteFile(safetyDb, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                 End If
 
-                If My.Computer.FileSystem.FileExists(tmpdblog2) Then
-                    My.Computer.FileSystem.DeleteFile(tmpdblog2, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+                If My.Computer.FileSystem.FileExists(safetyEventDb) Then
+                    My.Computer.FileSystem.DeleteFile(safetyEventDb, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                 End If
 
                 ' As in cmdBackup, a live database that does not exist is not copied.
-                If My.Computer.FileSystem.FileExists(dbpath2) Then
-                    My.Computer.FileSystem.CopyFile(dbpath2, tmpdblog, True)
+                If My.Computer.FileSystem.FileExists(liveDb) Then
+                    My.Computer.FileSystem.CopyFile(liveDb, safetyDb, True)
                 End If
-                If My.Computer.FileSystem.FileExists(dblogpath) Then
-                    My.Computer.FileSystem.CopyFile(dblogpath, tmpdblog2, True)
+                If My.Computer.FileSystem.FileExists(liveEventDb) Then
+                    My.Computer.FileSystem.CopyFile(liveEventDb, safetyEventDb, True)
                 End If
             End If
 
