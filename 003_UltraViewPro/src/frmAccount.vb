@@ -28,11 +28,11 @@ Public Class frmAccount
     ''' Lists the accounts of carduser. The admin account lives in kc_user and is not listed.
     ''' </summary>
     Private Sub LoadUserList()
-        Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
-        Dim CDS As DataTable
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
+        Dim users As DataTable
         Dim index As Integer
-        CDS = AccessDB.GetDataTable("select * from carduser where userno>0 order by userid")
-        AccessDB.CloseDB()
+        users = db.GetDataTable("select * from carduser where userno>0 order by userid")
+        db.CloseDB()
         UserList.Clear()
         UserList.View = View.Details
         ' Zero-width columns are hidden. Modify, Remove and the duplicate check read SubItems by
@@ -43,13 +43,13 @@ Public Class frmAccount
         UserList.Columns.Add(GL("user_name", "User Name"), 150, HorizontalAlignment.Left)
         UserList.Columns.Add(GL("user_email", "Email"), 200, HorizontalAlignment.Left)
         UserList.Columns.Add("User Group", 0, HorizontalAlignment.Left)
-        For index = 0 To CDS.Rows.Count - 1
-            UserList.Items.Add(CDS.Rows(index).Item("Userno"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("Password"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("Userid"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("UserName"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("Email"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("departmentid"))
+        For index = 0 To users.Rows.Count - 1
+            UserList.Items.Add(users.Rows(index).Item("Userno"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("Password"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("Userid"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("UserName"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("Email"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("departmentid"))
         Next
         MyAutoFitListView(UserList)
     End Sub
@@ -58,26 +58,26 @@ Public Class frmAccount
     ''' Lists every camera and checks those that usercamera gives to the account uno (0: none).
     ''' </summary>
     Private Sub LoadCameraList(ByVal uno As Integer)
-        Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
-        Dim CDS As DataTable
-        Dim UDS As DataTable
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
+        Dim cameras As DataTable
+        Dim userCameras As DataTable
         Dim index As Integer
         Dim i As Integer
-        CDS = AccessDB.GetDataTable("select * from vDeviceCamera where camerainfo.deviceid>0  order by camerainfo.nvrcam")
-        UDS = AccessDB.GetDataTable("select cameraid from usercamera where userno=@p0", uno)
-        AccessDB.CloseDB()
+        cameras = db.GetDataTable("select * from vDeviceCamera where camerainfo.deviceid>0  order by camerainfo.nvrcam")
+        userCameras = db.GetDataTable("select cameraid from usercamera where userno=@p0", uno)
+        db.CloseDB()
         CameraList.Clear()
         CameraList.View = View.Details
         ' SubItems(2) holds the cameraid that Save writes to usercamera.
         CameraList.Columns.Add(GL("menu_title_cameraid", "Cam#"), 60, HorizontalAlignment.Center)
         CameraList.Columns.Add(GL("menu_title_cameraname", "Name"), 200, HorizontalAlignment.Left)
         CameraList.Columns.Add("Cameraid", 0, HorizontalAlignment.Left)
-        For index = 0 To CDS.Rows.Count - 1
-            CameraList.Items.Add(Format(CDS.Rows(index).Item("camerainfo.nvrcam"), "00"))
-            CameraList.Items(index).SubItems.Add(CDS.Rows(index).Item("DeviceName"))
-            CameraList.Items(index).SubItems.Add(CDS.Rows(index).Item("cameraid"))
-            For i = 0 To UDS.Rows.Count - 1
-                If UDS.Rows(i).Item("cameraid") = CDS.Rows(index).Item("cameraid") Then CameraList.Items(index).Checked = True
+        For index = 0 To cameras.Rows.Count - 1
+            CameraList.Items.Add(Format(cameras.Rows(index).Item("camerainfo.nvrcam"), "00"))
+            CameraList.Items(index).SubItems.Add(cameras.Rows(index).Item("DeviceName"))
+            CameraList.Items(index).SubItems.Add(cameras.Rows(index).Item("cameraid"))
+            For i = 0 To userCameras.Rows.Count - 1
+                If userCameras.Rows(i).Item("cameraid") = cameras.Rows(index).Item("cameraid") Then CameraList.Items(index).Checked = True
             Next
         Next
     End Sub
@@ -121,8 +121,8 @@ Public Class frmAccount
     End Sub
 
     Private Sub cmdSaveUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveUser.Click
-        Dim AccessDB As AccessDB
-        Dim CDS As DataTable
+        Dim db As AccessDB
+        Dim dt As DataTable
         Dim sUserid As String
         Dim uno As Integer
         Dim dept As Integer
@@ -151,26 +151,26 @@ Public Class frmAccount
         ' departmentid 1 is the administrator group (LoginGroup 1); 0 gets the restricted menus.
         If chkAdmin.Checked Then dept = 1 Else dept = 0
 
-        AccessDB = New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
+        db = New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
         If UserMode = "New" Then
             ' Userno is generated by the table; ln_udefine 1 starts the first login in single view.
-            AccessDB.Execute("insert into carduser (Userid,UserName,Password,Email,departmentid,ln_udefine) values (@p0,@p1,@p2,@p3,@p4,@p5)", _
+            db.Execute("insert into carduser (Userid,UserName,Password,Email,departmentid,ln_udefine) values (@p0,@p1,@p2,@p3,@p4,@p5)", _
                              sUserid, Trim(txtUsername.Text), Trim(txtPassword.Text), Trim(txtEmail.Text), dept, 1)
-            CDS = AccessDB.GetDataTable("select max(Userno) from carduser")
-            uno = CDS.Rows(0).Item(0)
+            dt = db.GetDataTable("select max(Userno) from carduser")
+            uno = dt.Rows(0).Item(0)
         Else
             uno = CInt(txtUserno.Text)
-            AccessDB.Execute("update carduser set Userid=@p0,UserName=@p1,Password=@p2,Email=@p3,departmentid=@p4 where Userno=@p5", _
+            db.Execute("update carduser set Userid=@p0,UserName=@p1,Password=@p2,Email=@p3,departmentid=@p4 where Userno=@p5", _
                              sUserid, Trim(txtUsername.Text), Trim(txtPassword.Text), Trim(txtEmail.Text), dept, uno)
         End If
         ' The checked cameras replace the account's usercamera rows.
-        AccessDB.Execute("delete from usercamera where userno=@p0", uno)
+        db.Execute("delete from usercamera where userno=@p0", uno)
         For i = 0 To CameraList.Items.Count - 1
             If CameraList.Items(i).Checked Then
-                AccessDB.Execute("insert into usercamera (userno,cameraid) values (@p0,@p1)", uno, CInt(CameraList.Items(i).SubItems(2).Text))
+                db.Execute("insert into usercamera (userno,cameraid) values (@p0,@p1)", uno, CInt(CameraList.Items(i).SubItems(2).Text))
             End If
         Next
-        AccessDB.CloseDB()
+        db.CloseDB()
 
         Call LoadUserList()
         MsgBox(GL("user_message3", "User account set up finish."), MsgBoxStyle.Information)
@@ -186,11 +186,11 @@ Public Class frmAccount
         If UserList.SelectedItems.Count > 0 Then
             uno = CInt(UserList.SelectedItems(0).SubItems(0).Text)
             If MsgBox(GL("user_message5", "Do you want to remove the user account?"), MsgBoxStyle.YesNo, GL("user_message8", "Remove user account")) = MsgBoxResult.Yes Then
-                Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
+                Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
                 ' The account's camera rows go with it.
-                AccessDB.Execute("delete from carduser where Userno=@p0", uno)
-                AccessDB.Execute("delete from usercamera where userno=@p0", uno)
-                AccessDB.CloseDB()
+                db.Execute("delete from carduser where Userno=@p0", uno)
+                db.Execute("delete from usercamera where userno=@p0", uno)
+                db.CloseDB()
                 Call LoadUserList()
                 MsgBox(GL("user_message6", "User account remove finish."))
                 Call InitUserData()
