@@ -62,13 +62,13 @@ Public Class frmAddressbook
 
     End Sub
     Private Sub LoadAccount2List()
-        Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim SQL1 As String
-        Dim CDS As DataTable
+        Dim users As DataTable
         Dim index As Integer
         SQL1 = "select * from carduser where userno>0 "
         SQL1 = SQL1 & " order by userid"
-        CDS = AccessDB.GetDataTable(SQL1)
+        users = db.GetDataTable(SQL1)
         UserList.Clear()
         UserList.View = View.Details
         ' UserList_MouseClick reads the name from SubItems(3) and the email from SubItems(4), so
@@ -79,13 +79,13 @@ Public Class frmAddressbook
         UserList.Columns.Add(GL("user_name", "User Name"), 100, HorizontalAlignment.Left)
         UserList.Columns.Add(GL("user_email", "Email"), 200, HorizontalAlignment.Left)
         UserList.Columns.Add("User Group", 0, HorizontalAlignment.Left)
-        For index = 0 To CDS.Rows.Count - 1
-            UserList.Items.Add(CDS.Rows(index).Item("Userno"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("Password"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("Userid"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("Username"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("Email"))
-            UserList.Items(index).SubItems.Add(CDS.Rows(index).Item("Departmentid"))
+        For index = 0 To users.Rows.Count - 1
+            UserList.Items.Add(users.Rows(index).Item("Userno"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("Password"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("Userid"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("Username"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("Email"))
+            UserList.Items(index).SubItems.Add(users.Rows(index).Item("Departmentid"))
         Next
         MyAutoFitListView(UserList)
     End Sub
@@ -110,12 +110,12 @@ Public Class frmAddressbook
         txtUsername.Focus()
     End Sub
     Private Sub cmdSaveUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveUser.Click
-        Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim SQL1 As String
         Dim i As Integer
-        Dim sQstr As String
-        Dim sQstr1 As String
-        Dim sQstr2 As String
+        Dim nameText As String
+        Dim emailText As String
+        Dim quotedName As String
 
         ' Save stays disabled while it works. Every exit path re-enables it, so a new early exit
         ' must do the same or the button stays greyed out.
@@ -126,7 +126,7 @@ Public Class frmAddressbook
                 ' This repeats the two-contact check because UserList_MouseClick can enter New
                 ' mode without passing through cmdNewUser_Click. It counts the stored contacts, as
                 ' a search may show only some of them.
-                If AccessDB.GetDataTable("select * from ADDRESS_BOOK where ab_sqno>0").Rows.Count >= 2 Then
+                If db.GetDataTable("select * from ADDRESS_BOOK where ab_sqno>0").Rows.Count >= 2 Then
                     MsgBox(GL("ab_message10", "The system can only manage 2 mail address."))
                     cmdSaveUser.Enabled = True
                     Exit Sub
@@ -141,22 +141,22 @@ Public Class frmAddressbook
                     ' A duplicate needs both the name and the email to match. The same name with a
                     ' different email is accepted.
                     For i = 0 To AddressList.Items.Count - 1
-                        sQstr = AddressList.Items(i).SubItems.Item(1).Text
-                        sQstr1 = AddressList.Items(i).SubItems.Item(2).Text
-                        If sQstr = Trim(txtUsername.Text) And Trim(txtUserEmail.Text) = sQstr1 Then
+                        nameText = AddressList.Items(i).SubItems.Item(1).Text
+                        emailText = AddressList.Items(i).SubItems.Item(2).Text
+                        If nameText = Trim(txtUsername.Text) And Trim(txtUserEmail.Text) = emailText Then
                             MsgBox(GL("user_message10", "User account already exist in the user list."), MsgBoxStyle.Information)
                             txtUsername.Focus()
                             cmdSaveUser.Enabled = True
                             Exit Sub
                         End If
                     Next
-                    sQstr2 = Trim(txtUsername.Text)
+                    quotedName = Trim(txtUsername.Text)
                     ' Single quotes are doubled to keep the value inside the SQL literal, so
                     ' O'Neil becomes 'O''Neil'.
-                    sQstr2 = Replace(sQstr2, "'", "''")
+                    quotedName = Replace(quotedName, "'", "''")
                     SQL1 = "Insert into Address_Book"
-                    SQL1 = SQL1 & "(ab_name,ab_email,ab_mobile) values ('" & sQstr2 & "','" & Replace(Trim(txtUserEmail.Text), "'", "''") & "','" & Replace(Trim(txtMobile.Text), "'", "''") & "')"
-                    AccessDB.Execute(SQL1)
+                    SQL1 = SQL1 & "(ab_name,ab_email,ab_mobile) values ('" & quotedName & "','" & Replace(Trim(txtUserEmail.Text), "'", "''") & "','" & Replace(Trim(txtMobile.Text), "'", "''") & "')"
+                    db.Execute(SQL1)
                 Else
                     MsgBox(GL("ab_message2", "User name can't be empty string."), MsgBoxStyle.Information)
                     txtUsername.Focus()
@@ -182,9 +182,9 @@ Public Class frmAddressbook
                     ' Modify. An edit that keeps the name skips it.
                     If Trim(txtUsername.Text) <> OldUsername Then
                         For i = 0 To AddressList.Items.Count - 1
-                            sQstr = AddressList.Items(i).SubItems.Item(1).Text
-                            sQstr1 = AddressList.Items(i).SubItems.Item(2).Text
-                            If sQstr = Trim(txtUsername.Text) And Trim(txtUserEmail.Text) = sQstr1 Then
+                            nameText = AddressList.Items(i).SubItems.Item(1).Text
+                            emailText = AddressList.Items(i).SubItems.Item(2).Text
+                            If nameText = Trim(txtUsername.Text) And Trim(txtUserEmail.Text) = emailText Then
                                 MsgBox(GL("ab_message9", "The same name is already exist in the address book."), MsgBoxStyle.Information)
                                 txtUsername.Focus()
                                 cmdSaveUser.Enabled = True
@@ -192,25 +192,23 @@ Public Class frmAddressbook
                             End If
                         Next
                     End If
-                    sQstr = Trim(txtUsername.Text)
-                    sQstr = Replace(sQstr, "'", "''")
+                    nameText = Trim(txtUsername.Text)
+                    nameText = Replace(nameText, "'", "''")
                     ' txtUserno holds the ab_sqno that cmdModifyUser_Click copied from the
                     ' selected row. It is placed unquoted, as a number.
-                    SQL1 = "update Address_Book set ab_name='" & sQstr & "',ab_mobile='" & Replace(Trim(txtMobile.Text), "'", "''") & "',ab_email='" & Replace(Trim(txtUserEmail.Text), "'", "''") & "' where ab_sqno=" & txtUserno.Text & ""
-                    AccessDB.Execute(SQL1)
+                    SQL1 = "update Address_Book set ab_name='" & nameText & "',ab_mobile='" & Replace(Trim(txtMobile.Text), "'", "''") & "',ab_email='" & Replace(Trim(txtUserEmail.Text), "'", "''") & "' where ab_sqno=" & txtUserno.Text & ""
+                    db.Execute(SQL1)
                     ' The Address_Book row is already updated at this point. Each linked channel
                     ' is then notified. Any exception in this block is swallowed, so the save
                     ' still reports success.
                     Try
 
-                        Dim CDS1 As DataTable
-                        Dim I1 As Integer
+                        Dim links As DataTable
+                        Dim linkIndex As Integer
                         Dim ChID As Integer
-                        Dim Sqlstr As String
-                        Sqlstr = "select * from DEV_AB_REL where dar_ab_sqno= " & txtUserno.Text & ""
-                        CDS1 = AccessDB.GetDataTable(Sqlstr)
-                        For I1 = 0 To CDS1.Rows.Count - 1
-                            ChID = CDS1.Rows(I1).Item("dar_ch_id")
+                        links = db.GetDataTable("select * from DEV_AB_REL where dar_ab_sqno= " & txtUserno.Text & "")
+                        For linkIndex = 0 To links.Rows.Count - 1
+                            ChID = links.Rows(linkIndex).Item("dar_ch_id")
                             ' Each channel gets at most two tries. Sleep blocks the form for 2000
                             ' ms between them. After a second failure a message is shown and the
                             ' loop moves on to the next channel.
@@ -243,9 +241,9 @@ Public Class frmAddressbook
         cmdSaveUser.Enabled = True
     End Sub
     Private Sub cmdSearchUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearchUser.Click
-        Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
+        Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim cSQL As String
-        Dim CDS As DataTable
+        Dim contacts As DataTable
         Dim index As Integer
 
         ' This gives a WHERE clause that each filter below can extend with "and". An empty filter
@@ -259,7 +257,7 @@ Public Class frmAddressbook
             cSQL = cSQL & " and ab_email like '%" & Replace(Trim(txtUEmail.Text), "'", "''") & "%'"
         End If
         cSQL = cSQL & " order by ab_name"
-        CDS = AccessDB.GetDataTable(cSQL)
+        contacts = db.GetDataTable(cSQL)
         AddressList.Clear()
         AddressList.View = View.Details
         ' Zero-width columns are hidden. Save and Modify read SubItems by position: 0 is ab_sqno,
@@ -268,17 +266,17 @@ Public Class frmAddressbook
         AddressList.Columns.Add(GL("ab_name", "Name"), 150, HorizontalAlignment.Left)
         AddressList.Columns.Add(GL("ab_mail", "Email"), 270, HorizontalAlignment.Left)
         AddressList.Columns.Add(GL("ab_mobile", "Mobile Phone"), 0, HorizontalAlignment.Left)
-        For index = 0 To CDS.Rows.Count - 1
-            AddressList.Items.Add(CDS.Rows(index).Item("ab_sqno"))
-            AddressList.Items(index).SubItems.Add(CDS.Rows(index).Item("ab_name"))
-            AddressList.Items(index).SubItems.Add(CDS.Rows(index).Item("ab_email"))
+        For index = 0 To contacts.Rows.Count - 1
+            AddressList.Items.Add(contacts.Rows(index).Item("ab_sqno"))
+            AddressList.Items(index).SubItems.Add(contacts.Rows(index).Item("ab_name"))
+            AddressList.Items(index).SubItems.Add(contacts.Rows(index).Item("ab_email"))
 
             ' A null mobile still adds an empty subitem, so every row keeps four subitems and
             ' SubItems(3) exists in Modify.
-            If IsDBNull(CDS.Rows(index).Item("ab_mobile")) Then
+            If IsDBNull(contacts.Rows(index).Item("ab_mobile")) Then
                 AddressList.Items.Item(index).SubItems.Add("")
             Else
-                AddressList.Items(index).SubItems.Add(CDS.Rows(index).Item("ab_mobile"))
+                AddressList.Items(index).SubItems.Add(contacts.Rows(index).Item("ab_mobile"))
             End If
 
         Next
@@ -298,16 +296,16 @@ Public Class frmAddressbook
 
     End Sub
     Private Sub cmdModifyUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdModifyUser.Click
-        Dim uno As String
+        Dim abSqno As String
         If AddressList.SelectedItems.Count > 0 Then
             UserMode = "Modify"
-            uno = AddressList.SelectedItems(0).SubItems(0).Text
+            abSqno = AddressList.SelectedItems(0).SubItems(0).Text
             txtUsername.Text = AddressList.SelectedItems(0).SubItems(1).Text
             OldUsername = AddressList.SelectedItems(0).SubItems(1).Text
             txtUserEmail.Text = AddressList.SelectedItems(0).SubItems(2).Text
             OldEmail = AddressList.SelectedItems(0).SubItems(2).Text
             txtMobile.Text = AddressList.SelectedItems(0).SubItems(3).Text
-            txtUserno.Text = uno
+            txtUserno.Text = abSqno
             GroupBox13.Enabled = True
             txtUsername.Focus()
         Else
@@ -316,27 +314,25 @@ Public Class frmAddressbook
         End If
     End Sub
     Private Sub cmdRemoveUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemoveUser.Click
-        Dim uno As String
+        Dim abSqno As String
         Dim index As Integer
         If AddressList.SelectedItems.Count > 0 Then
-            uno = AddressList.SelectedItems(0).SubItems(0).Text
+            abSqno = AddressList.SelectedItems(0).SubItems(0).Text
             index = AddressList.SelectedItems(0).Index
             If MsgBox(GL("ab_message5", "Do you want to remove the address book infomation?"), MsgBoxStyle.YesNo, GL("ab_message8", "Remove address book")) = MsgBoxResult.Yes Then
-                Dim AccessDB As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
+                Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
 
                 ' The contact row is deleted first, but its DEV_AB_REL link rows stay until after
                 ' the channels are notified, because the query below needs them to find which
                 ' channels to notify.
-                AccessDB.Execute("delete from Address_Book where ab_sqno=" & uno)
+                db.Execute("delete from Address_Book where ab_sqno=" & abSqno)
                 Try
-                    Dim CDS1 As DataTable
-                    Dim I1 As Integer
+                    Dim links As DataTable
+                    Dim linkIndex As Integer
                     Dim ChID As Integer
-                    Dim Sqlstr As String
-                    Sqlstr = "select * from DEV_AB_REL where dar_ab_sqno= " & uno & ""
-                    CDS1 = AccessDB.GetDataTable(Sqlstr)
-                    For I1 = 0 To CDS1.Rows.Count - 1
-                        ChID = CDS1.Rows(I1).Item("dar_ch_id")
+                    links = db.GetDataTable("select * from DEV_AB_REL where dar_ab_sqno= " & abSqno & "")
+                    For linkIndex = 0 To links.Rows.Count - 1
+                        ChID = links.Rows(linkIndex).Item("dar_ch_id")
                         If Not SendMSG(ChID, 16) Then
                             Sleep(2000)
                             If Not SendMSG(ChID, 16) Then
@@ -351,7 +347,7 @@ Public Class frmAddressbook
 
                 ' Link rows go only after the notification loop has read them. Moving this delete
                 ' above the loop would leave no channels to notify.
-                AccessDB.Execute("delete from DEV_AB_REL where dar_ab_sqno=" & uno)
+                db.Execute("delete from DEV_AB_REL where dar_ab_sqno=" & abSqno)
                 ' The row is removed by the index taken before the dialog, not by reloading from
                 ' the database.
                 AddressList.Items.RemoveAt(index)
