@@ -89,17 +89,17 @@ Public Class frmLogin
 
                 Dim bkPath As String = DBNewPath & "\Backup"
                 Dim copyerrdb1, copyerrdb2, res_db1, res_db2, source_db1, source_db2 As String
-                Dim Dayex_db1, Dayex_db2 As String
+                Dim aheraStamp, eventStamp As String
 
                 If Not My.Computer.FileSystem.DirectoryExists(bkPath) Then
                     My.Computer.FileSystem.CreateDirectory(bkPath)
                 End If
 
-                Dayex_db1 = Format(Now(), "yyyyMMddHHmmss")
-                Dayex_db2 = Format(Now(), "yyyyMMddHHmmss")
+                aheraStamp = Format(Now(), "yyyyMMddHHmmss")
+                eventStamp = Format(Now(), "yyyyMMddHHmmss")
 
-                copyerrdb1 = bkPath & "\Error_AHERA" & Dayex_db1 & ".mdb"
-                copyerrdb2 = bkPath & "\Error_Event" & Dayex_db2 & ".mdb"
+                copyerrdb1 = bkPath & "\Error_AHERA" & aheraStamp & ".mdb"
+                copyerrdb2 = bkPath & "\Error_Event" & eventStamp & ".mdb"
 
                 source_db1 = DBNewPath & "\AHERA.mdb"
                 source_db2 = DBNewPath & "\EVENT.mdb"
@@ -119,27 +119,27 @@ Public Class frmLogin
             End If
         End If
         Dim DB As New AccessDB(DBNewPath & "\AHERA.mdb", "<ACCESS_DB_PASSWORD>")
-        Dim mychTable As DataTable
-        Dim mysysda As Integer
+        Dim dt As DataTable
+        Dim storedInterval As Integer
         Dim dbsql, LangPath, resolutionpath, imgpath As String
 
         dbsql = "select * from systeminfo "
-        mychTable = DB.GetDataTable(dbsql)
-        If mychTable.Rows.Count > 0 Then
-            If mychTable.Rows(0).Item("syslan") = "ENG" Then
+        dt = DB.GetDataTable(dbsql)
+        If dt.Rows.Count > 0 Then
+            If dt.Rows(0).Item("syslan") = "ENG" Then
                 syslang = 0
                 syslangtext = "English"
                 SwitchInterval = 30
                 Httpport = "80"
                 nvrver = "0"
             Else
-                syslang = mychTable.Rows(0).Item("syslan")
-                syslangtext = mychTable.Rows(0).Item("sysname")
-                mysysda = mychTable.Rows(0).Item("sysdno")
-                Httpport = mychTable.Rows(0).Item("systxt")
-                nvrver = mychTable.Rows(0).Item("nvrver")
-                If mysysda > 30 Then
-                    SwitchInterval = mysysda
+                syslang = dt.Rows(0).Item("syslan")
+                syslangtext = dt.Rows(0).Item("sysname")
+                storedInterval = dt.Rows(0).Item("sysdno")
+                Httpport = dt.Rows(0).Item("systxt")
+                nvrver = dt.Rows(0).Item("nvrver")
+                If storedInterval > 30 Then
+                    SwitchInterval = storedInterval
                 Else
                     SwitchInterval = 30
                 End If
@@ -174,11 +174,11 @@ Public Class frmLogin
         '======================================================================
         Try
             dbsql = "select max(cl_sqno) as sqno_index from CMD_ALST"
-            mychTable = DB.GetDataTable(dbsql)
-            If IsDBNull(mychTable.Rows(0).Item("sqno_index")) Then
+            dt = DB.GetDataTable(dbsql)
+            If IsDBNull(dt.Rows(0).Item("sqno_index")) Then
                 sqno_index = 1
             Else
-                sqno_index = mychTable.Rows(0).Item("sqno_index") + 1
+                sqno_index = dt.Rows(0).Item("sqno_index") + 1
             End If
         Catch ex As System.Exception
             sqno_index = 1
