@@ -261,11 +261,11 @@ Public Class frmLogin
     End Sub
 
     Private Sub Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel.Click
-        If MsgBox(login_prompt2, MsgBoxStyle.YesNo, login_prompt3) = 6 Then
+        If MsgBox(login_prompt2, MsgBoxStyle.YesNo, login_prompt3) = vbYes Then
             If Not LoginID = "" Then SaveSystemLog("Close")
             If FindProc("nvr stream server pro") = True Then
                 If SendMSG(10, 10) = False Then
-                    Sleep(&H3E8)
+                    Sleep(1000)
                     SendMSG(10, 10)
                 End If
             End If
