@@ -37,7 +37,7 @@ Public Class frmLanguage
         ' Blocks a second click while the update runs.
         cmdSave.Enabled = False
 
-        Dim SD As AccessDB
+        Dim db As AccessDB
         Dim tmpsyslang As Integer = 0
         Dim tmpsyslangtext As String = ""
 
@@ -56,12 +56,10 @@ Public Class frmLanguage
         If RBLang10.Checked = True Then tmpsyslang = 10 : tmpsyslangtext = RBLang10.Text
         If RBLang11.Checked = True Then tmpsyslang = 11 : tmpsyslangtext = RBLang11.Text
 
-        SD = New AccessDB(DBNewPath + "\" + "AHERA.mdb", "<db-password>")
-        Dim sSQL As String
+        db = New AccessDB(DBNewPath + "\" + "AHERA.mdb", "<db-password>")
         ' With no WHERE clause, every row of systeminfo gets the new value, written as quoted
         ' text.
-        sSQL = "update systeminfo set Syslan='" & tmpsyslang & "'"
-        SD.Execute(sSQL)
+        db.Execute("update systeminfo set Syslan='" & tmpsyslang & "'")
         MsgBox(GL("lang_message2", "Language set up success."))
 
         'reload
