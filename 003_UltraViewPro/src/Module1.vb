@@ -181,11 +181,7 @@ Module Module1
     ''' UTF-8 bytes encoded as Base64, e.g. "abc" gives "YWJj".
     ''' </summary>
     Public Function b64encs(ByVal st As String) As String
-        Dim strByte As Byte()
-        Dim strRe As String
-        strByte = System.Text.Encoding.UTF8.GetBytes(st)
-        strRe = Convert.ToBase64String(strByte)
-        Return strRe
+        Return Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(st))
     End Function
 
     Public Sub SaveSystemLog(ByVal Fun As String)
@@ -236,8 +232,6 @@ Module Module1
         Dim totalcolumnswidth As Integer = 0
         Dim totalavailablecolumns As Integer
         Dim eachcolumnadditionalwidth As Integer
-        Dim gp As PointF = New PointF(0.0, 0.0)
-        Dim strfmt As StringFormat = New StringFormat()
 
         'Setting last and first columns width automatically
         totalavailablecolumns = 0
@@ -300,14 +294,11 @@ Module Module1
     ''' </summary>
     Function GetLabelTextPixel(ByVal label As Label)
 
-        Dim label_lenght As Integer = 0
         Dim myGraphic As Graphics = Graphics.FromHwnd(label.Handle)
         Dim labelSize As SizeF = New SizeF()
         labelSize = myGraphic.MeasureString(label.Text, label.Font)
         myGraphic.Dispose()
-        label_lenght = Convert.ToInt32(labelSize.Width)
-
-        Return label_lenght
+        Return Convert.ToInt32(labelSize.Width)
 
     End Function
     ''' <summary>
@@ -319,8 +310,7 @@ Module Module1
 
         If StrPin.IsAllocated Then StrPin.Free()
         StrPin = Runtime.InteropServices.GCHandle.Alloc(str, Runtime.InteropServices.GCHandleType.Pinned)
-        Dim strAdr As Long = StrPin.AddrOfPinnedObject.ToInt64()
-        Return strAdr
+        Return StrPin.AddrOfPinnedObject.ToInt64()
 
     End Function
 End Module
