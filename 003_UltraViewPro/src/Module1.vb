@@ -7,7 +7,7 @@ Imports System.Data.Odbc
 Imports System.Drawing.Imaging
 Imports System.Drawing
 Imports System.Drawing.Printing
-Imports System.Windows.forms
+Imports System.Windows.Forms
 
 Module Module1
 
@@ -85,24 +85,24 @@ Module Module1
             SendTask.nChID = chid
             SendTask.strAction = act
             Dim ptrcds As IntPtr
-            Dim intptr As IntPtr
+            Dim taskPtr As IntPtr
             Dim cds As COPYDATASTRUCT
             ' Both the payload and the COPYDATASTRUCT live in unmanaged memory because WM_COPYDATA
             ' passes raw pointers. SendMessage blocks until the receiver has handled the message,
             ' so freeing both buffers right after it returns is in order.
-            intptr = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(Task)))
-            Marshal.StructureToPtr(SendTask, intptr, True)
+            taskPtr = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(Task)))
+            Marshal.StructureToPtr(SendTask, taskPtr, True)
             cds = New COPYDATASTRUCT
             cds.dwData = CType(1, IntPtr)
             ' Two sequential Integers give an 8-byte payload.
             cds.cbData = Marshal.SizeOf(GetType(Task))
-            cds.lpData = intptr
+            cds.lpData = taskPtr
             Dim iReturn As IntPtr = Nothing
             ptrcds = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(COPYDATASTRUCT)))
             Marshal.StructureToPtr(cds, ptrcds, True)
             iReturn = SendMessage(hWnd, WM_COPYDATA, IntPtr.Zero, ptrcds)
             Marshal.FreeHGlobal(ptrcds)
-            Marshal.FreeHGlobal(intptr)
+            Marshal.FreeHGlobal(taskPtr)
             Return (iReturn.ToInt32 <> 0)
 
         Else
@@ -126,40 +126,40 @@ Module Module1
     End Function
 
     ''' <summary>
-    ''' Returns the column named symble from row syslang of the "lang" table, where syslang is a
-    ''' zero-based row index. Returns df when no tables are loaded, when the row is out of range, or
-    ''' when the lookup throws, such as for an unknown column or a DBNull cell.
+    ''' Returns the column named langKey from row syslang of the "lang" table, where syslang is a
+    ''' zero-based row index. Returns defaultText when no tables are loaded, when the row is out of
+    ''' range, or when the lookup throws, such as for an unknown column or a DBNull cell.
     ''' </summary>
-    Public Function GL(ByVal symble As String, ByVal df As String) As String
+    Public Function GL(ByVal langKey As String, ByVal defaultText As String) As String
         If myDS.Tables.Count > 0 Then
             If myDS.Tables("lang").Rows.Count() > syslang Then
                 Try
 
-                    Return myDS.Tables("lang").Rows(syslang)(symble)
+                    Return myDS.Tables("lang").Rows(syslang)(langKey)
                 Catch ex As Exception
-                    Return df
+                    Return defaultText
                 End Try
 
             Else
-                Return df
+                Return defaultText
             End If
         Else
-            Return df
+            Return defaultText
         End If
 
 
     End Function
 
     ''' <summary>
-    ''' The process name is lowercased before the Like test, so Ename must be a lowercase pattern.
+    ''' The process name is lowercased before the Like test, so pattern must be lowercase.
     ''' It may use wildcards, e.g. "nvr*".
     ''' </summary>
-    Public Function FindProc(ByVal Ename As String) As Boolean
-        Dim PProc() As Process
+    Public Function FindProc(ByVal pattern As String) As Boolean
+        Dim procs() As Process
         FindProc = False
-        PProc = System.Diagnostics.Process.GetProcesses()
-        For Each PProc_Loopvar As Process In PProc
-            If ProcName(PProc_Loopvar) Like Ename Then
+        procs = System.Diagnostics.Process.GetProcesses()
+        For Each proc As Process In procs
+            If ProcName(proc) Like pattern Then
                 FindProc = True
                 Exit For
             End If
