@@ -21,9 +21,7 @@ Public Class Video
     ''' of HTTP Basic credentials. For example, "a:b" becomes "YTpi".
     ''' </summary>
     Function b64encs2(ByVal st As String) As String
-        Dim encbyte() As Byte = System.Text.Encoding.UTF8.GetBytes(st)
-        Dim op As String = System.Convert.ToBase64String(encbyte)
-        b64encs2 = op
+        Return System.Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(st))
     End Function
 
     ''' <summary>
