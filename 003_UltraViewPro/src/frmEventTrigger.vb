@@ -169,7 +169,7 @@ Public Class frmEventTrigger
   Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
     Dim sql1 As String
     Dim sql As String
-    Dim ftp_set As String = ""
+    Dim live_set As String = ""
     Dim acc As AccessDB
     Dim i As Integer
     Dim cc As Integer
@@ -180,9 +180,9 @@ Public Class frmEventTrigger
     cmdSave.Enabled = False
     If DeviceCamera.SelectedItems.Count > 0 Then
       If chkFTP.Checked Then
-        ftp_set = ftp_set & " el_ftp=0,"
+        live_set = live_set & " el_ftp=0,"
       Else
-        ftp_set = ftp_set & " el_ftp=9,"
+        live_set = live_set & " el_ftp=9,"
       End If
       If chkSMTP.Checked Then
         ' At least one contact must be checked when SMTP is enabled.
@@ -232,9 +232,9 @@ Public Class frmEventTrigger
         mail_msg = Replace(mail_msg, "'", "''")
         sql1 = "update deviceinfo set remark='" & mail_sub & "',dtxt='" & mail_msg & "' where deviceid=" & DeviceCamera.SelectedItems.Item(0).SubItems(5).Text
         accdb2.Execute(sql1)
-        ftp_set = ftp_set & " el_smtp=0 "
+        live_set = live_set & " el_smtp=0 "
       Else
-        ftp_set = ftp_set & " el_smtp=9 "
+        live_set = live_set & " el_smtp=9 "
       End If
       If chkPreset.Checked Then
         If cboPreset.Text = "" Then
@@ -324,10 +324,10 @@ Public Class frmEventTrigger
         acc.Execute(sql)
     End Select
 
-    ' ftp_set is built in two parts, the FTP part ending in a comma and the SMTP part not, giving
+    ' live_set is built in two parts, the FTP part ending in a comma and the SMTP part not, giving
     ' e.g. "update Event_Live set  el_ftp=9, el_smtp=0  where el_ch_id=3". Enabled is written as
     ' 0, disabled as 9.
-    sql1 = "update Event_Live set " & ftp_set & " where el_ch_id=" & DeviceCamera.SelectedItems.Item(0).SubItems(0).Text
+    sql1 = "update Event_Live set " & live_set & " where el_ch_id=" & DeviceCamera.SelectedItems.Item(0).SubItems(0).Text
     acc.Execute(sql1)
 
     Try
@@ -390,20 +390,20 @@ Public Class frmEventTrigger
     Dim acc As AccessDB
     Dim acc2 As AccessDB
     Dim i As Integer
-    Dim ab_sqno As String
+    Dim cam_sqno As String
     Dim j As Integer
     Dim ch_id As String
-    Dim tmp As String
+    Dim ab_sqno As String
 
     If DeviceCamera.SelectedItems.Count > 0 Then
       InitalSeting()
 
       acc = New AccessDB(DBNewPath & "\EVENT.mdb", "DB_PASSWORD_PLACEHOLDER")
-      ' ab_sqno holds the Cameraid column (SubItems 4), not an address-book number; it keys
-      ' Cam_Event, DEV_AB_REL and vDeviceCamera below.
-      ab_sqno = DeviceCamera.SelectedItems.Item(0).SubItems(4).Text
+      ' cam_sqno is the camera's Cameraid column (SubItems 4); it keys Cam_Event, DEV_AB_REL
+      ' and vDeviceCamera below.
+      cam_sqno = DeviceCamera.SelectedItems.Item(0).SubItems(4).Text
       ch_id = DeviceCamera.SelectedItems.Item(0).SubItems(0).Text
-      sql = "select * from Cam_Event where el_cam_sqno=" & ab_sqno
+      sql = "select * from Cam_Event where el_cam_sqno=" & cam_sqno
       rec = acc.GetDataTable(sql)
       If rec.Rows.Count > 0 Then
         triggermode = "Modify"
@@ -443,19 +443,19 @@ Public Class frmEventTrigger
         ' as InitalSeting left them.
         If chkSMTP.Checked Then
           acc2 = New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
-          sql = "select * from DEV_AB_REL where dar_dev_sqno=" & ab_sqno
+          sql = "select * from DEV_AB_REL where dar_dev_sqno=" & cam_sqno
           rec = acc2.GetDataTable(sql)
           For i = 0 To rec.Rows.Count - 1
-            tmp = rec.Rows(i)("dar_ab_sqno")
+            ab_sqno = rec.Rows(i)("dar_ab_sqno")
             For j = 0 To AddressList.Items.Count - 1
               ' Only the first list entry with a matching ab_sqno is checked.
-              If AddressList.Items(j).SubItems(2).Text = tmp Then
+              If AddressList.Items(j).SubItems(2).Text = ab_sqno Then
                 AddressList.Items(j).Checked = True
                 Exit For
               End If
             Next j
           Next i
-          sql = "select * from vDeviceCamera where cameraid=" & ab_sqno
+          sql = "select * from vDeviceCamera where cameraid=" & cam_sqno
           rec = acc2.GetDataTable(sql)
           If rec.Rows.Count > 0 Then
             txtSubject.Text = rec.Rows(0)("vdeviceinfo.remark")
