@@ -48,7 +48,7 @@ Public Class frmEventTrigger
   ''' Unchecks every option and contact and empties the text fields; it does not touch triggermode
   ''' or the lists' contents.
   ''' </summary>
-  Private Sub InitalSeting()
+  Private Sub ClearSettings()
     chkFTP.Checked = False
     chkSMTP.Checked = False
     chkTriggerOut.Checked = False
@@ -353,7 +353,7 @@ Public Class frmEventTrigger
 
     MsgBox(GL("tri_msg8", "The camera event trigger set up finish."))
     ' Clears the panel after a successful save, but triggermode keeps its value.
-    InitalSeting()
+    ClearSettings()
     cmdSave.Enabled = True
   End Sub
 
@@ -396,7 +396,7 @@ Public Class frmEventTrigger
     Dim ab_sqno As String
 
     If DeviceCamera.SelectedItems.Count > 0 Then
-      InitalSeting()
+      ClearSettings()
 
       acc = New AccessDB(DBNewPath & "\EVENT.mdb", "DB_PASSWORD_PLACEHOLDER")
       ' cam_sqno is the camera's Cameraid column (SubItems 4); it keys Cam_Event, DEV_AB_REL
@@ -440,7 +440,7 @@ Public Class frmEventTrigger
           Next i
         End If
         ' Contacts, subject and message are loaded only when SMTP is enabled; otherwise they stay
-        ' as InitalSeting left them.
+        ' as ClearSettings left them.
         If chkSMTP.Checked Then
           acc2 = New AccessDB(DBNewPath & "\AHERA.mdb", "DB_PASSWORD_PLACEHOLDER")
           sql = "select * from DEV_AB_REL where dar_dev_sqno=" & cam_sqno
