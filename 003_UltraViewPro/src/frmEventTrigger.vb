@@ -176,7 +176,6 @@ Public Class frmEventTrigger
     Dim mail_sub As String
     Dim mail_msg As String
     Dim ch_id As Integer
-    Dim ex As Exception
     cmdSave.Enabled = False
     If DeviceCamera.SelectedItems.Count > 0 Then
       If chkFTP.Checked Then
@@ -345,7 +344,7 @@ Public Class frmEventTrigger
 
       Sleep(6000)
 
-    Catch ex
+    Catch ex As Exception
       MsgBox(GL("nvr_msg1", "NVR server is busy,please do the operation later!"))
       cmdSave.Enabled = True
       Exit Sub
@@ -392,7 +391,6 @@ Public Class frmEventTrigger
     Dim i As Integer
     Dim cam_sqno As String
     Dim j As Integer
-    Dim ch_id As String
     Dim ab_sqno As String
 
     If DeviceCamera.SelectedItems.Count > 0 Then
@@ -402,7 +400,6 @@ Public Class frmEventTrigger
       ' cam_sqno is the camera's Cameraid column (SubItems 4); it keys Cam_Event, DEV_AB_REL
       ' and vDeviceCamera below.
       cam_sqno = DeviceCamera.SelectedItems.Item(0).SubItems(4).Text
-      ch_id = DeviceCamera.SelectedItems.Item(0).SubItems(0).Text
       sql = "select * from Cam_Event where el_cam_sqno=" & cam_sqno
       rec = acc.GetDataTable(sql)
       If rec.Rows.Count > 0 Then
