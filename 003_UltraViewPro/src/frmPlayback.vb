@@ -54,7 +54,7 @@ Public Class frmPlayback
         Dim db As New AccessDB(DBNewPath & "\AHERA.mdb", "YOUR_DB_PASSWORD")
         Dim DT As System.Data.DataTable
         Dim Sql As String
-        Dim I As Integer, DV As String
+        Dim I As Integer
 
         Sql = "select * from vDeviceCamera "
         ' Users other than admin see only the cameras assigned to them in usercamera.
@@ -67,8 +67,7 @@ Public Class frmPlayback
         For I = 0 To DT.Rows.Count - 1
             ' Each entry must start with nvrcam and ":", because the search reads the camera
             ' number back from the text.
-            DV = DT.Rows(I).Item("camerainfo.nvrcam") & ":" & DT.Rows(I).Item("DeviceName") & "(" & DT.Rows(I).Item("Deviceip") & ")"
-            cboCameraL.Items.Add(DV)
+            cboCameraL.Items.Add(DT.Rows(I).Item("camerainfo.nvrcam") & ":" & DT.Rows(I).Item("DeviceName") & "(" & DT.Rows(I).Item("Deviceip") & ")")
         Next I
         ' The default window runs from ten minutes ago to one minute ahead on the pickers' own
         ' dates.
@@ -96,7 +95,7 @@ Public Class frmPlayback
     ''' is allowed.
     ''' </summary>
     Private Sub cmdSearchPB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearchPB.Click
-        Dim sPath As String
+        Dim sStartDate As String
         Dim dtStartDate As Date
         Dim dtEndDate As Date
 
@@ -117,15 +116,15 @@ Public Class frmPlayback
 
         ' Built from integer parts without padding, e.g. 2024/3/5 9:7:0, so the Access literal
         ' does not follow the current culture's date format.
-        sPath = gc.GetYear(dtStartDate).ToString() + "/" + _
+        sStartDate = gc.GetYear(dtStartDate).ToString() + "/" + _
         gc.GetMonth(dtStartDate).ToString + "/" + _
         CStr(gc.GetDayOfMonth(dtStartDate)) + " " + _
         gc.GetHour(dtStartDate).ToString + ":" + _
         gc.GetMinute(dtStartDate).ToString + ":" + _
         gc.GetSecond(dtStartDate).ToString
 
-        Dim sEndPath As String
-        sEndPath = gc.GetYear(dtEndDate).ToString() + "/" + _
+        Dim sEndDate As String
+        sEndDate = gc.GetYear(dtEndDate).ToString() + "/" + _
         gc.GetMonth(dtEndDate).ToString + "/" + _
         CStr(gc.GetDayOfMonth(dtEndDate)) + " " + _
         gc.GetHour(dtEndDate).ToString + ":" + _
@@ -143,8 +142,8 @@ Public Class frmPlayback
         Dim I As Integer
 
         Sql = "select rf_file_path from REC_FILES where rf_nvrcam=" & sCamera
-        Sql = Sql & " and rf_res_date >=#" & sPath & "#"
-        Sql = Sql & " and rf_res_date <= #" & sEndPath & "#"
+        Sql = Sql & " and rf_res_date >=#" & sStartDate & "#"
+        Sql = Sql & " and rf_res_date <= #" & sEndDate & "#"
         Sql = Sql & " order by rf_res_date"
 
         ' Every "." and "-" in the whole query becomes "/", so table names, field names and the
