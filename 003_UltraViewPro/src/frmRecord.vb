@@ -144,19 +144,19 @@ Public Class frmRecord
     End Sub
 
     Private Sub Button33_Click(sender As Object, e As EventArgs) Handles Button33.Click
-        Dim scannerdrvinfo As System.IO.DriveInfo, blnuseful As Boolean = True
+        Dim driveReadable As Boolean = True
         ' A cancelled dialog leaves the box as it was, and a folder whose drive info cannot be
         ' read clears it.
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If My.Computer.FileSystem.DirectoryExists(FolderBrowserDialog1.SelectedPath) = True Then
 
                 Try
-                    scannerdrvinfo = My.Computer.FileSystem.GetDriveInfo(FolderBrowserDialog1.SelectedPath)
+                    My.Computer.FileSystem.GetDriveInfo(FolderBrowserDialog1.SelectedPath)
                 Catch ex As Exception
-                    blnuseful = False
+                    driveReadable = False
                 End Try
 
-                If blnuseful Then
+                If driveReadable Then
                     txtRecordPath.Text = FolderBrowserDialog1.SelectedPath
                 Else
                     txtRecordPath.Text = ""
