@@ -255,7 +255,7 @@ Public Class frmViewSetting
     ''' </summary>
     Private Sub cmdSaveMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveMap.Click
         Dim db As AccessDB
-        Dim mid As Integer
+        Dim mapId As Integer
         Dim i As Integer
 
         If Trim(txtMapTitle.Text) = "" Then
@@ -267,22 +267,22 @@ Public Class frmViewSetting
 
         db = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
         If MapList.SelectedIndex >= 0 Then
-            mid = MapIds(MapList.SelectedIndex)
-            db.Execute("update EMAP set mp_title=@p0,mp_file=@p1 where mp_sqno=@p2", Trim(txtMapTitle.Text), Trim(txtMapFile.Text), mid)
+            mapId = MapIds(MapList.SelectedIndex)
+            db.Execute("update EMAP set mp_title=@p0,mp_file=@p1 where mp_sqno=@p2", Trim(txtMapTitle.Text), Trim(txtMapFile.Text), mapId)
         Else
             db.Execute("insert into EMAP (mp_title,mp_file) values (@p0,@p1)", Trim(txtMapTitle.Text), Trim(txtMapFile.Text))
-            mid = db.GetDataTable("select max(mp_sqno) from EMAP").Rows(0).Item(0)
+            mapId = db.GetDataTable("select max(mp_sqno) from EMAP").Rows(0).Item(0)
         End If
 
-        db.Execute("delete from EMAPSET where ms_mp_sqno=@p0", mid)
+        db.Execute("delete from EMAPSET where ms_mp_sqno=@p0", mapId)
         For i = 0 To MapCameraGrid.Rows.Count - 1
             If CBool(MapCameraGrid.Rows(i).Cells(0).Value) Then
-                db.Execute("insert into EMAPSET (ms_mp_sqno,ms_camid,ms_direct,ms_posindex) values (@p0,@p1,@p2,@p3)", mid, CameraIds(i), CInt(Val(CStr(MapCameraGrid.Rows(i).Cells(3).Value))), CInt(Val(CStr(MapCameraGrid.Rows(i).Cells(2).Value))))
+                db.Execute("insert into EMAPSET (ms_mp_sqno,ms_camid,ms_direct,ms_posindex) values (@p0,@p1,@p2,@p3)", mapId, CameraIds(i), CInt(Val(CStr(MapCameraGrid.Rows(i).Cells(3).Value))), CInt(Val(CStr(MapCameraGrid.Rows(i).Cells(2).Value))))
             End If
         Next
         db.CloseDB()
 
-        LoadMaps(mid)
+        LoadMaps(mapId)
     End Sub
 
     ''' <summary>
@@ -290,20 +290,20 @@ Public Class frmViewSetting
     ''' </summary>
     Private Sub cmdDeleteMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteMap.Click
         Dim db As AccessDB
-        Dim mid As Integer
+        Dim mapId As Integer
 
         If MapList.SelectedIndex < 0 Then Exit Sub
         If MsgBox(GL("vs_msg5", "Do you want to remove the map?"), MsgBoxStyle.YesNo, GL("vs_remove", "Remove")) <> MsgBoxResult.Yes Then
             Exit Sub
         End If
 
-        mid = MapIds(MapList.SelectedIndex)
+        mapId = MapIds(MapList.SelectedIndex)
         db = New AccessDB(DBNewPath & "\AHERA.mdb", "<db-password>")
-        db.Execute("delete from EMAPSET where ms_mp_sqno=@p0", mid)
-        db.Execute("delete from EMAP where mp_sqno=@p0", mid)
+        db.Execute("delete from EMAPSET where ms_mp_sqno=@p0", mapId)
+        db.Execute("delete from EMAP where mp_sqno=@p0", mapId)
         db.CloseDB()
         db = New AccessDB(DBNewPath & "\EVENT.mdb", "<db-password>")
-        db.Execute("update Cam_Event set emap=0,emap_sqno=0 where emap_sqno=@p0", mid)
+        db.Execute("update Cam_Event set emap=0,emap_sqno=0 where emap_sqno=@p0", mapId)
         db.CloseDB()
 
         LoadMaps(0)
