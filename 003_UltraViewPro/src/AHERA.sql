@@ -40,7 +40,7 @@ CREATE TABLE camerainfo (cameraid INTEGER PRIMARY KEY AUTOINCREMENT, deviceid IN
   inputdate TEXT, inputuser TEXT, rec_type INTEGER NOT NULL DEFAULT 0,
   sensitivity1 INTEGER, sensitivity2 INTEGER, sensitivity3 INTEGER, remark TEXT NOT NULL DEFAULT '');
 
--- No group table is named in the program, so the group name is kept with its cameras.
+-- There is no separate group table: a group is its rows here, each carrying the group name.
 CREATE TABLE groupcamera (groupid INTEGER NOT NULL, Groupname TEXT NOT NULL DEFAULT '', cameraid INTEGER NOT NULL);
 
 CREATE TABLE definecamera (cameraid INTEGER);
