@@ -27,7 +27,7 @@ Public Class SystemFormsTests
         Dim copy = Path.Combine(dir, "copy.jpg")
         f.GetType().GetMethod("SaveSnapshot", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {copy})
         Assert.Equal(File.ReadAllBytes(Path.Combine(snapDir, "snapshot.jpg")), File.ReadAllBytes(copy))
-        ' The caller deletes the folder once the dialog closes (frmMain.10.vb).
+        ' The caller deletes the folder once the dialog closes (frmMain.CameraButtons.vb).
         f.Close()
         Directory.Delete(snapDir, True)
         Assert.False(Directory.Exists(snapDir))
