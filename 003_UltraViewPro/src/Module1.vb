@@ -69,7 +69,7 @@ Module Module1
     <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Unicode)> _
     Public Structure Task
         Public nChID As Integer
-        Public strAction As Integer
+        Public nAction As Integer
     End Structure
 
     ''' <summary>
@@ -83,7 +83,7 @@ Module Module1
         hWnd = FindWindow(Nothing, "NVR Stream Server Pro")
         If hWnd <> IntPtr.Zero Then
             SendTask.nChID = chid
-            SendTask.strAction = act
+            SendTask.nAction = act
             Dim ptrcds As IntPtr
             Dim taskPtr As IntPtr
             Dim cds As COPYDATASTRUCT

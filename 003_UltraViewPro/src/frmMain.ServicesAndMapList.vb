@@ -2,11 +2,11 @@
 Imports System.IO 'File Access
 Imports System.IO.Ports 'Serial Ports
 Imports System.Threading
-Imports System.net
+Imports System.Net
 Imports System.Data.OleDb
 Imports System.Runtime.InteropServices
 Imports System.Runtime.InteropServices.Marshal
-Imports AxUCAMMANAGERLib
+Imports AxUCamManagerLib
 #End Region
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
